@@ -1,0 +1,35 @@
+Public Class ApplicationSettings
+
+
+    ''' <summary>
+    ''' Closing does not undo edits, because the bindings have already pushed every change into
+    ''' My.Settings.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
+        My.Settings.Save()
+
+        Me.Close()
+    End Sub
+
+    Private Sub btLoadDef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.Cursor = Cursors.WaitCursor
+        My.Settings.Reset()
+        Me.Cursor = Cursors.Default
+        Me.Refresh()
+    End Sub
+
+    Private Sub btnWorkingDirectory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWorkingDirectory.Click
+        FolderBrowserDialog1.ShowDialog()
+        ' If the dialog is cancelled, SelectedPath keeps its previous value, and the binding
+        ' copies this text into the setting.
+        txtWorkingDirectory.Text = FolderBrowserDialog1.SelectedPath
+    End Sub
+
+    Private Sub ApplicationSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+    End Sub
+End Class
