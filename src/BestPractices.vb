@@ -79,3 +79,21 @@ Public Class BestPracticesEnable
         bestPracticesEnabled = True
     End Sub
 End Class
+
+''' <summary>
+''' The activated best practices of the catalogue by category (messages.setBestPractices fills
+''' them), each with its enabled flag.
+''' </summary>
+Public Class BestPracticesEnableLists
+    Public AP As New List(Of BestPracticesEnable)
+    Public General As New List(Of BestPracticesEnable)
+    Public Voice As New List(Of BestPracticesEnable)
+    Public Mobility As New List(Of BestPracticesEnable)
+    Public RF As New List(Of BestPracticesEnable)
+    Public Mesh As New List(Of BestPracticesEnable)
+    Public Spectralink As New List(Of BestPracticesEnable)
+    Public Vocera As New List(Of BestPracticesEnable)
+    Public Flex As New List(Of BestPracticesEnable)
+    Public BYOD As New List(Of BestPracticesEnable)
+    Public Security As New List(Of BestPracticesEnable)
+End Class

@@ -1,4 +1,4 @@
-Module messages
+Public Module messages
     ' class used for the grid
     Public Class MessageGridInfo
         Public type As String
@@ -63,6 +63,24 @@ Module messages
         Public Category As Integer
         'If the message must be evaluated and reported or not
         Public Activated As Boolean
+
+        ' Other names of the unique identifier
+        Public ReadOnly Property key As Integer
+            Get
+                Return ID
+            End Get
+        End Property
+        Public ReadOnly Property MessageNumber As Integer
+            Get
+                Return ID
+            End Get
+        End Property
+        ' The catalogue applies every message to any controller software
+        Public ReadOnly Property applicableTo As enumerations.WLC_SW_TYPE
+            Get
+                Return enumerations.WLC_SW_TYPE.UNKNOWN
+            End Get
+        End Property
 
         ''' <summary>
         ''' Takes level and category as plain integers, so any integer is accepted here. Only

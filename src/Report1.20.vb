@@ -1,6 +1,7 @@
 Imports OfficeOpenXml
 Imports OfficeOpenXml.Style
 Imports System.IO
+Imports Drawing = System.Drawing
 
 Partial Module report1
     ''' <summary>

@@ -200,6 +200,14 @@ Public Class MessageItem
     Public ID As Integer
     Public content As String
     ''' <summary>
+    ''' The kinds of message the next-generation parser reports, by their catalogue ID.
+    ''' </summary>
+    Public Enum MessageType
+        messageparsing = msg_line_ValuenotFoundID
+        messagesectiondelimiter = msg_eofID
+        messageexception = msg_exceptionID
+    End Enum
+    ''' <summary>
     ''' The arguments are ByRef but only read, so the caller's variables are never changed.
     ''' </summary>
     Public Sub New(ByRef newID As Integer, ByRef newText As String)

@@ -7,7 +7,6 @@ Imports System.ComponentModel
 Partial Public Class main
     Inherits System.Windows.Forms.Form
 
-    Public Property status As String
 
 
 

@@ -46,9 +46,9 @@ Partial Public Class main
             ' Only nodes whose text contains "11b/g" (slot 0) or "11a" (slot 1) are filled. The
             ' match is case-sensitive and "11b/g" is tested first. Any other node returns with its
             ' children unchanged.
-            If InStr(e.Node.Text, "11b/g", CompareMethod.Binary) > 0 Then
+            If InStr(e.Node.Text, "11b/g", Microsoft.VisualBasic.CompareMethod.Binary) > 0 Then
                 slot11 = 0
-            ElseIf InStr(e.Node.Text, "11a", CompareMethod.Binary) > 0 Then
+            ElseIf InStr(e.Node.Text, "11a", Microsoft.VisualBasic.CompareMethod.Binary) > 0 Then
                 slot11 = 1
             Else
                 Exit Sub

@@ -66,7 +66,7 @@ Partial Public Class main
 #Region "Show AP Groups - AP list"
     Private Sub ShowAPGroupsAPs(ByVal index As Integer, ByVal isNGWC As Boolean)
         Dim s As APGroup
-        Dim ap As ap_functions.APGroupAP
+        Dim ap As APGroupAP
 
         ClearInfoGrid()
 
@@ -125,7 +125,7 @@ Partial Public Class main
 
     Private Sub ShowAPGroupAPs(ByVal index As Integer, ByVal apgroupname As String, ByVal isNGWC As Boolean)
         Dim s As APGroup
-        Dim ap As ap_functions.APGroupAP
+        Dim ap As APGroupAP
 
         ClearInfoGrid()
 

@@ -6,7 +6,6 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Partial Public Class main
     Inherits System.Windows.Forms.Form
 
-    Public Property WrapMode() As DataGridViewTriState
 
     ''' <summary>
     ''' Reads controllers(index) without checking index, so index must be a valid 1-based key. The

@@ -29,6 +29,20 @@ Partial Public Class main
     Public APGroups As New List(Of APGroup)
     Public Flexgroups As New List(Of FlexGroup)
     Public FRAAPs As Boolean = False
+    ' Set by the parser when the file holds the data, read when the controller tree is built
+    Public ShowRedundancy As Boolean = False
+    Public Dot11nRadios As Boolean = False
+    Public Dot11acRadios As Boolean = False
+    Public ShowFlexAPs As Boolean = False
+    Public ShowFlexVlans As Boolean = False
+    Public ShowFlexLocalSplitACLs As Boolean = False
+    Public ShowFlexWebauthACLs As Boolean = False
+    Public ShowFlexWLans As Boolean = False
+    Public ShowFlexCentralDHCP As Boolean = False
+    Public ShowFlexPolicyAcl As Boolean = False
+    Public ShowAPsFlexLocalSplitACLs As Boolean = False
+    Public ShowAPsFlexCentralDHCP As Boolean = False
+    Public ShowAPsFlexWlanVlan As Boolean = False
     Private WorkingDirectory As String = ""
     Public Property WrapMode As System.Windows.Forms.DataGridViewTriState
     Public APGridInfo As New List(Of messages.MessageGridInfo)

@@ -1,4 +1,13 @@
 Public Class messagelist
+    ''' <summary>
+    ''' Parsing-error codes by their catalogue ID.
+    ''' </summary>
+    Public Enum MessageCode
+        ParseException = msg_exceptionID
+        ParseLineShort = msg_line_shortID
+        ParseMDNSIncompleteDelimiter = msg_incomplete_configID
+        ShTechInConfig = msg_sh_techID
+    End Enum
     Private Sub messagelist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         grdMessages.Rows.Clear()
 

@@ -240,10 +240,10 @@ Partial Module parsefile
                         AP.messagesEnh.Add(New MessageItem(100004, "AP: It is recommended that the FlexGroup and the AP have the same VLAN configuration."))
                     Else
                         For i = 1 To CInt(AP.FlexWLanVlan.Count - 1)
-                            ' Only checks that each AP SSID exists in the group; the VLAN IDs
+                            ' Only checks that each AP WLAN ID exists in the group; the VLAN IDs
                             ' themselves are not compared. Exit For keeps message 100004 to one
                             ' per AP.
-                            If Not MyFlexGroup.WlanVlans.Exists(Function(p) p.ssid = AP.FlexWLanVlan.Item(i).ssid) Then
+                            If Not MyFlexGroup.WlanVlans.Exists(Function(p) p.wlanID = AP.FlexWLanVlan.Item(i).wlanID) Then
                                 AP.messagesEnh.Add(New MessageItem(100004, "AP: It is recommended that the FlexGroup and the AP have the same VLAN configuration."))
                                 Exit For
                             End If

@@ -2,7 +2,7 @@ Imports OfficeOpenXml
 Imports OfficeOpenXml.Drawing.Chart
 Imports OfficeOpenXml.Style
 Imports System.Drawing.Color
-Module report1
+Partial Module report1
 
     ''' <summary>
     ''' pack is untyped, so its calls bind late. It must expose Workbook.Worksheets in the way an

@@ -1,6 +1,6 @@
 Imports System.Xml
 
-Module report1
+Partial Module report1
 
     ''' <summary>
     ''' Writes the review results to "&lt;filename&gt;-warnings.xml", with a Site root holding
