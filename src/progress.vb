@@ -1,12 +1,17 @@
+''' <summary>
+''' Shows the step that a long job is at.
+''' </summary>
 Public Class progress
-    Inherits System.Windows.Forms.Form
 
-    Public Property status As String
+    Public Property status() As String
         Get
-            Throw New NotImplementedException("issue 4")
+            Return lblStatus.Text
         End Get
         Set(ByVal value As String)
-            Throw New NotImplementedException("issue 4")
+            lblStatus.Text = value
+            ' The job runs on the UI thread, so the window is redrawn at each step.
+            Me.Refresh()
         End Set
     End Property
+
 End Class
