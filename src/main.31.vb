@@ -215,11 +215,16 @@ Partial Public Class main
         Else
             OpenFileDialog.InitialDirectory = WorkingDirectory
         End If
-        ' On reload no dialog is shown, and the filename field keeps its previous value.
+        ' On reload no dialog is shown, the filename field keeps its previous value and every
+        ' file of the set is parsed again.
+        Dim FileNames() As String = LoadedFiles.ToArray
         If Reload = False Then
             If OpenFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 filename = OpenFileDialog.FileName
                 WorkingDirectory = Path.GetDirectoryName(filename)
+                FileNames = OpenFileDialog.FileNames
+                If FirstFile Then LoadedFiles.Clear()
+                LoadedFiles.AddRange(FileNames)
             Else
                 Call StopWait()
                 Exit Sub
@@ -227,7 +232,7 @@ Partial Public Class main
         End If
         ' The 72 limit is checked before Wait and ClearInfo, so a rejected selection leaves the
         ' current data on screen.
-        If OpenFileDialog.FileNames.Length > 72 Then
+        If FileNames.Length > 72 Then
             MsgBox("Only a maximum of 72 controllers are supported", vbExclamation, "WLC Config Analyzer")
             Exit Sub
         End If
@@ -247,7 +252,7 @@ Partial Public Class main
         If filename <> "" Then
             ' Reuses the filename field as the loop variable, so after the loop it holds the last
             ' selected file. That file then drives the window title and parsefile.Exports.
-            For Each filename In OpenFileDialog.FileNames
+            For Each filename In FileNames
                 StartTime = TimeOfDay
                 fixedFiles = fixedFiles + 1
                 progress.status = "Parsing File #" & fixedFiles
@@ -256,7 +261,7 @@ Partial Public Class main
                 If parsefile.ParseConfig(filename) = -1 Then
                     MsgBox("There were errors parsing the configuration file, please check in the warnings tab", vbExclamation, "WLC Config Analyzer")
                     MDIMain.Text = "WLC Config Analyzer"
-                ElseIf OpenFileDialog.FileNames.Length = fixedFiles Then
+                ElseIf FileNames.Length = fixedFiles Then
                     PostProcessingSucessfull()
                     EndTime = TimeOfDay
                     ' StartTime is reset for each file, so this covers the last file only.

@@ -8,6 +8,8 @@ Partial Public Class main
     Inherits System.Windows.Forms.Form
 
     Public filename As String
+    ' The files of this config set, parsed again on reload
+    Public LoadedFiles As New List(Of String)
 
     Friend WithEvents tbAPMessages As System.Windows.Forms.TabPage
     Friend WithEvents tbVoiceMessages As System.Windows.Forms.TabPage
