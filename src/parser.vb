@@ -164,7 +164,7 @@ Public Class parser
         Select Case My.Settings.ExpDelimiter
             Case "Commas ,"
                 parsefile.Delimiter = ","
-            Case "Commas and Double Quotes "","""""
+            Case "Commas and Double Quotes "","""
                 ' Chr(34) is a double quote, so the delimiter becomes the three characters ","
                 ' between fields.
                 parsefile.Delimiter = Chr(34) & "," & Chr(34)
