@@ -25,4 +25,24 @@ Friend Module TestSet
         Return configSet
     End Function
 
+    ''' <summary>
+    ''' Closes the modal window that the action opens, once its message loop runs.
+    ''' </summary>
+    Friend Function CloseModal(ByVal action As Action) As Form
+        Dim shown As Form = Nothing
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms
+                                        If open.Modal Then shown = open
+                                    Next
+                                    If shown IsNot Nothing Then
+                                        closer.Stop()
+                                        shown.Close()
+                                    End If
+                                End Sub
+        closer.Start()
+        action()
+        Return shown
+    End Function
+
 End Module
