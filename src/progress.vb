@@ -9,8 +9,9 @@ Public Class progress
         End Get
         Set(ByVal value As String)
             lblStatus.Text = value
-            ' The job runs on the UI thread, so the window is redrawn at each step.
-            Me.Refresh()
+            ' The job runs on the UI thread, so the window's messages are handled at each step:
+            ' under Mono a shown window appears and redraws only then.
+            My.Application.DoEvents()
         End Set
     End Property
 

@@ -20,4 +20,54 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ApplicationSettingsDelimiterSeparatesTheWarningsExportOfALoad()
+        Dim sample As String = Path.Combine(Path.GetTempPath(), "settings-wlc.txt")
+        File.Copy(TestSet.DataFile("classic-wlc.txt"), sample, True)
+        Dim dialog = MyProject.Forms.ApplicationSettings
+        dialog.Show()
+        dialog.chkCSVWarnings.Checked = True
+        dialog.cmdExpDelimiter.SelectedItem = "Commas and Double Quotes "","""
+        dialog.btOK.PerformClick()
+        Try
+            MySettings.Default.Reload()
+            TestSet.Load(sample)
+
+            Dim lines = File.ReadAllLines(sample & "-Warnings.csv")
+            Assert.Equal("Object "","" Identifier "","" Warning Text", lines(1))
+            Assert.StartsWith("WLC-1"",""", lines(3))
+        Finally
+            MySettings.Default.Reset()
+            MySettings.Default.Save()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FailedWarningsExportShowsErrorBox()
+        TestSet.Load("classic-wlc.txt")
+
+        parsefile.ExportWarnings(Path.Combine(Path.GetTempPath(), "no-such-folder", "WLC-1"), ",")
+
+        Dim box = MyProject.Forms.ErrorBox
+        Assert.True(box.Visible)
+        Assert.Equal("Parsing Error", box.Text)
+        Assert.Equal("Error on ExportWarnings", box.lblHeading.Text)
+        Assert.Contains("Exception message:", box.lblMessage.Text)
+        Assert.StartsWith("Line causing the problem: ", box.txtDetails.Text)
+        box.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LoadShowsEachStepInProgress()
+        Dim steps As New List(Of String)
+        Dim window = MyProject.Forms.progress
+        AddHandler window.lblStatus.TextChanged, Sub() If window.Visible Then steps.Add(window.status)
+
+        TestSet.Load("classic-wlc.txt")
+
+        Assert.Equal({"Parsing File #1", "Loading Controller 1"}, steps.Take(2))
+        Assert.Contains("Checking Configuration", steps)
+        Assert.True(window.IsDisposed)
+    End Sub
+
 End Class
