@@ -41,7 +41,7 @@ Partial Module report1
         End If
         If MDIMain.CurrentConfigSet.ngcontrollers.Count > 0 Then
             Dim co As Integer = MDIMain.CurrentConfigSet.ngcontrollers.Count
-            For I = 0 To co
+            For I = 0 To co - 1
                 row += 1
                 index.Cells(row, 2).Formula = "HYPERLINK(""#'" & MDIMain.CurrentConfigSet.ngcontrollers(I).Name & "'!A1""," & """" & MDIMain.CurrentConfigSet.ngcontrollers(I).Name & """" & ")"
                 index.Cells(row, 2).Style.Font.Color.SetColor(Drawing.Color.Blue)

@@ -194,7 +194,7 @@ Partial Module ngwc_parser
                             new_group.role = "Leader"
                             new_group.band = "11b"
 
-                            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).RFGroup11a.Add(new_group)
+                            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).RFGroup11b.Add(new_group)
 
                             ' Section24Group is set only when a leader line parses, not for
                             ' members or mode and interval lines.
@@ -224,7 +224,7 @@ Partial Module ngwc_parser
                             new_group.role = "Member"
                             new_group.band = "11b"
 
-                            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).RFGroup11a.Add(new_group)
+                            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).RFGroup11b.Add(new_group)
                         End If
                 End Select
             Loop Until parser.EndofFile
