@@ -1,0 +1,58 @@
+Imports OfficeOpenXml
+
+Public Class NextGenParserTests
+
+    <Fact>
+    Public Sub ShowTechLoadsIntoUAControllersBranch()
+        ' Shown, as at the program's start, so that the tree gets its handle and raises AfterSelect.
+        Config_Analyzer.My.MyProject.Forms.MDIMain.Show()
+        Dim configSet As main = TestSet.Load("ng-wlc.txt")
+        Dim wlc As ngwc_mem_struct.ngcontroller = configSet.ngcontrollers.Single()
+
+        Assert.False(wlc.Incomplete)
+        Assert.Empty(wlc.messagesenh.Where(Function(m) m.ID >= 10000 And m.ID <= 10999))
+        ' Both bands' txpower, 5 GHz coverage, group and monitor, the AP global config.
+        Assert.Equal({-70, -10, 30, -65, 5, 25}, {wlc.PowerThreshold80211b, wlc.minTXPower80211b, wlc.maxTXPower80211b, wlc.PowerThreshold80211a, wlc.minTXPower80211a, wlc.maxTXPower80211a})
+        Assert.Equal({"AUTO", "ON DEMAND", "Enabled", "All channels", "apadmin", "203.0.113.5"}, {wlc.PowerAssignamentMode80211b, wlc.PowerAssignamentMode80211a, wlc.CHDEnable5, wlc.MonitorChannels5, wlc.GlobalAPUsername, wlc.GlobalAPSyslog})
+        Assert.Equal({90, -75, 4, 240}, {wlc.CHDVoicePacketCount5, wlc.CHDDataPacketRSSI5, wlc.CHDClients5, wlc.IntervalCoverage11a})
+        ' Each band's leader and members stay in that band's list.
+        Assert.Equal({"11b", "11b", "11b"}, wlc.RFGroup11b.Cast(Of RFGroupMember).Select(Function(m) m.band))
+        Assert.Equal({"Leader", "Member", "Member"}, wlc.RFGroup11a.Cast(Of RFGroupMember).Select(Function(m) m.role))
+        ' The slot summaries reach the AP named on each row; "6*" is channel 6.
+        Dim ap2 As ap = configSet.aps.Single(Function(a) a.name = "AP-02")
+        Assert.Equal({6, 2, 44, 2}, {ap2.slot(0).Channel, ap2.slot(0).Power, ap2.slot(1).Channel, ap2.slot(1).Power})
+
+        Dim node As TreeNode = configSet.tvController.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "UA Controllers").Nodes(0)
+        Assert.Equal("WLC-1", node.Text)
+        For Each section As String In {"RRM Configuration", "2.4 Configuration", "5.x Configuration", "RF Summary", "RF Group"}
+            Assert.Contains(section, node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Next
+        configSet.tvController.SelectedNode = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "RRM Configuration")
+        Assert.Equal("-65", GridValue(configSet, "TX Power Threshold 5 Band"))
+        Assert.Equal("Transparent", GridValue(configSet, "RRM Discovery Type 5.x  Band"))
+        configSet.tvController.SelectedNode = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "RF Summary")
+        Assert.Equal("25", GridValue(configSet, "Max TX power 5.0 Band:"))
+    End Sub
+
+    <Fact>
+    Public Sub ConfigSummaryHasUAControllersRFSummarySheet()
+        TestSet.Load("ng-wlc.txt")
+        Dim outBase As String = Path.Combine(Path.GetTempPath(), "ng-wlc-" & Guid.NewGuid().ToString("N"))
+        report1.ExportConfigSummary(outBase)
+
+        Using pck As New ExcelPackage(New FileInfo(outBase & "-ConfigSummary.xlsx"))
+            Dim sheet As ExcelWorksheet = pck.Workbook.Worksheets("RF Summary UA Controllers")
+            Dim rows = Enumerable.Range(1, sheet.Dimension.End.Row).Select(Function(r) sheet.Cells(r, 1).Text & "|" & sheet.Cells(r, 2).Text & "|" & sheet.Cells(r, 3).Text).ToList()
+            ' 5 GHz clients from the auto-rf section: 3 of 5 at -52 dBm, 2 at -60 dBm.
+            Dim at As Integer = rows.IndexOf("Client RSSI Distribution 5.0 Band: ||")
+            Assert.Equal({"|Number of Clients with RSSI -60: |2" & vbTab & " (40.00%)", "|Number of Clients with RSSI -52: |3" & vbTab & " (60.00%)"}, rows.Skip(at + 1).Take(2))
+            Assert.Contains("|No Enabled Radios|", rows)
+        End Using
+        File.Delete(outBase & "-ConfigSummary.xlsx")
+    End Sub
+
+    Private Function GridValue(ByVal configSet As main, ByVal label As String) As String
+        Return configSet.gridInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = label).Cells(2).Value.ToString()
+    End Function
+
+End Class
