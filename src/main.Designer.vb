@@ -344,7 +344,7 @@ Partial Class main
         Me.tbControllers.Location = New System.Drawing.Point(0, 0)
         Me.tbControllers.Name = "tbControllers"
         Me.tbControllers.SelectedIndex = 0
-        Me.tbControllers.Size = New System.Drawing.Size(1100, 650)
+        Me.tbControllers.Size = New System.Drawing.Size(1000, 580)
         Me.tbControllers.TabIndex = 0
         '
         'TabPage1
@@ -362,7 +362,7 @@ Partial Class main
         Me.TabPage1.Controls.Add(Me.tvController)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Size = New System.Drawing.Size(1092, 624)
+        Me.TabPage1.Size = New System.Drawing.Size(992, 554)
         Me.TabPage1.TabIndex = 0
         Me.TabPage1.Text = "Controllers"
         Me.TabPage1.UseVisualStyleBackColor = True
@@ -373,7 +373,7 @@ Partial Class main
         Me.chk24Band.AutoSize = True
         Me.chk24Band.Checked = True
         Me.chk24Band.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chk24Band.Location = New System.Drawing.Point(900, 7)
+        Me.chk24Band.Location = New System.Drawing.Point(800, 7)
         Me.chk24Band.Name = "chk24Band"
         Me.chk24Band.Size = New System.Drawing.Size(66, 17)
         Me.chk24Band.TabIndex = 7
@@ -387,7 +387,7 @@ Partial Class main
         Me.chk50Band.AutoSize = True
         Me.chk50Band.Checked = True
         Me.chk50Band.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chk50Band.Location = New System.Drawing.Point(972, 7)
+        Me.chk50Band.Location = New System.Drawing.Point(872, 7)
         Me.chk50Band.Name = "chk50Band"
         Me.chk50Band.Size = New System.Drawing.Size(57, 17)
         Me.chk50Band.TabIndex = 8
@@ -401,7 +401,7 @@ Partial Class main
         Me.cmbAPType.DataSource = Me.ApBindingSource
         Me.cmbAPType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbAPType.FormattingEnabled = True
-        Me.cmbAPType.Location = New System.Drawing.Point(1035, 5)
+        Me.cmbAPType.Location = New System.Drawing.Point(935, 5)
         Me.cmbAPType.Name = "cmbAPType"
         Me.cmbAPType.Size = New System.Drawing.Size(52, 21)
         Me.cmbAPType.TabIndex = 9
@@ -415,7 +415,7 @@ Partial Class main
         '
         Me.lblSelected.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.lblSelected.AutoSize = True
-        Me.lblSelected.Location = New System.Drawing.Point(810, 9)
+        Me.lblSelected.Location = New System.Drawing.Point(700, 9)
         Me.lblSelected.Name = "lblSelected"
         Me.lblSelected.Size = New System.Drawing.Size(61, 13)
         Me.lblSelected.TabIndex = 6
@@ -425,12 +425,12 @@ Partial Class main
         'txtInfo
         '
         Me.txtInfo.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.txtInfo.Location = New System.Drawing.Point(250, 30)
+        Me.txtInfo.Location = New System.Drawing.Point(220, 30)
         Me.txtInfo.Multiline = True
         Me.txtInfo.Name = "txtInfo"
         Me.txtInfo.ReadOnly = True
         Me.txtInfo.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.txtInfo.Size = New System.Drawing.Size(842, 594)
+        Me.txtInfo.Size = New System.Drawing.Size(772, 524)
         Me.txtInfo.TabIndex = 1
         Me.txtInfo.Text = "No Data Loaded"
         Me.txtInfo.WordWrap = False
@@ -442,10 +442,10 @@ Partial Class main
         Me.gridInfo.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.gridInfo.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn191, Me.DataGridViewTextBoxColumn199, Me.colngClientsPerAP, Me.DataGridViewTextBoxColumn200, Me.DataGridViewTextBoxColumn193, Me.DataGridViewTextBoxColumn198, Me.DataGridViewTextBoxColumn201, Me.DataGridViewTextBoxColumn202, Me.DataGridViewTextBoxColumn203, Me.DataGridViewTextBoxColumn207, Me.DataGridViewTextBoxColumn208, Me.DataGridViewTextBoxColumn187})
         Me.gridInfo.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.gridInfo.Location = New System.Drawing.Point(250, 30)
+        Me.gridInfo.Location = New System.Drawing.Point(220, 30)
         Me.gridInfo.Name = "gridInfo"
         Me.gridInfo.ReadOnly = True
-        Me.gridInfo.Size = New System.Drawing.Size(842, 594)
+        Me.gridInfo.Size = New System.Drawing.Size(772, 524)
         Me.gridInfo.TabIndex = 2
         Me.gridInfo.Visible = False
         '
@@ -517,10 +517,10 @@ Partial Class main
         Me.gridAps.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colAPID, Me.colApName, Me.colAPModel, Me.colAPAdminStatus, Me.colAPRadioMac, Me.colAPEthMac, Me.colAPSerial, Me.colExpCert, Me.colApController, Me.colApMode, Me.colAPCert, Me.colAPGroup, Me.colFlexgroup, Me.colPowerState, Me.colAPrimaryWLC, Me.colSecondaryWLC, Me.colAPTertiaryWLC, Me.colAPUsername, Me.colAPSlot0Type, Me.colOPstate2, Me.colAPSlot0Channel, Me.colRadioBChannelConfig, Me.colAPSlot0Power, Me.colSlot0PowerdBm, Me.colRadioBPowerConfig, Me.colGainB, Me.rxopB, Me.ccaB, Me.colSlotBWLANs, Me.colAPSlot1, Me.colOperational5, Me.colAPSlot1Channel, Me.colRadioAChannelConfig, Me.colAPSlot1Power, Me.colSlot1PowerdBm, Me.colRadioAPowerConfig, Me.colAPSlot1Width, Me.colAPSlot1ExtensionChannel, Me.colGainA, Me.rxopA, Me.ccaA, Me.colSlowWlanCountA, Me.colAPIPAddress, Me.colAPMask, Me.colAPGateway, Me.colAPIPType, Me.colAPNAT, Me.colAPCapwapMTU, Me.colAPUptime, Me.colApLWAPPUptime, Me.colAPJoinTime, Me.colAPtcpmss, Me.colAPDaisy, Me.colAPStrictMatchingBGN, Me.colAPATFMode, Me.colAPRogueDetection, Me.colAPVlanTrunking, Me.colAPAntennaBandMode, Me.colAPLAGConfigurationStatus, Me.colAPLAGSupport, Me.colAPNativeVlanInheritance, Me.colAPCurrentChannelBGAverageEnergy, Me.colAPPreviousChannelBGAverageEnergy, Me.colAPChannelBGChangeCount, Me.colAPLastChannelBGChangeTime, Me.colAPCurrentChannelAAverageEnergy, Me.colAPPreviousChannelAAverageEnergy, Me.colAPChannelAChangeCount, Me.colAPLastChannelAChangeTime, Me.colBandSlot0, Me.colBandSlot1})
         Me.gridAps.ContextMenuStrip = Me.mnuAPgrid
         Me.gridAps.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.gridAps.Location = New System.Drawing.Point(250, 30)
+        Me.gridAps.Location = New System.Drawing.Point(220, 30)
         Me.gridAps.Name = "gridAps"
         Me.gridAps.ReadOnly = True
-        Me.gridAps.Size = New System.Drawing.Size(842, 594)
+        Me.gridAps.Size = New System.Drawing.Size(772, 524)
         Me.gridAps.TabIndex = 3
         Me.gridAps.Visible = False
         '
@@ -958,10 +958,10 @@ Partial Class main
         Me.gridAPRF.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn12, Me.colMode, Me.DataGridViewTextBoxColumn15, Me.DataGridViewTextBoxColumn17, Me.DataGridViewTextBoxColumn18, Me.colBandaprf, Me.colRadioRole, Me.DataGridViewTextBoxColumn24, Me.colRFHealth, Me.colRFIndex, Me.colRXSOP, Me.colCCA, Me.DataGridViewTextBoxColumn23, Me.colTXPowerdBm, Me.DataGridViewTextBoxColumn19, Me.DataGridViewTextBoxColumn20, Me.colHighestRX, Me.colHIghestonChannel, Me.colLowestRX, Me.colNeighOnChannel, Me.DataGridViewTextBoxColumn21, Me.DataGridViewCHTXUtil, Me.DataGridViewCHRXUtil, Me.colRFClientCount, Me.DataGridViewTextBoxColumn22, Me.colRFIntf, Me.colSNR45, Me.colSNR40, Me.colSNR35, Me.colSNR30, Me.colSNR25, Me.colSNR20, Me.colSNR15, Me.colSNR10, Me.colSNR5, Me.colSNR0})
         Me.gridAPRF.ContextMenuStrip = Me.mnuAPRFgrid
         Me.gridAPRF.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.gridAPRF.Location = New System.Drawing.Point(250, 30)
+        Me.gridAPRF.Location = New System.Drawing.Point(220, 30)
         Me.gridAPRF.Name = "gridAPRF"
         Me.gridAPRF.ReadOnly = True
-        Me.gridAPRF.Size = New System.Drawing.Size(842, 594)
+        Me.gridAPRF.Size = New System.Drawing.Size(772, 524)
         Me.gridAPRF.TabIndex = 4
         Me.gridAPRF.Visible = False
         '
@@ -1188,10 +1188,10 @@ Partial Class main
         Me.gridRFGroup.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.gridRFGroup.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn146, Me.colBand, Me.DataGridViewTextBoxColumn147, Me.DataGridViewTextBoxColumn148, Me.DataGridViewTextBoxColumn149})
         Me.gridRFGroup.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.gridRFGroup.Location = New System.Drawing.Point(250, 30)
+        Me.gridRFGroup.Location = New System.Drawing.Point(220, 30)
         Me.gridRFGroup.Name = "gridRFGroup"
         Me.gridRFGroup.ReadOnly = True
-        Me.gridRFGroup.Size = New System.Drawing.Size(842, 594)
+        Me.gridRFGroup.Size = New System.Drawing.Size(772, 524)
         Me.gridRFGroup.TabIndex = 5
         Me.gridRFGroup.Visible = False
         '
@@ -1228,9 +1228,9 @@ Partial Class main
         'lblInfo
         '
         Me.lblInfo.Dock = System.Windows.Forms.DockStyle.Top
-        Me.lblInfo.Location = New System.Drawing.Point(250, 0)
+        Me.lblInfo.Location = New System.Drawing.Point(220, 0)
         Me.lblInfo.Name = "lblInfo"
-        Me.lblInfo.Size = New System.Drawing.Size(842, 30)
+        Me.lblInfo.Size = New System.Drawing.Size(772, 30)
         Me.lblInfo.TabIndex = 10
         Me.lblInfo.Text = "Information"
         Me.lblInfo.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -1242,7 +1242,7 @@ Partial Class main
         Me.tvController.HideSelection = False
         Me.tvController.Location = New System.Drawing.Point(0, 0)
         Me.tvController.Name = "tvController"
-        Me.tvController.Size = New System.Drawing.Size(250, 624)
+        Me.tvController.Size = New System.Drawing.Size(220, 554)
         Me.tvController.TabIndex = 0
         '
         'TabPage2
@@ -1259,7 +1259,7 @@ Partial Class main
         Me.TabPage2.Controls.Add(Me.tvNearby)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.Size = New System.Drawing.Size(1092, 624)
+        Me.TabPage2.Size = New System.Drawing.Size(992, 554)
         Me.TabPage2.TabIndex = 1
         Me.TabPage2.Text = "Nearby APs"
         Me.TabPage2.UseVisualStyleBackColor = True
@@ -1267,7 +1267,7 @@ Partial Class main
         'lblFilter
         '
         Me.lblFilter.AutoSize = True
-        Me.lblFilter.Location = New System.Drawing.Point(560, 168)
+        Me.lblFilter.Location = New System.Drawing.Point(490, 168)
         Me.lblFilter.Name = "lblFilter"
         Me.lblFilter.Size = New System.Drawing.Size(32, 13)
         Me.lblFilter.TabIndex = 3
@@ -1278,25 +1278,25 @@ Partial Class main
         Me.cmdFilter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmdFilter.FormattingEnabled = True
         Me.cmdFilter.Items.AddRange(New Object() {"Neighbor Power", "Compensated Neighbor Power", "Channel"})
-        Me.cmdFilter.Location = New System.Drawing.Point(598, 164)
+        Me.cmdFilter.Location = New System.Drawing.Point(528, 164)
         Me.cmdFilter.Name = "cmdFilter"
         Me.cmdFilter.Size = New System.Drawing.Size(160, 21)
         Me.cmdFilter.TabIndex = 4
         '
         'numFilterPower
         '
-        Me.numFilterPower.Location = New System.Drawing.Point(764, 165)
+        Me.numFilterPower.Location = New System.Drawing.Point(684, 165)
         Me.numFilterPower.Maximum = New Decimal(New Integer() {0, 0, 0, 0})
         Me.numFilterPower.Minimum = New Decimal(New Integer() {100, 0, 0, -2147483648})
         Me.numFilterPower.Name = "numFilterPower"
-        Me.numFilterPower.Size = New System.Drawing.Size(52, 20)
+        Me.numFilterPower.Size = New System.Drawing.Size(50, 20)
         Me.numFilterPower.TabIndex = 5
         Me.numFilterPower.Value = New Decimal(New Integer() {90, 0, 0, -2147483648})
         '
         'lblDisplayedN
         '
         Me.lblDisplayedN.AutoSize = True
-        Me.lblDisplayedN.Location = New System.Drawing.Point(822, 168)
+        Me.lblDisplayedN.Location = New System.Drawing.Point(740, 168)
         Me.lblDisplayedN.Name = "lblDisplayedN"
         Me.lblDisplayedN.Size = New System.Drawing.Size(13, 13)
         Me.lblDisplayedN.TabIndex = 6
@@ -1305,9 +1305,9 @@ Partial Class main
         'lbl111bChannel
         '
         Me.lbl111bChannel.AutoSize = True
-        Me.lbl111bChannel.Location = New System.Drawing.Point(860, 168)
+        Me.lbl111bChannel.Location = New System.Drawing.Point(775, 168)
         Me.lbl111bChannel.Name = "lbl111bChannel"
-        Me.lbl111bChannel.Size = New System.Drawing.Size(76, 13)
+        Me.lbl111bChannel.Size = New System.Drawing.Size(67, 13)
         Me.lbl111bChannel.TabIndex = 7
         Me.lbl111bChannel.Text = "2.4 Channel:"
         Me.lbl111bChannel.Visible = False
@@ -1315,9 +1315,9 @@ Partial Class main
         'lbl11aChannel
         '
         Me.lbl11aChannel.AutoSize = True
-        Me.lbl11aChannel.Location = New System.Drawing.Point(960, 168)
+        Me.lbl11aChannel.Location = New System.Drawing.Point(870, 168)
         Me.lbl11aChannel.Name = "lbl11aChannel"
-        Me.lbl11aChannel.Size = New System.Drawing.Size(76, 13)
+        Me.lbl11aChannel.Size = New System.Drawing.Size(67, 13)
         Me.lbl11aChannel.TabIndex = 8
         Me.lbl11aChannel.Text = "5.0 Channel:"
         Me.lbl11aChannel.Visible = False
@@ -1330,10 +1330,10 @@ Partial Class main
         Me.gridNeighbors.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colNearbyAPName, Me.colNearbyRadioMac, Me.colNearbyRXSlot, Me.colNearbyChannel, Me.colNearbyPower, Me.colCompensatedPower, Me.colNeighRFIndex, Me.colTXSlot, Me.colNearbyConfCh, Me.colNearbyTXPower, Me.colNearbyMode})
         Me.gridNeighbors.ContextMenuStrip = Me.mnuAPNearby
         Me.gridNeighbors.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.gridNeighbors.Location = New System.Drawing.Point(250, 190)
+        Me.gridNeighbors.Location = New System.Drawing.Point(220, 190)
         Me.gridNeighbors.Name = "gridNeighbors"
         Me.gridNeighbors.ReadOnly = True
-        Me.gridNeighbors.Size = New System.Drawing.Size(842, 434)
+        Me.gridNeighbors.Size = New System.Drawing.Size(772, 364)
         Me.gridNeighbors.TabIndex = 9
         '
         'colNearbyAPName
@@ -1406,9 +1406,9 @@ Partial Class main
         '
         Me.lblInformation.ContextMenuStrip = Me.mnuNeighbors
         Me.lblInformation.Dock = System.Windows.Forms.DockStyle.Top
-        Me.lblInformation.Location = New System.Drawing.Point(250, 160)
+        Me.lblInformation.Location = New System.Drawing.Point(220, 160)
         Me.lblInformation.Name = "lblInformation"
-        Me.lblInformation.Size = New System.Drawing.Size(842, 30)
+        Me.lblInformation.Size = New System.Drawing.Size(772, 30)
         Me.lblInformation.TabIndex = 2
         Me.lblInformation.Text = "Information:"
         Me.lblInformation.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -1416,12 +1416,12 @@ Partial Class main
         'txtNearby
         '
         Me.txtNearby.Dock = System.Windows.Forms.DockStyle.Top
-        Me.txtNearby.Location = New System.Drawing.Point(250, 0)
+        Me.txtNearby.Location = New System.Drawing.Point(220, 0)
         Me.txtNearby.Multiline = True
         Me.txtNearby.Name = "txtNearby"
         Me.txtNearby.ReadOnly = True
         Me.txtNearby.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.txtNearby.Size = New System.Drawing.Size(842, 160)
+        Me.txtNearby.Size = New System.Drawing.Size(772, 160)
         Me.txtNearby.TabIndex = 1
         Me.txtNearby.Text = "No Data Loaded"
         '
@@ -1432,7 +1432,7 @@ Partial Class main
         Me.tvNearby.HideSelection = False
         Me.tvNearby.Location = New System.Drawing.Point(0, 0)
         Me.tvNearby.Name = "tvNearby"
-        Me.tvNearby.Size = New System.Drawing.Size(250, 624)
+        Me.tvNearby.Size = New System.Drawing.Size(220, 554)
         Me.tvNearby.TabIndex = 0
         '
         'tbWarnings
@@ -1440,7 +1440,7 @@ Partial Class main
         Me.tbWarnings.Controls.Add(Me.gridGlobalWarnings)
         Me.tbWarnings.Location = New System.Drawing.Point(4, 22)
         Me.tbWarnings.Name = "tbWarnings"
-        Me.tbWarnings.Size = New System.Drawing.Size(1092, 624)
+        Me.tbWarnings.Size = New System.Drawing.Size(992, 554)
         Me.tbWarnings.TabIndex = 2
         Me.tbWarnings.Text = "Global Warnings"
         Me.tbWarnings.UseVisualStyleBackColor = True
@@ -1456,7 +1456,7 @@ Partial Class main
         Me.gridGlobalWarnings.Location = New System.Drawing.Point(0, 0)
         Me.gridGlobalWarnings.Name = "gridGlobalWarnings"
         Me.gridGlobalWarnings.ReadOnly = True
-        Me.gridGlobalWarnings.Size = New System.Drawing.Size(1092, 624)
+        Me.gridGlobalWarnings.Size = New System.Drawing.Size(992, 554)
         Me.gridGlobalWarnings.TabIndex = 0
         '
         'colType
@@ -1488,7 +1488,7 @@ Partial Class main
         Me.tbAPMessages.Controls.Add(Me.gridAPMessages)
         Me.tbAPMessages.Location = New System.Drawing.Point(4, 22)
         Me.tbAPMessages.Name = "tbAPMessages"
-        Me.tbAPMessages.Size = New System.Drawing.Size(1092, 624)
+        Me.tbAPMessages.Size = New System.Drawing.Size(992, 554)
         Me.tbAPMessages.TabIndex = 3
         Me.tbAPMessages.Text = "AP Messages"
         Me.tbAPMessages.UseVisualStyleBackColor = True
@@ -1504,7 +1504,7 @@ Partial Class main
         Me.gridAPMessages.Location = New System.Drawing.Point(0, 0)
         Me.gridAPMessages.Name = "gridAPMessages"
         Me.gridAPMessages.ReadOnly = True
-        Me.gridAPMessages.Size = New System.Drawing.Size(1092, 624)
+        Me.gridAPMessages.Size = New System.Drawing.Size(992, 554)
         Me.gridAPMessages.TabIndex = 0
         '
         'DataGridViewTextBoxColumn128
@@ -1536,7 +1536,7 @@ Partial Class main
         Me.tbVoiceMessages.Controls.Add(Me.gridVoiceMessages)
         Me.tbVoiceMessages.Location = New System.Drawing.Point(4, 22)
         Me.tbVoiceMessages.Name = "tbVoiceMessages"
-        Me.tbVoiceMessages.Size = New System.Drawing.Size(1092, 624)
+        Me.tbVoiceMessages.Size = New System.Drawing.Size(992, 554)
         Me.tbVoiceMessages.TabIndex = 4
         Me.tbVoiceMessages.Text = "Voice Messages"
         Me.tbVoiceMessages.UseVisualStyleBackColor = True
@@ -1551,7 +1551,7 @@ Partial Class main
         Me.gridVoiceMessages.Location = New System.Drawing.Point(0, 0)
         Me.gridVoiceMessages.Name = "gridVoiceMessages"
         Me.gridVoiceMessages.ReadOnly = True
-        Me.gridVoiceMessages.Size = New System.Drawing.Size(1092, 624)
+        Me.gridVoiceMessages.Size = New System.Drawing.Size(992, 554)
         Me.gridVoiceMessages.TabIndex = 0
         '
         'DataGridViewTextBoxColumn131
@@ -1583,7 +1583,7 @@ Partial Class main
         Me.tbParsingErrors.Controls.Add(Me.gridParsingErrors)
         Me.tbParsingErrors.Location = New System.Drawing.Point(4, 22)
         Me.tbParsingErrors.Name = "tbParsingErrors"
-        Me.tbParsingErrors.Size = New System.Drawing.Size(1092, 624)
+        Me.tbParsingErrors.Size = New System.Drawing.Size(992, 554)
         Me.tbParsingErrors.TabIndex = 5
         Me.tbParsingErrors.Text = "Parsing Errors"
         Me.tbParsingErrors.UseVisualStyleBackColor = True
@@ -1598,7 +1598,7 @@ Partial Class main
         Me.gridParsingErrors.Location = New System.Drawing.Point(0, 0)
         Me.gridParsingErrors.Name = "gridParsingErrors"
         Me.gridParsingErrors.ReadOnly = True
-        Me.gridParsingErrors.Size = New System.Drawing.Size(1092, 624)
+        Me.gridParsingErrors.Size = New System.Drawing.Size(992, 554)
         Me.gridParsingErrors.TabIndex = 0
         '
         'DataGridViewTextBoxColumn134
@@ -1633,7 +1633,7 @@ Partial Class main
         Me.TabPage3.Controls.Add(Me.DataGridView1)
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
-        Me.TabPage3.Size = New System.Drawing.Size(1092, 624)
+        Me.TabPage3.Size = New System.Drawing.Size(992, 554)
         Me.TabPage3.TabIndex = 6
         Me.TabPage3.Text = "TabPage3"
         Me.TabPage3.UseVisualStyleBackColor = True
@@ -1648,7 +1648,7 @@ Partial Class main
         Me.DataGridView1.Location = New System.Drawing.Point(0, 0)
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.ReadOnly = True
-        Me.DataGridView1.Size = New System.Drawing.Size(1092, 156)
+        Me.DataGridView1.Size = New System.Drawing.Size(992, 156)
         Me.DataGridView1.TabIndex = 0
         '
         'DataGridViewTextBoxColumn13
@@ -1716,7 +1716,7 @@ Partial Class main
         Me.DataGridView2.Location = New System.Drawing.Point(0, 156)
         Me.DataGridView2.Name = "DataGridView2"
         Me.DataGridView2.ReadOnly = True
-        Me.DataGridView2.Size = New System.Drawing.Size(1092, 156)
+        Me.DataGridView2.Size = New System.Drawing.Size(992, 156)
         Me.DataGridView2.TabIndex = 1
         '
         'DataGridViewTextBoxColumn33
@@ -1769,7 +1769,7 @@ Partial Class main
         Me.DataGridView3.Location = New System.Drawing.Point(0, 312)
         Me.DataGridView3.Name = "DataGridView3"
         Me.DataGridView3.ReadOnly = True
-        Me.DataGridView3.Size = New System.Drawing.Size(1092, 156)
+        Me.DataGridView3.Size = New System.Drawing.Size(992, 156)
         Me.DataGridView3.TabIndex = 2
         '
         'DataGridViewTextBoxColumn41
@@ -1817,7 +1817,7 @@ Partial Class main
         Me.DataGridView4.Location = New System.Drawing.Point(0, 468)
         Me.DataGridView4.Name = "DataGridView4"
         Me.DataGridView4.ReadOnly = True
-        Me.DataGridView4.Size = New System.Drawing.Size(1092, 156)
+        Me.DataGridView4.Size = New System.Drawing.Size(992, 156)
         Me.DataGridView4.TabIndex = 3
         '
         'DataGridViewTextBoxColumn48
@@ -2198,7 +2198,7 @@ Partial Class main
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1100, 650)
+        Me.ClientSize = New System.Drawing.Size(1000, 580)
         Me.Controls.Add(Me.tbControllers)
         Me.KeyPreview = True
         Me.Name = "main"
