@@ -1,0 +1,63 @@
+''' <summary>
+''' The config-set window (main) after a load: its tree, grids and warnings tabs, and a
+''' context-menu item acting on the grid of the tab shown.
+''' </summary>
+Public Class MainWindowTests
+
+    Public Sub New()
+        ' The program shows its MDI parent before any config set; the child's Load waits for it.
+        Config_Analyzer.My.MyProject.Forms.MDIMain.Show()
+    End Sub
+
+    <Fact>
+    Public Sub LoadFillsTreeGridsAndWarnings()
+        Dim configSet As main = TestSet.Load("classic-aps-nearby.txt")
+
+        Assert.Equal("Access Points", configSet.tvController.Nodes(1).Text)
+        ' One AP row each, the values under the columns that name them.
+        Assert.Equal(3, configSet.gridAps.Rows.Count)
+        With configSet.gridAps.Rows(2)
+            Assert.Equal("AP-03", .Cells("colApName").Value)
+            Assert.Equal("Monitor", .Cells("colApMode").Value)
+            Assert.Equal("admin", .Cells("colAPUsername").Value)
+            Assert.Equal(1, .Cells("colBandSlot1").Value)
+        End With
+        ' One RF row per radio; column 5 holds the band the band check boxes filter on.
+        Assert.Equal(6, configSet.gridAPRF.Rows.Count)
+        Assert.Equal("AP-01", configSet.gridAPRF.Rows(1).Cells("DataGridViewTextBoxColumn12").Value)
+        Assert.Equal(1, configSet.gridAPRF.Rows(1).Cells(5).Value)
+        Assert.Equal("36*", configSet.gridAPRF.Rows(1).Cells("DataGridViewTextBoxColumn24").Value)
+
+        ' On the nearby tab, opening "RX Neighbors" and selecting an AP lists what it hears.
+        ShowNearbyOfFirstAP(configSet)
+        Assert.Equal(4, configSet.gridNeighbors.Rows.Count)
+        Assert.Equal("AP-02", configSet.gridNeighbors.Rows(0).Cells("colNearbyAPName").Value)
+        Assert.Equal("00:11:22:00:20:00", configSet.gridNeighbors.Rows(0).Cells("colNearbyRadioMac").Value)
+
+        Assert.Contains(configSet.tbWarnings, configSet.tbControllers.TabPages.Cast(Of TabPage))
+        Assert.Equal("WLC-1", configSet.gridGlobalWarnings(1, 0).FormattedValue)
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NeighborsMenuShowsInfoOfTheNeighborUnderTheCursor()
+        Dim configSet As main = TestSet.Load("classic-aps-nearby.txt")
+        ShowNearbyOfFirstAP(configSet)
+        configSet.gridNeighbors.CurrentCell = configSet.gridNeighbors(0, 1)
+
+        Assert.Contains(configSet.ShowApInfoToolStripMenuItem2, configSet.gridNeighbors.ContextMenuStrip.Items.Cast(Of ToolStripItem))
+        configSet.ShowApInfoToolStripMenuItem2.PerformClick()
+
+        Dim info As apinfo = Config_Analyzer.My.MyProject.Forms.apinfo
+        Assert.StartsWith("AP Name: " & vbTab & vbTab & "AP-03", info.txtInfo.Text)
+        info.Close()
+        configSet.Close()
+    End Sub
+
+    Private Sub ShowNearbyOfFirstAP(ByVal configSet As main)
+        configSet.tbControllers.SelectedTab = configSet.TabPage2
+        configSet.tvNearby.Nodes(0).Expand()
+        configSet.tvNearby.SelectedNode = configSet.tvNearby.Nodes(0).Nodes(0)
+    End Sub
+
+End Class
