@@ -41,6 +41,7 @@ Partial Module parsefile
                         ' Count is used as the index of the current controller, the last one
                         ' added.
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).WLANs.Add(addwlan)
+                        MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).RLANs = True
                         addwlan = New wlan
                     End If
 
@@ -228,6 +229,7 @@ Partial Module parsefile
                 Case "ACL Configuration"
 
                     If addwlan.id <> 0 Then
+                        addwlan.type = 2
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).wlans.Add(addwlan)
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).RLANs = True
                         addwlan = New wlan
@@ -240,6 +242,7 @@ Partial Module parsefile
                 Case "Guest LAN Identifier...."
 
                     If addwlan.id <> 0 Then
+                        addwlan.type = 2
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).wlans.Add(addwlan)
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).RLANs = True
                         addwlan = New wlan
