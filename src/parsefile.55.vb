@@ -484,7 +484,7 @@ Partial Module parsefile
                 For Each timer As Integer In {wlc.IntervalSignal11a, wlc.IntervalSignal11b}
                     If timer = 3600 Then
                         wlc.messagesEnh.Add(New MessageItem(msg_general_RRM3600id, msg_general_RRM3600))
-                    ElseIf timer <> 60 And timer <> 0 Then
+                    ElseIf timer > 0 And timer <> 60 Then
                         wlc.messagesEnh.Add(New MessageItem(msg_general_RRMTIMERID, msg_general_RRMTIMER & " Interval: " & timer))
                     End If
                 Next
