@@ -182,25 +182,13 @@ Partial Module parsefile
                     Case "Fabric Status..........." : addwlan.Fabric = WlanFlag()
                 End Select
 
-                If Left(text_line, 16) = "System Inventory" Then
-                    CurrentSection = "System Inventory"
-                    wlc.messagesEnh.Add(New MessageItem(MsgEnum.Parser_Section_No_Delimeter, "Error: Incomplete config or section delimiter not found in WLAN Section"))
-                    wlc.Incomplete = True
-                    MDIMain.CurrentConfigSet.controllers.Add(New controller)
-                    Return 2
-                End If
+                If SectionInterrupted("WLAN") = 2 Then Return 2
                 Readline()
             Loop Until EndofFile
         Catch ex As Exception
-            Dim mName = New System.Diagnostics.StackTrace().GetFrame(0).GetMethod().Name
-            ErrorBox.notify("Parsing Error", "Error on " & mName, "Please send config file to parser-support@team.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, "Line causing the problem: " & vbNewLine & text_line & vbNewLine & "---" & vbNewLine & ex.ToString)
-            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
-                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MsgEnum.Parser_Exception, "Exception catch parsing file " & mName))
-            End If
-            Return -1
+            Return SectionFailed("WLAN", ex, Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
-        MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MsgEnum.Parser_No_Delimeter_End_Of_File, "Error: Section delimiter not found. Reached end of file in WLAN Config"))
-        Return -1
+        Return SectionFailed("WLAN", Nothing, "")
     End Function
 
     ''' <summary>
@@ -246,29 +234,13 @@ Partial Module parsefile
                         CurrentSection = text_line
                         Return 0
                 End Select
-                If Left(text_line, 16) = "System Inventory" Then
-                    CurrentSection = "System Inventory"
-                    MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.ConfigurationError, "Error: Incomplete config or section delimiter not found in LDAP Section"))
-                    MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).Incomplete = True
-                    MDIMain.CurrentConfigSet.controllers.Add(New controller)
-                    Return 2
-                ElseIf text_line = "---------------Show Interface ---------------" Then
-                    CurrentSection = ""
-                    MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.ShTechDetected, "Warning: Sh tech detected in file while parsing sh run-config"))
-                    Return 2
-                End If
+                If SectionInterrupted("LDAP") = 2 Then Return 2
                 Readline()
             Loop Until EndofFile
         Catch ex As Exception
-            Dim currentMethod As String = New System.Diagnostics.StackTrace().GetFrame(0).GetMethod().Name
-            ErrorBox.notify("Parsing Error", "Error on " + currentMethod, "Please send config file to parser-support@tools.example." + vbCrLf + vbCrLf + "Exception message:" + vbCrLf + ex.Message, "Line causing the problem: " + vbCrLf + text_line + vbCrLf + "---" + vbCrLf + ex.ToString)
-            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
-                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.ExceptionErr, "Exception catch parsing file " + currentMethod))
-            End If
-            Return -1
+            Return SectionFailed("LDAP", ex, Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
-        MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.SectionEndNotFound, "Error: Section delimiter not found. Reached end of file in LDAP Config"))
-        Return -1
+        Return SectionFailed("LDAP", Nothing, "")
     End Function
 
     ''' <summary>
@@ -367,29 +339,13 @@ Partial Module parsefile
                         End Select
                 End Select
 
-                If Left(text_line, 16) = "System Inventory" Then
-                    CurrentSection = "System Inventory"
-                    wlc.messagesEnh.Add(New MessageItem(MessageCodes.ConfigurationError, "Error: Incomplete config or section delimiter not found in FlexConnect Section"))
-                    wlc.Incomplete = True
-                    MDIMain.CurrentConfigSet.controllers.Add(New controller)
-                    Return 2
-                ElseIf text_line = "---------------Show Interface ---------------" Then
-                    CurrentSection = ""
-                    wlc.messagesEnh.Add(New MessageItem(MessageCodes.ShTechDetected, "Warning: Sh tech detected in file while parsing sh run-config"))
-                    Return 2
-                End If
+                If SectionInterrupted("FlexConnect") = 2 Then Return 2
                 Readline()
             Loop Until EndofFile
         Catch ex As Exception
-            Dim currentMethod As String = New System.Diagnostics.StackTrace().GetFrame(0).GetMethod().Name
-            ErrorBox.notify("Parsing Error", "Error on " + currentMethod, "Please send config file to parser-support@tools.example." + vbCrLf + vbCrLf + "Exception message:" + vbCrLf + ex.Message, "Line causing the problem: " + vbCrLf + text_line + vbCrLf + "---" + vbCrLf + ex.ToString)
-            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
-                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.ExceptionErr, "Exception catch parsing file " + currentMethod))
-            End If
-            Return -1
+            Return SectionFailed("FlexConnect", ex, Reflection.MethodBase.GetCurrentMethod.Name)
         End Try
-        MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.SectionEndNotFound, "Error: Section delimiter not found. Reached end of file in FlexConnect Config"))
-        Return -1
+        Return SectionFailed("FlexConnect", Nothing, "")
     End Function
 
     ''' <summary>
@@ -464,11 +420,7 @@ Partial Module parsefile
                 End If
             Next
         Catch ex As Exception
-            Dim currentMethod = (New System.Diagnostics.StackTrace).GetFrame(0).GetMethod.Name
-            ErrorBox.notify("Processing Error", "Error on " & currentMethod, "Please send config file to config-team@mail.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, "Checking WLAN Config")
-            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
-                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
-            End If
+            CheckFailed(ex, Reflection.MethodBase.GetCurrentMethod.Name, "Checking WLAN Config")
         End Try
     End Sub
 
@@ -521,11 +473,7 @@ Partial Module parsefile
                 Next
             End If
         Catch ex As Exception
-            Dim currentMethod = (New System.Diagnostics.StackTrace).GetFrame(0).GetMethod.Name
-            ErrorBox.notify("Processing Error", "Error on " & currentMethod, "Please send config file to config-team@mail.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, "Checking RRM Config")
-            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
-                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
-            End If
+            CheckFailed(ex, Reflection.MethodBase.GetCurrentMethod.Name, "Checking RRM Config")
         End Try
     End Sub
 
@@ -567,11 +515,7 @@ Partial Module parsefile
                 End With
             Next
         Catch ex As Exception
-            Dim currentMethod = (New System.Diagnostics.StackTrace).GetFrame(0).GetMethod.Name
-            ErrorBox.notify("Processing Error", "Error on " & currentMethod, "Please send config file to config-team@mail.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, "Checking Voice AutoRF Config")
-            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
-                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
-            End If
+            CheckFailed(ex, Reflection.MethodBase.GetCurrentMethod.Name, "Checking Voice AutoRF Config")
         End Try
     End Sub
 
@@ -590,12 +534,56 @@ Partial Module parsefile
             Next
             outputFile.Close()
         Catch ex As Exception
-            Dim methodName As String = New StackTrace().GetFrame(0).GetMethod().Name
-            ErrorBox.notify("Parsing Error", "Error on " & methodName, "Please send config file to analyzer-dev@mail.example." + vbCrLf + vbCrLf + "Exception message:" + vbCrLf + ex.Message, "Line causing the problem: " + vbCrLf + text_line + vbCrLf + "---" + vbCrLf + ex.ToString())
-            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
-                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & methodName))
-            End If
+            CheckFailed(ex, Reflection.MethodBase.GetCurrentMethod.Name, "Exporting Controller Info")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' What the section readers check on every line: another controller's inventory (this one is
+    ''' marked incomplete and a new one added for the next lines) or a show-tech dump. Returns 2
+    ''' then, 0 otherwise.
+    ''' </summary>
+    Private Function SectionInterrupted(ByVal section As String) As Integer
+        Dim wlc As controller = MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count)
+        If Left(text_line, 16) = "System Inventory" Then
+            CurrentSection = "System Inventory"
+            wlc.messagesEnh.Add(New MessageItem(MessageCodes.ConfigurationError, "Error: Incomplete config or section delimiter not found in " & section & " Section"))
+            wlc.Incomplete = True
+            MDIMain.CurrentConfigSet.controllers.Add(New controller)
+            Return 2
+        ElseIf text_line = "---------------Show Interface ---------------" Then
+            CurrentSection = ""
+            wlc.messagesEnh.Add(New MessageItem(MessageCodes.ShTechDetected, "Warning: Sh tech detected in file while parsing sh run-config"))
+            Return 2
+        End If
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' How a section reader ends on an exception, or (ex Nothing) at the end of file without its
+    ''' delimiter: reported on the controller added last, -1 for the section loop.
+    ''' </summary>
+    Private Function SectionFailed(ByVal section As String, ByVal ex As Exception, ByVal method As String) As Integer
+        If ex Is Nothing Then
+            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.SectionEndNotFound, "Error: Section delimiter not found. Reached end of file in " & section & " Config"))
+        Else
+            ErrorBox.notify("Parsing Error", "Error on " & method, "Please send config file to parser-support@tools.example." + vbCrLf + vbCrLf + "Exception message:" + vbCrLf + ex.Message, "Line causing the problem: " + vbCrLf + text_line + vbCrLf + "---" + vbCrLf + ex.ToString)
+            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
+                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.ExceptionErr, "Exception catch parsing file " & method))
+            End If
+        End If
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' How a check or export reports an exception: the error window and a message on the
+    ''' controller added last.
+    ''' </summary>
+    Private Sub CheckFailed(ByVal ex As Exception, ByVal method As String, ByVal what As String)
+        ErrorBox.notify("Processing Error", "Error on " & method, "Please send config file to config-team@mail.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, what)
+        If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
+            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageCodes.ExceptionErr, "Exception catch parsing file " & method))
+        End If
     End Sub
 
 End Module
