@@ -233,13 +233,10 @@ Partial Module parsefile
                 If AP.FlexGroupID > 0 Then
                     Dim MyFlexGroup As FlexGroup
                     MyFlexGroup = CType(MDIMain.CurrentConfigSet.controllers.Item(AP.controllerID), controller).FlexGroups(AP.FlexGroupID)
-                    ' Entry 0 of FlexWLanVlan is never compared, so the AP list must hold one more
-                    ' entry than the group's: a group with 3 VLANs matches an AP list with a Count
-                    ' of 4.
-                    If MyFlexGroup.WlanVlans.Count <> AP.FlexWLanVlan.Count - 1 Then
+                    If MyFlexGroup.WlanVlans.Count <> AP.FlexWLanVlan.Count Then
                         AP.messagesEnh.Add(New MessageItem(100004, "AP: It is recommended that the FlexGroup and the AP have the same VLAN configuration."))
                     Else
-                        For i = 1 To CInt(AP.FlexWLanVlan.Count - 1)
+                        For i = 0 To CInt(AP.FlexWLanVlan.Count - 1)
                             ' Only checks that each AP WLAN ID exists in the group; the VLAN IDs
                             ' themselves are not compared. Exit For keeps message 100004 to one
                             ' per AP.
