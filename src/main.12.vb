@@ -76,8 +76,23 @@ Partial Public Class main
     End Sub
 
 
+    ''' <summary>
+    ''' Shows the interfaces of the controller named controllername and moves the current cell to
+    ''' the first row whose Name column equals interfacename.
+    ''' </summary>
     Private Sub SelectControllerInterfaces(ByVal controllername As String, ByVal interfacename As String)
-
+        For ci As Integer = 1 To controllers.Count
+            If controllers(ci).Name = controllername Then
+                ShowInterfaces(controllername, ci)
+                For i As Integer = 0 To gridInfo.Rows.Count - 1
+                    If gridInfo.Item(1, i).FormattedValue = interfacename Then
+                        gridInfo.CurrentCell = gridInfo.Item(1, i)
+                        Exit For
+                    End If
+                Next
+                Exit For
+            End If
+        Next
     End Sub
 
     Private Sub SelectControllerPorts(ByVal controllername As String, ByVal portnum As Integer)

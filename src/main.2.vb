@@ -62,6 +62,10 @@ Partial Public Class main
                         ' Interfaces, Ports, WLANs, Mobility Peers and RF Summary are added for
                         ' every controller and get no Tag, unlike the conditional nodes.
                         subsubnode = subnode.Nodes.Add("", "Interfaces")
+                        ' One child per interface; a click selects its row (SelectControllerInterfaces).
+                        For Each inte As intf In controllers(i).interfaces
+                            subsubnode.Nodes.Add("", inte.name)
+                        Next
 
                         If controllers(i).InterfaceGroups.Count > 0 Then
                             subsubnode = subnode.Nodes.Add("", "Interface Groups")

@@ -737,6 +737,7 @@ Partial Module parsefile
                             If index2 > 0 Then
                                 flexvlanacl.vlanID = Val(Mid(text_line, index2 + 3))
                                 MDIMain.CurrentConfigSet.aps(index).FlexVlanACLs.Add(flexvlanacl)
+                                MDIMain.CurrentConfigSet.ShowFlexVlans = True
                             Else
                                 If MDIMain.CurrentConfigSet.controllers.Count > 0 Then MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file in line: " & text_line))
                             End If
@@ -867,7 +868,7 @@ Partial Module parsefile
                                                         flexwlanvlan.inheritance = "Uknown"
                                                     End If
                                                     MDIMain.CurrentConfigSet.aps(index).FlexWLanVlan.Add(flexwlanvlan)
-                                                    MDIMain.CurrentConfigSet.ShowFlexWLans = True
+                                                    MDIMain.CurrentConfigSet.ShowAPsFlexWlanVlan = True
                                                 Else
                                                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10021, "AP configuration structure error while parsing per AP flex info, Line:" & text_line))
                                                 End If
