@@ -4,7 +4,8 @@ Public Class MDIMainTests
 
     <Fact>
     Public Sub StartShowsMenusWithLoadItemsDisabled()
-        Dim parent As MDIMain = MyProject.Forms.MDIMain
+        ' A fresh main window, as the program starts it; the shared one may hold loaded sets.
+        Dim parent As New MDIMain
         parent.Show()
         Assert.True(parent.IsMdiContainer)
         Assert.True(messages.messagesClassDB.Count > 0)
@@ -12,6 +13,7 @@ Public Class MDIMainTests
         Assert.False(parent.ReportCenterToolStripMenuItem.Enabled)
         Assert.False(parent.toolCharts.Enabled)
         Assert.False(parent.SearchBox.Enabled)
+        parent.Close()
     End Sub
 
     <Fact>
