@@ -72,6 +72,13 @@ Public Class parser
         Dim local_init As Object = 0
 
         MDIMain.CurrentConfigSet.ngcontrollers.Clear()
+        ' A reload parses into the same window again.
+        MDIMain.CurrentConfigSet.controllers.Clear()
+        MDIMain.CurrentConfigSet.mngHashTable.Clear()
+        MDIMain.CurrentConfigSet.APGroups.Clear()
+        MDIMain.CurrentConfigSet.APGroupDic.Clear()
+        MDIMain.CurrentConfigSet.Flexgroups.Clear()
+        MDIMain.CurrentConfigSet.aps_namelist_sorted.Clear()
         MDIMain.CurrentConfigSet.ShowRedundancy = False
         MDIMain.CurrentConfigSet.aps.Clear()
         MDIMain.CurrentConfigSet.aps_ethmaclist.Clear()

@@ -35,4 +35,53 @@ Public Class MDIMainTests
         Assert.Equal("Config Analyzer", CType(about, AboutBox1).LabelProductName.Text)
     End Sub
 
+    <Fact>
+    Public Sub OpenAsksForAuditTypesFirstWhenSet()
+        Dim parent As MDIMain = MyProject.Forms.MDIMain
+        parent.Show()
+        Dim before As Integer = parent.ConfigSetCount
+        MySettings.Default.AskForAuditTypes = True
+        Try
+            ' The checks dialog is answered with Security ticked; the file dialog after it is cancelled.
+            Dim answer As New Timer With {.Interval = 200}
+            AddHandler answer.Tick, Sub()
+                                        For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                            If TypeOf open Is checkstoapply Then
+                                                CType(open, checkstoapply).chkSecurity.Checked = True
+                                                CType(open, checkstoapply).OK_Button.PerformClick()
+                                            ElseIf open.Modal Then
+                                                answer.Stop()
+                                                open.Close()
+                                            End If
+                                        Next
+                                    End Sub
+            answer.Start()
+            parent.OpenShRunToolStripMenuItem.PerformClick()
+        Finally
+            MySettings.Default.AskForAuditTypes = False
+        End Try
+        Assert.True(parent.CheckSecurity)
+        Assert.Equal(before + 1, parent.ConfigSetCount)
+        parent.CurrentConfigSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ReloadParsesTheSetAgainAndTheFrontSetIsCurrent()
+        Dim parent As MDIMain = MyProject.Forms.MDIMain
+        parent.Show()
+        Dim first As main = TestSet.Load("classic-wlc.txt")
+        Dim second As main = TestSet.Load("classic-wlc.txt")
+        first.Activate()
+        Assert.Same(first, parent.CurrentConfigSet)
+        first.tvController.Nodes.Clear()
+        parent.ReloadCurreToolStripMenuItem.PerformClick()
+        Assert.Equal(1, first.controllers.Count)
+        Assert.NotEmpty(first.tvController.Nodes)
+        Assert.StartsWith("Config Set# ", first.Text)
+        second.Activate()
+        Assert.Same(second, parent.CurrentConfigSet)
+        first.Close()
+        second.Close()
+    End Sub
+
 End Class
