@@ -1,11 +1,18 @@
 Imports OfficeOpenXml
 
+''' <summary>
+''' A next-generation controller's show-tech: its sections in the UA Controllers branch and in the
+''' Config Summary workbook.
+''' </summary>
 Public Class NextGenParserTests
+
+    Public Sub New()
+        ' Shown, as at the program's start: the tree then raises AfterSelect.
+        Config_Analyzer.My.MyProject.Forms.MDIMain.Show()
+    End Sub
 
     <Fact>
     Public Sub ShowTechLoadsIntoUAControllersBranch()
-        ' Shown, as at the program's start, so that the tree gets its handle and raises AfterSelect.
-        Config_Analyzer.My.MyProject.Forms.MDIMain.Show()
         Dim configSet As main = TestSet.Load("ng-wlc.txt")
         Dim wlc As ngwc_mem_struct.ngcontroller = configSet.ngcontrollers.Single()
 
@@ -32,23 +39,25 @@ Public Class NextGenParserTests
         Assert.Equal("Transparent", GridValue(configSet, "RRM Discovery Type 5.x  Band"))
         configSet.tvController.SelectedNode = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "RF Summary")
         Assert.Equal("25", GridValue(configSet, "Max TX power 5.0 Band:"))
+        configSet.Close()
     End Sub
 
     <Fact>
     Public Sub ConfigSummaryHasUAControllersRFSummarySheet()
-        TestSet.Load("ng-wlc.txt")
+        Dim configSet As main = TestSet.Load("ng-wlc.txt")
         Dim outBase As String = Path.Combine(Path.GetTempPath(), "ng-wlc-" & Guid.NewGuid().ToString("N"))
         report1.ExportConfigSummary(outBase)
 
         Using pck As New ExcelPackage(New FileInfo(outBase & "-ConfigSummary.xlsx"))
             Dim sheet As ExcelWorksheet = pck.Workbook.Worksheets("RF Summary UA Controllers")
             Dim rows = Enumerable.Range(1, sheet.Dimension.End.Row).Select(Function(r) sheet.Cells(r, 1).Text & "|" & sheet.Cells(r, 2).Text & "|" & sheet.Cells(r, 3).Text).ToList()
-            ' 5 GHz clients from the auto-rf section: 3 of 5 at -52 dBm, 2 at -60 dBm.
+            ' 5 GHz clients from the auto-rf section: 2 of 5 at -60 dBm, 3 at -52 dBm.
             Dim at As Integer = rows.IndexOf("Client RSSI Distribution 5.0 Band: ||")
             Assert.Equal({"|Number of Clients with RSSI -60: |2" & vbTab & " (40.00%)", "|Number of Clients with RSSI -52: |3" & vbTab & " (60.00%)"}, rows.Skip(at + 1).Take(2))
             Assert.Contains("|No Enabled Radios|", rows)
         End Using
         File.Delete(outBase & "-ConfigSummary.xlsx")
+        configSet.Close()
     End Sub
 
     Private Function GridValue(ByVal configSet As main, ByVal label As String) As String
