@@ -8,7 +8,7 @@ Partial Module report1
     ''' column 2 row labels and column 3 values.
     ''' </summary>
     Public Sub NGControllerRFSummarySheet(ByVal pck As ExcelPackage)
-        Dim sum, enabled, first As Integer
+        Dim sum, enabled, first, total As Integer
         Dim row As Integer = 1
         Dim bandname() As String = {"2.4", "5.0"}
 
@@ -52,40 +52,25 @@ Partial Module report1
             If row = first Then wkst.Cells(row, 2).Value = "No Enabled Radios" : row += 1
         Next
 
-        ' Client shares are taken of the band's clients over all buckets; 5.0 is listed first, as
-        ' in the view. The A arrays hold 5 GHz and the B arrays 2.4 GHz.
-        For band = 1 To 0 Step -1
-            wkst.Cells(row, 1).Value = "Client RSSI Distribution " & bandname(band) & " Band: "
-            row += 1
-            enabled = 0
-            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
-                For b = 1 To 7
-                    enabled = enabled + If(band = 0, ngc.ClientSignalStregthB(b), ngc.ClientSignalStregthA(b))
-                Next
-            Next
-            For b = 1 To 7
-                sum = 0
+        ' Client shares are taken of the band's clients in all buckets, 5.0 listed first as in the
+        ' view. The A arrays hold 5 GHz and the B arrays 2.4 GHz; RSSI has the buckets 1 to 7 and
+        ' SNR 1 to 10.
+        For Each measure As String In {"RSSI", "SNR"}
+            For band = 1 To 0 Step -1
+                wkst.Cells(row, 1).Value = "Client " & measure & " Distribution " & bandname(band) & " Band: "
+                row += 1
+                Dim clients(10) As Integer
+                total = 0
                 For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
-                    sum = sum + If(band = 0, ngc.ClientSignalStregthB(b), ngc.ClientSignalStregthA(b))
+                    Dim counts() As Integer = If(measure = "RSSI", If(band = 0, ngc.ClientSignalStregthB, ngc.ClientSignalStregthA), If(band = 0, ngc.ClientSNRB, ngc.ClientSNRA))
+                    For b = 1 To counts.Length - 1
+                        clients(b) += counts(b)
+                        total += counts(b)
+                    Next
                 Next
-                NGRFSummaryRow(wkst, row, "Number of Clients with RSSI " & fromRSSILevel(b) & ": ", sum, enabled)
-            Next
-        Next
-        For band = 1 To 0 Step -1
-            wkst.Cells(row, 1).Value = "Client SNR Distribution " & bandname(band) & " Band: "
-            row += 1
-            enabled = 0
-            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
-                For b = 1 To 10
-                    enabled = enabled + If(band = 0, ngc.ClientSNRB(b), ngc.ClientSNRA(b))
+                For b = 1 To If(measure = "RSSI", 7, 10)
+                    NGRFSummaryRow(wkst, row, "Number of Clients with " & measure & " " & If(measure = "RSSI", fromRSSILevel(b), fromSNRLevel(b)) & ": ", clients(b), total)
                 Next
-            Next
-            For b = 1 To 10
-                sum = 0
-                For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
-                    sum = sum + If(band = 0, ngc.ClientSNRB(b), ngc.ClientSNRA(b))
-                Next
-                NGRFSummaryRow(wkst, row, "Number of Clients with SNR " & fromSNRLevel(b) & ": ", sum, enabled)
             Next
         Next
 
