@@ -272,7 +272,7 @@ Partial Module ngwc_parser
                             Case 4  'AMSDU
                         End Select
                 End Select
-            Loop Until parser.EndofFile()
+            Loop Until parser.EndofFile
             ' Only reached when the loop ends because the file ran out before a section header was
             ' seen.
             MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(MessageItem.MessageType.messagesectiondelimiter, "Error: Section delimiter not found. Reached end of file in Show 24Network"))

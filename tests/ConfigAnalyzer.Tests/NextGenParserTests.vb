@@ -39,6 +39,7 @@ Public Class NextGenParserTests
         Assert.Equal("Transparent", GridValue(configSet, "RRM Discovery Type 5.x  Band"))
         configSet.tvController.SelectedNode = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "RF Summary")
         Assert.Equal("25", GridValue(configSet, "Max TX power 5.0 Band:"))
+        Assert.Equal("Mandatory", GridValue(configSet, "11 Mbps:"))
         configSet.Close()
     End Sub
 
