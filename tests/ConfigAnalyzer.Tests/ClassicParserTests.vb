@@ -1,13 +1,29 @@
 Public Class ClassicParserTests
+    Implements IDisposable
 
-    Private Shared Function Wlc(ByVal configSet As main) As controller
+    Private configSet As main
+
+    Public Sub New()
+        ' The program shows its MDI parent before any config set.
+        Config_Analyzer.My.MyProject.Forms.MDIMain.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        configSet.Close()
+    End Sub
+
+    Private Sub ShowNode(ByVal text As String)
+        configSet.tvController.SelectedNode = configSet.tvController.Nodes.Find("", True).First(Function(n) n.Text = text)
+    End Sub
+
+    Private Function LoadController(ByVal file As String) As controller
+        configSet = TestSet.Load(file)
         Return CType(configSet.controllers(1), controller)
     End Function
 
     <Fact>
     Public Sub LoadFillsWlansFlexGroupAndPassesLdap()
-        Dim configSet = TestSet.Load("classic-wlc.txt")
-        Dim c = Wlc(configSet)
+        Dim c = LoadController("classic-wlc.txt")
 
         Assert.Equal({"corp", "guest"}, c.WLANs.Select(Function(w) w.ssid))
         Assert.True(c.WLANs(0).WPA2 And c.WLANs(0).WPA2AES And c.WLANs(0).Dot1x)
@@ -21,15 +37,16 @@ Public Class ClassicParserTests
         Assert.Same(g, configSet.Flexgroups.Single())
         Assert.Equal(g.ID, configSet.aps.Find(Function(a) a.name = "AP-04").FlexGroupID)
         Assert.Empty(configSet.ParsingGridInfo)
-        ' The controller's branch lists the WLANs and the FlexConnect groups.
-        Dim nodes = configSet.tvController.Nodes.Find("", True).Select(Function(n) n.Text).ToList()
-        Assert.Contains("Flex Groups", nodes)
-        Assert.Contains("WLANs", nodes)
+        ' The controller's WLANs and Flex Groups nodes show them in the info grid.
+        ShowNode("WLANs")
+        Assert.Equal({"corp", "guest"}, configSet.gridInfo.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(3).Value))
+        ShowNode("Flex Groups")
+        Assert.Equal({"Store-1", 2}, {configSet.gridInfo(1, 0).Value, configSet.gridInfo(2, 0).Value})
     End Sub
 
     <Fact>
     Public Sub WlanCheckFiresOnWpaWithWpa2()
-        Dim c = Wlc(TestSet.Load("classic-wlc.txt"))
+        Dim c = LoadController("classic-wlc.txt")
 
         Dim wpa = c.messagesEnh.messages.Where(Function(m) m.ID = messages.msg_general_wpawpa2ID).ToList()
         Assert.Single(wpa)
@@ -38,14 +55,17 @@ Public Class ClassicParserTests
 
     <Fact>
     Public Sub RrmCheckStaysQuietOnDefaultTimersAndOneController()
-        Dim c = Wlc(TestSet.Load("classic-wlc.txt"))
+        Dim c = LoadController("classic-wlc.txt")
 
-        Assert.DoesNotContain(c.messagesEnh.messages, Function(m) m.ID >= messages.msg_general_PowerThreshodlD And m.ID <= messages.msg_general_RRMMatchid)
+        ' The RRM timer (signal strength interval) is left at its default, and no other controller
+        ' shares the RF group.
+        Dim rrm = {messages.msg_general_RRMTIMERID, messages.msg_general_RRM3600id, messages.msg_general_RRMMatchid, messages.msg_general_PowerThreshodlD, messages.msg_general_ChannelModeID}
+        Assert.DoesNotContain(c.messagesEnh.messages, Function(m) rrm.Contains(m.ID))
     End Sub
 
     <Fact>
     Public Sub ControllerInfoExportWritesOneRowPerController()
-        TestSet.Load("classic-wlc.txt")
+        LoadController("classic-wlc.txt")
         Dim file As String = Path.Combine(Path.GetTempPath(), "classic-export")
 
         parsefile.ExportControllerInfo(file, ",")
@@ -62,7 +82,7 @@ Public Class ClassicParserTests
     ''' </summary>
     <Fact>
     Public Sub ParsingErrorsReachTheirGridWithCatalogueText()
-        Dim configSet = TestSet.Load("classic-parse-errors.txt")
+        LoadController("classic-parse-errors.txt")
 
         For Each id In {messages.msg_line_shortID, messages.msg_line_ValuenotFoundID, messages.msg_incomplete_configID}
             Dim text As String = messages.messagesClassDB.Find(Function(m) m.ID = id).text
@@ -76,7 +96,7 @@ Public Class ClassicParserTests
     ''' </summary>
     <Fact>
     Public Sub BestPracticeDetailsShowCatalogueEntry()
-        Dim configSet = TestSet.Load("classic-wlc.txt")
+        LoadController("classic-wlc.txt")
 
         configSet.ShowBestPracticesAllControllerDetails(1, "General")
 
