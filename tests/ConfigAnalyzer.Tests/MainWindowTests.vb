@@ -11,19 +11,19 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub LoadFillsTreeGridsAndWarnings()
-        Dim configSet As main = TestSet.Load("classic-aps-nearby.txt")
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
 
         Assert.Equal("Access Points", configSet.tvController.Nodes(1).Text)
         ' One AP row each, the values under the columns that name them.
-        Assert.Equal(3, configSet.gridAps.Rows.Count)
+        Assert.Equal(4, configSet.gridAps.Rows.Count)
         With configSet.gridAps.Rows(2)
             Assert.Equal("AP-03", .Cells("colApName").Value)
-            Assert.Equal("Monitor", .Cells("colApMode").Value)
+            Assert.Equal("FlexConnect", .Cells("colApMode").Value)
             Assert.Equal("admin", .Cells("colAPUsername").Value)
             Assert.Equal(1, .Cells("colBandSlot1").Value)
         End With
         ' One RF row per radio; column 5 holds the band the band check boxes filter on.
-        Assert.Equal(6, configSet.gridAPRF.Rows.Count)
+        Assert.Equal(8, configSet.gridAPRF.Rows.Count)
         Assert.Equal("AP-01", configSet.gridAPRF.Rows(1).Cells("DataGridViewTextBoxColumn12").Value)
         Assert.Equal(1, configSet.gridAPRF.Rows(1).Cells(5).Value)
         Assert.Equal("36*", configSet.gridAPRF.Rows(1).Cells("DataGridViewTextBoxColumn24").Value)
@@ -32,7 +32,7 @@ Public Class MainWindowTests
         ShowNearbyOfFirstAP(configSet)
         Assert.Equal(4, configSet.gridNeighbors.Rows.Count)
         Assert.Equal("AP-02", configSet.gridNeighbors.Rows(0).Cells("colNearbyAPName").Value)
-        Assert.Equal("00:11:22:00:20:00", configSet.gridNeighbors.Rows(0).Cells("colNearbyRadioMac").Value)
+        Assert.Equal("00:00:5e:00:53:82", configSet.gridNeighbors.Rows(0).Cells("colNearbyRadioMac").Value)
 
         Assert.Contains(configSet.tbWarnings, configSet.tbControllers.TabPages.Cast(Of TabPage))
         Assert.Equal("WLC-1", configSet.gridGlobalWarnings(1, 0).FormattedValue)
@@ -41,7 +41,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub NeighborsMenuShowsInfoOfTheNeighborUnderTheCursor()
-        Dim configSet As main = TestSet.Load("classic-aps-nearby.txt")
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
         ShowNearbyOfFirstAP(configSet)
         configSet.gridNeighbors.CurrentCell = configSet.gridNeighbors(0, 1)
 
