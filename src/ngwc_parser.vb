@@ -31,7 +31,7 @@ Partial Module ngwc_parser
                 ' padded with spaces.
                 command = Left(parser.text_line, 16)
                 Select Case command
-                    Case "Calranex IOS Softwa"
+                    Case "Calranex IOS Sof"
                         vco = InStr(parser.text_line, "Version", CompareMethod.Binary)
                         If vco > 0 Then
                             ' Adding 8 skips "Version " and keeps the rest of the line.

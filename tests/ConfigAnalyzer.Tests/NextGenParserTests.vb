@@ -17,6 +17,7 @@ Public Class NextGenParserTests
         Dim wlc As ngwc_mem_struct.ngcontroller = configSet.ngcontrollers.Single()
 
         Assert.False(wlc.Incomplete)
+        Assert.Equal("17.9.4", wlc.Version)
         Assert.Empty(wlc.messagesenh.Where(Function(m) m.ID >= 10000 And m.ID <= 10999))
         ' Both bands' txpower, 5 GHz coverage, group and monitor, the AP global config.
         Assert.Equal({-70, -10, 30, -65, 5, 25}, {wlc.PowerThreshold80211b, wlc.minTXPower80211b, wlc.maxTXPower80211b, wlc.PowerThreshold80211a, wlc.minTXPower80211a, wlc.maxTXPower80211a})
