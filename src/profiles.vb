@@ -14,8 +14,9 @@ Public Class profiles
     ''' </summary>
     Public Sub ShowValues()
 
-        'Clear the existing grid.
+        'Clear the existing grids.
         gridProfiles24.Rows.Clear()
+        gridProfiles5.Rows.Clear()
 
         'loop output AP and their neighbors
         Dim sIdx As Integer

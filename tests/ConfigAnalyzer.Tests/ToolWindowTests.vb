@@ -1,0 +1,229 @@
+Imports System.Reflection
+Imports Config_Analyzer.My
+
+''' <summary>
+''' The tool windows on a loaded set, each opened from MDIMain's menus and toolbar and driven by
+''' its own buttons and handlers.
+''' </summary>
+Public Class ToolWindowTests
+
+    Private ReadOnly parent As MDIMain = MyProject.Forms.MDIMain
+
+    Public Sub New()
+        parent.Show()
+    End Sub
+
+    <Fact>
+    Public Sub SearchListsAPsByNameAndMacTheirCleanAirAndGroups()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+
+        ' AP-01 has a persistent interferer, so it is also listed under Clean Air.
+        Dim found As TreeNode = Search("AP-01").Nodes(0)
+        Assert.Equal("APs", found.Text)
+        Assert.Equal({"AP Configuration", "AP Clean Air"}, Texts(found.Nodes))
+        Assert.Equal({"AP-01"}, Texts(found.Nodes(1).Nodes))
+
+        Assert.Equal({"AP-04 (Radio MAC address: 00:00:5e:00:53:84)"}, Texts(Search("00-00-5E-00-53-84").Nodes(0).Nodes(0).Nodes))
+
+        found = Search("Floor").Nodes(0)
+        Assert.Equal({"AP Groups - APs", "AP Groups - WLANs"}, Texts(found.Nodes))
+        Assert.Equal("Floor-1@WLC-1", found.Nodes(1).Nodes(0).Tag)
+        MyProject.Forms.Search.Close()
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ProfilesShowTheRadioProfilesAndRecalculateThePredictedOnes()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        ' Opening the window twice lists each AP once.
+        parent.toolProfiles.PerformClick()
+        parent.toolProfiles.PerformClick()
+        Dim form As profiles = MyProject.Forms.profiles
+        Assert.Equal(4, form.gridProfiles24.Rows.Count)
+        Assert.Equal(4, form.gridProfiles5.Rows.Count)
+        Assert.Equal({"AP-01", "PASSED", "NA"}, Cells(form.gridProfiles24.Rows(0)).Take(3))
+
+        ' AP-01's 2.4 GHz radio: noise -95 dBm and 2 % interference on its channel, TX 3 % + RX 2 %.
+        form.numNoise.Value = -95
+        form.numLoad.Value = 4
+        form.btnRecalculate.PerformClick()
+        With form.gridProfiles24.Rows(0)
+            Assert.Equal("FAILED", .Cells("colNoiseP").Value)
+            Assert.Equal("PASSED", .Cells("colInterfP").Value)
+            Assert.Equal("FAILED", .Cells("colLoadP").Value)
+            Assert.Equal("PASSED", .Cells("colCoverageP").Value)
+        End With
+        form.Close()
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RFGroupsListTheGroupsAndRegroupAtANewThreshold()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        parent.toolRFGroups.PerformClick()
+        Dim form As rfgroupsform = MyProject.Forms.rfgroupsform
+        Assert.Equal({"1 AP-01", "1 AP-02", "1 AP-03", "1 AP-04"}, GroupRows(form.grdRFGBG))
+
+        ' At -60 dBm only AP-01/AP-02 and AP-03/AP-04 hear each other on 2.4 GHz.
+        form.numNewRFGroupthreshold.Value = -60
+        form.btnRecalculate.PerformClick()
+        Assert.Equal({"1 AP-01", "1 AP-02", "2 AP-03", "2 AP-04"}, GroupRows(form.grdRFGBG))
+        form.Close()
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RFProblemFinderCalculatesTheIndexAndTheHealth()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        parent.RFAnalysisToolStripMenuItem.PerformClick()
+        Dim form As rfproblemfinder = MyProject.Forms.rfproblemfinder
+        form.Button1.PerformClick()
+        ' Each radio's 12 % channel utilization is above the 10 % threshold, weight 10.
+        Dim row As DataGridViewRow = ApRow(form.grdRFGBG, "AP-01")
+        Assert.Equal(120, row.Cells("colRFIndexRadioUtilization").Value)
+        Assert.Equal(4, form.grdRFGA.Rows.Count)
+
+        form.numUsage.Value = 20
+        form.Button1.PerformClick()
+        Assert.Equal(0, ApRow(form.grdRFGBG, "AP-01").Cells("colRFIndexRadioUtilization").Value)
+
+        form.TabControl1.SelectedIndex = 2
+        form.Button1.PerformClick()
+        Assert.Equal(4, form.gridRFHB.Rows.Count)
+        Assert.Equal(80, ApRow(form.gridRFHB, "AP-01").Cells("colRFHealthB").Value)
+        form.Close()
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TPCPredictorShowsEachRoundAndRecalculates()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        parent.TPCPredictorToolStripMenuItem.PerformClick()
+        Dim form As tpcpredictor = MyProject.Forms.tpcpredictor
+        ' Name, MAC, current level and power, then level and power for each of 3 rounds. The
+        ' sample's APs hear too few neighbours for a new level.
+        Assert.Equal(10, form.grdRFGBG.Columns.Count)
+        Assert.Equal({"AP-01", "00:00:5e:00:53:81", "3", "17", "-1", "No Enough Neigh"}, Cells(form.grdRFGBG.Rows(0)).Take(6))
+
+        form.numIterations.Value = 1
+        form.Button1.PerformClick()
+        Assert.Equal(6, form.grdRFGBG.Columns.Count)
+        Assert.Equal(4, form.grdRFGBG.Rows.Count)
+        form.Close()
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RoamingPredictionTakesAPsFromTheNeighborsGridAndCalculates()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        configSet.tbControllers.SelectedTab = configSet.TabPage2
+        configSet.tvNearby.Nodes(0).Expand()
+        ' From AP-02 to AP-01: AP-02 is heard by AP-01, AP-01 by AP-02.
+        DoubleClickNeighbor(configSet, "AP-01", "AP-02")
+        DoubleClickNeighbor(configSet, "AP-02", "AP-01")
+        Dim form As roaming_prediction = MyProject.Forms.roaming_prediction
+        Assert.Equal({"AP-02", "↓", "AP-01", "↓"}, form.gridRoaming.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        Assert.Equal(4, form.lstAP.Items.Count)
+
+        form.btnCalculate.PerformClick()
+        ' Both at level 3 (17 dBm) on channels 6 and 1, AP-02 heard at -52 dBm; the signals are
+        ' taken at 80 % of the way.
+        With form.gridRoaming.Rows(1)
+            Assert.Equal("OK", .Cells(1).Value)
+            Assert.Equal(-52.2, CDbl(.Cells(3).Value), 6)
+            Assert.Equal(-34.8, CDbl(.Cells(4).Value), 6)
+        End With
+        form.numIntersection.Value = 20
+        form.btnCalculate.PerformClick()
+        Assert.Equal("From AP > -70, Destination AP not 10 dBm better at intersection point", form.gridRoaming.Rows(1).Cells(1).Value)
+        form.Close()
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MessageActivationTurnsABestPracticeOffForTheNextLoad()
+        parent.MessageActivationToolStripMenuItem.PerformClick()
+        Dim form As msgActivationList = MyProject.Forms.msgActivationList
+        Assert.Equal(messages.messagesClassDB.Count, form.grdMessages.Rows.Count)
+        Dim row As Integer = messages.messagesClassDB.FindIndex(Function(m) m.ID = 30057)
+        Dim toggle As Action = Sub() Raise(form.grdMessages, "OnCellContentClick", New DataGridViewCellEventArgs(1, row))
+
+        toggle()
+        Try
+            Assert.Equal(False, form.grdMessages.Rows(row).Cells(1).Value)
+            Assert.DoesNotContain(parent.BestPracticesLists.General, Function(b) b.bestPracticesID = 30057)
+            Dim configSet As main = TestSet.Load("classic-wlc.txt")
+            Dim general As List(Of Integer) = configSet.controllers(1).BestPractices.General
+            Assert.DoesNotContain(30057, general)
+            Assert.Contains(30061, general)
+            configSet.Close()
+        Finally
+            toggle()
+        End Try
+        Assert.True(messages.messagesClassDB(row).Activated)
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub APInfoShowsTheAPFromTheAPGridAndTheNearbyTree()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        ' Selecting the tree's "Access Points" shows the AP grid with the first AP current.
+        configSet.tvController.SelectedNode = configSet.tvController.Nodes(1)
+        configSet.ShowAPInfoToolStripMenuItem.PerformClick()
+        Dim text As String = MyProject.Forms.apinfo.txtInfo.Text
+        Assert.StartsWith("AP Name: " & vbTab & vbTab & "AP-01", text)
+        Assert.Contains("  Channel Noise:" & vbTab & "1 -95 dBm, ", text)
+        Assert.Contains("  Persistent Devices:" & vbTab & "Microwave Oven 36 Ch, ", text)
+
+        configSet.tbControllers.SelectedTab = configSet.TabPage2
+        configSet.tvNearby.Nodes(0).Expand()
+        configSet.tvNearby.SelectedNode = ApNode(configSet, "AP-03")
+        configSet.ShowAPInfoToolStripMenuItem1.PerformClick()
+        Assert.StartsWith("AP Name: " & vbTab & vbTab & "AP-03", MyProject.Forms.apinfo.txtInfo.Text)
+        MyProject.Forms.apinfo.Close()
+        configSet.Close()
+    End Sub
+
+    Private Function Search(ByVal text As String) As TreeView
+        parent.SearchBox.Text = text
+        parent.FindToolStripMenuItem.PerformClick()
+        Return MyProject.Forms.Search.tvSearch
+    End Function
+
+    Private Shared Function Texts(ByVal nodes As TreeNodeCollection) As IEnumerable(Of String)
+        Return nodes.Cast(Of TreeNode).Select(Function(n) n.Text)
+    End Function
+
+    Private Shared Function Cells(ByVal row As DataGridViewRow) As IEnumerable(Of String)
+        Return row.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value))
+    End Function
+
+    Private Shared Function GroupRows(ByVal grid As DataGridView) As IEnumerable(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value) & " " & CStr(r.Cells(1).Value))
+    End Function
+
+    Private Shared Function ApRow(ByVal grid As DataGridView, ByVal name As String, Optional ByVal column As Integer = 0) As DataGridViewRow
+        Return grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(column).Value) = name)
+    End Function
+
+    Private Shared Function ApNode(ByVal configSet As main, ByVal name As String) As TreeNode
+        Return configSet.tvNearby.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = name)
+    End Function
+
+    ''' <summary>
+    ''' Selects the AP in the nearby tree and double-clicks the row of its neighbour.
+    ''' </summary>
+    Private Shared Sub DoubleClickNeighbor(ByVal configSet As main, ByVal ap As String, ByVal neighbor As String)
+        configSet.tvNearby.SelectedNode = ApNode(configSet, ap)
+        Dim row As DataGridViewRow = configSet.gridNeighbors.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = neighbor)
+        Raise(configSet.gridNeighbors, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(0, row.Index))
+    End Sub
+
+    ''' <summary>
+    ''' Raises a grid event as a click on a cell does.
+    ''' </summary>
+    Private Shared Sub Raise(ByVal grid As DataGridView, ByVal method As String, ByVal e As DataGridViewCellEventArgs)
+        GetType(DataGridView).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {e})
+    End Sub
+
+End Class
