@@ -148,16 +148,13 @@ Partial Public Class rfproblemfinder
             ErrorBox.notify("Processing Error", "No active Config Set", "The active config set was closed, please open new one", "After using this form, the active config set was closed. Open new config set to continue")
             Exit Sub
         End If
-        'check if index was calculated if not calculate
-        If MDIMain.CurrentConfigSet.RFGroups(0).Count = 0 And MDIMain.CurrentConfigSet.RFGroups(1).Count = 0 Then
-            ' The wait cursor and progress window are shown only while the index is being built.
-            Cursor.Current = Cursors.WaitCursor
-            progress.Show()
-            progress.status = "Calculating AP Index"
-            CalculateAPIndex()
-            Cursor.Current = Cursors.Default
-            progress.Close()
-        End If
+        ' The wait cursor and progress window are shown only while the index is being built.
+        Cursor.Current = Cursors.WaitCursor
+        progress.Show()
+        progress.status = "Calculating AP Index"
+        CalculateAPIndex()
+        Cursor.Current = Cursors.Default
+        progress.Close()
     End Sub
 
     ''' <summary>

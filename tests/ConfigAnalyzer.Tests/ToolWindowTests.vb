@@ -75,6 +75,9 @@ Public Class ToolWindowTests
     <Fact>
     Public Sub RFProblemFinderCalculatesTheIndexAndTheHealth()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        ' The index is recalculated also once the set's RF groups are built.
+        parent.toolRFGroups.PerformClick()
+        MyProject.Forms.rfgroupsform.Close()
         parent.RFAnalysisToolStripMenuItem.PerformClick()
         Dim form As rfproblemfinder = MyProject.Forms.rfproblemfinder
         form.Button1.PerformClick()
