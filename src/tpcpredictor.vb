@@ -14,9 +14,9 @@ Public Class tpcpredictor
             Dim rfindex As Integer
             Dim i As Integer
             Dim index As Integer
+            ' The template keeps no style of its own: Mono's cell copies share the template's
+            ' style object, so colouring one cell would colour them all.
             Dim c As DataGridViewCell = New DataGridViewTextBoxCell
-            c.Style.BackColor = Color.White
-            c.Style.ForeColor = Color.Black
             Dim C1 As New DataGridViewTextBoxColumn
             C1.HeaderText = "AP Name"
             C1.CellTemplate = c

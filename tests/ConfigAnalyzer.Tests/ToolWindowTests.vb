@@ -107,6 +107,9 @@ Public Class ToolWindowTests
         ' sample's APs hear too few neighbours for a new level.
         Assert.Equal(10, form.grdRFGBG.Columns.Count)
         Assert.Equal({"AP-01", "00:00:5e:00:53:81", "3", "17", "-1", "No Enough Neigh"}, Cells(form.grdRFGBG.Rows(0)).Take(6))
+        ' A round whose level differs from the current one is marked on its own cells only.
+        Assert.Equal(System.Drawing.Color.Aquamarine, form.grdRFGBG.Rows(0).Cells(4).Style.BackColor)
+        Assert.True(form.grdRFGBG.Rows(0).Cells(0).Style.BackColor.IsEmpty)
 
         form.numIterations.Value = 1
         form.Button1.PerformClick()
