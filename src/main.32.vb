@@ -375,7 +375,8 @@ Partial Public Class main
 
     Private Sub gridNeighbors_CellContentDoubleClick(ByVal sender As Object, _
                                                      ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
-        Handles gridNeighbors.CellContentDoubleClick
+        Handles gridNeighbors.CellDoubleClick
+        ' CellDoubleClick, not CellContentDoubleClick: Mono's grid never raises the latter.
         Dim apid As Integer
         Try
             ' The roaming form is attached to the MDI parent and shown only the first time. Later

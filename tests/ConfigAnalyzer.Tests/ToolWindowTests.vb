@@ -222,7 +222,7 @@ Public Class ToolWindowTests
     Private Shared Sub DoubleClickNeighbor(ByVal configSet As main, ByVal ap As String, ByVal neighbor As String)
         configSet.tvNearby.SelectedNode = ApNode(configSet, ap)
         Dim row As DataGridViewRow = configSet.gridNeighbors.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = neighbor)
-        Raise(configSet.gridNeighbors, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(0, row.Index))
+        Raise(configSet.gridNeighbors, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, row.Index))
     End Sub
 
     ''' <summary>
