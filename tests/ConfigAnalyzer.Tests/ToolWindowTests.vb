@@ -208,8 +208,8 @@ Public Class ToolWindowTests
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value) & " " & CStr(r.Cells(1).Value))
     End Function
 
-    Private Shared Function ApRow(ByVal grid As DataGridView, ByVal name As String, Optional ByVal column As Integer = 0) As DataGridViewRow
-        Return grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(column).Value) = name)
+    Private Shared Function ApRow(ByVal grid As DataGridView, ByVal name As String) As DataGridViewRow
+        Return grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = name)
     End Function
 
     Private Shared Function ApNode(ByVal configSet As main, ByVal name As String) As TreeNode
