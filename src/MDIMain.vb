@@ -118,7 +118,7 @@ Public Class MDIMain
 
     Private Sub RFAnalysisToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RFAnalysisToolStripMenuItem.Click
         rfproblemfinder.MdiParent = Me
-        rfproblemfinder.Show()
+        rfproblemfinder.RFGroupsShow(False)
     End Sub
 
     Private Sub TPCPredictorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TPCPredictorToolStripMenuItem.Click

@@ -80,7 +80,6 @@ Public Class ToolWindowTests
         MyProject.Forms.rfgroupsform.Close()
         parent.RFAnalysisToolStripMenuItem.PerformClick()
         Dim form As rfproblemfinder = MyProject.Forms.rfproblemfinder
-        form.Button1.PerformClick()
         ' Each radio's 12 % channel utilization is above the 10 % threshold, weight 10.
         Dim row As DataGridViewRow = ApRow(form.grdRFGBG, "AP-01")
         Assert.Equal(120, row.Cells("colRFIndexRadioUtilization").Value)
