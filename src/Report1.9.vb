@@ -327,7 +327,7 @@ Partial Module report1
                                         writer.WriteAttributeString("apsautochannel", APGroupWlc.band(0).TotalAutoRFChannelCount)
                                         writer.WriteAttributeString("apsmanualchannel", APGroupWlc.band(0).TotalManualChannelCount)
                                         writer.WriteAttributeString("apsautopower", APGroupWlc.band(0).TotalAutoRFPowerCount)
-                                        writer.WriteAttributeString("apsmanualpower", APGroupWlc.band(0).TotalManualChannelCount)
+                                        writer.WriteAttributeString("apsmanualpower", APGroupWlc.band(0).TotalManualPowerCount)
                                         writer.WriteEndElement()
 
                                         'Statistics Band 5GHz
@@ -345,7 +345,7 @@ Partial Module report1
                                         writer.WriteAttributeString("apsautochannel", APGroupWlc.band(1).TotalAutoRFChannelCount)
                                         writer.WriteAttributeString("apsmanualchannel", APGroupWlc.band(1).TotalManualChannelCount)
                                         writer.WriteAttributeString("apsautopower", APGroupWlc.band(1).TotalAutoRFPowerCount)
-                                        writer.WriteAttributeString("apsmanualpower", APGroupWlc.band(1).TotalManualChannelCount)
+                                        writer.WriteAttributeString("apsmanualpower", APGroupWlc.band(1).TotalManualPowerCount)
                                         writer.WriteEndElement()
                                         writer.WriteEndElement()
 
@@ -455,7 +455,7 @@ Partial Module report1
                                     writer.WriteAttributeString("apsautochannel", FlexGroupWlc.band(0).TotalAutoRFChannelCount)
                                     writer.WriteAttributeString("apsmanualchannel", FlexGroupWlc.band(0).TotalManualChannelCount)
                                     writer.WriteAttributeString("apsautopower", FlexGroupWlc.band(0).TotalAutoRFPowerCount)
-                                    writer.WriteAttributeString("apsmanualpower", FlexGroupWlc.band(0).TotalManualChannelCount)
+                                    writer.WriteAttributeString("apsmanualpower", FlexGroupWlc.band(0).TotalManualPowerCount)
                                     writer.WriteEndElement()
 
                                     'Statistics Band 5GHz
@@ -472,7 +472,7 @@ Partial Module report1
                                     writer.WriteAttributeString("apsautochannel", FlexGroupWlc.band(1).TotalAutoRFChannelCount)
                                     writer.WriteAttributeString("apsmanualchannel", FlexGroupWlc.band(1).TotalManualChannelCount)
                                     writer.WriteAttributeString("apsautopower", FlexGroupWlc.band(1).TotalAutoRFPowerCount)
-                                    writer.WriteAttributeString("apsmanualpower", FlexGroupWlc.band(1).TotalManualChannelCount)
+                                    writer.WriteAttributeString("apsmanualpower", FlexGroupWlc.band(1).TotalManualPowerCount)
 
                                     writer.WriteEndElement()
 

@@ -145,7 +145,7 @@ Partial Module report1
                     ws.Cells(row, 10).Value = apGrp.band(slotindex).TotalAutoRFChannelCount
                     ws.Cells(row, 11).Value = apGrp.band(slotindex).TotalManualChannelCount
                     ws.Cells(row, 12).Value = apGrp.band(slotindex).TotalAutoRFPowerCount
-                    ws.Cells(row, 13).Value = apGrp.band(slotindex).TotalManualChannelCount
+                    ws.Cells(row, 13).Value = apGrp.band(slotindex).TotalManualPowerCount
                 End If
             Next
         Next
@@ -219,7 +219,7 @@ Partial Module report1
                     ws.Cells(row, 10).Value = flexGrp.band(slotindex).TotalAutoRFChannelCount
                     ws.Cells(row, 11).Value = flexGrp.band(slotindex).TotalManualChannelCount
                     ws.Cells(row, 12).Value = flexGrp.band(slotindex).TotalAutoRFPowerCount
-                    ws.Cells(row, 13).Value = flexGrp.band(slotindex).TotalManualChannelCount
+                    ws.Cells(row, 13).Value = flexGrp.band(slotindex).TotalManualPowerCount
                 End If
             Next
         Next
