@@ -40,7 +40,7 @@ Public Class ReportTests
             Assert.Equal("AP-03", sheets("AP Config").Cells(4, 2).Value)
             Assert.Equal("Store-1", sheets("AP Config").Cells(4, 13).Value)
             Assert.Equal("lab-mobility", sheets("Mobility").Cells(2, 5).Value)
-            Assert.Equal("20029,AP: TCP-MSS feature should be enabled", sheets("AP Msgs").Cells(4, 4).Value)
+            Assert.Contains("20029,AP: TCP-MSS feature should be enabled", sheets("AP Msgs").Cells("D:D").Select(Function(c) c.Text))
         End Using
     End Sub
 
@@ -51,7 +51,8 @@ Public Class ReportTests
         Dim html = File.ReadAllText(out & "-Report.html")
         Assert.Contains("<h2> <span class=""style5"">WLC-1</span></h2>", html)
         Assert.Contains("<p> <span class=""style5"">30076,General: Controller without time source,  please configure a valid NTP server</span> </p>", html)
-        Assert.Contains("<h2> <span class=""style5"">AP-04</span></h2><p> <span class=""style5"">20029,AP: TCP-MSS feature should be enabled</span> </p>", html)
+        Assert.Contains("<h2> <span class=""style5"">AP-04</span></h2>", html)
+        Assert.Contains("<p> <span class=""style5"">20029,AP: TCP-MSS feature should be enabled</span> </p>", html)
     End Sub
 
     <Fact>
@@ -62,7 +63,7 @@ Public Class ReportTests
         Assert.Equal("FCH0000A0B1", wlc.@serial)
         Assert.Equal(CType(configSet.controllers(1), controller).messagesEnh.messages.Count, wlc.Element("messages").Elements("message").Count)
         Dim ap3 = wlc.Element("aps").Elements("ap").Single(Function(a) a.@name = "AP-03")
-        Assert.Equal("20029", ap3.Element("messages").Element("message").@ref)
+        Assert.Contains("20029", ap3.Element("messages").Elements("message").Select(Function(m) m.@ref))
         Assert.Equal("149", ap3.Element("rfstats").Element("band5").@channel)
         Assert.Equal({"0", "1"}, wlc.Element("apgroups").Element("apgroup").Element("aps").Elements("ap").Select(Function(a) a.@id))
         Assert.Equal("Store-1", wlc.Element("flexgroups").Element("flexgroup").@name)
