@@ -427,7 +427,7 @@ Partial Public Class main
         For Each group As APGroup In controller.ApGroupsList
             If group.Aps.Count > 0 Then
                 ' Total APs is the group's whole AP count, not a per-band figure.
-                gridInfo.Rows.Add(group.Name, group.band(band).TotalSNRClients, group.band(band).ClientHighSNRTotal, group.band(band).ClientLowSNRTotal, group.Aps.Count, group.band(band).TotalAPHighCochannel, group.band(band).TotalAPHighNoise, group.band(band).TotalAPHighUtilization, group.band(band).TotalAutoRFChannelCount, group.band(band).TotalManualChannelCount, group.band(band).TotalAutoRFPowerCount, group.band(band).TotalManualChannelCount)
+                gridInfo.Rows.Add(group.Name, group.band(band).TotalSNRClients, group.band(band).ClientHighSNRTotal, group.band(band).ClientLowSNRTotal, group.Aps.Count, group.band(band).TotalAPHighCochannel, group.band(band).TotalAPHighNoise, group.band(band).TotalAPHighUtilization, group.band(band).TotalAutoRFChannelCount, group.band(band).TotalManualChannelCount, group.band(band).TotalAutoRFPowerCount, group.band(band).TotalManualPowerCount)
             End If
         Next
         ShowInfoTab1(gridInfo)
