@@ -486,7 +486,8 @@ Public Class Charts
         ' GDI+ needs the source stream open while a Bitmap built from it is in use, so ms must
         ' outlive the clipboard Bitmap.
         Chart1.SaveImage(ms, ImageFormat.Bmp)
-        Clipboard.SetDataObject(New Bitmap(ms))
+        ' SetImage files it as an image; under Mono, SetDataObject leaves a bare Bitmap with no format.
+        Clipboard.SetImage(New Bitmap(ms))
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
