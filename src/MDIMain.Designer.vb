@@ -260,6 +260,8 @@ Partial Class MDIMain
         '
         'SearchBox
         '
+        Me.SearchBox.AutoSize = False
+        Me.SearchBox.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.SearchBox.Enabled = False
         Me.SearchBox.Name = "SearchBox"
         Me.SearchBox.Size = New System.Drawing.Size(200, 25)
