@@ -55,7 +55,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Public Sub SaveImage(ByVal imageFileName As String, ByVal format As ChartImageFormat)
-            Dim formats As ImageFormat() = {ImageFormat.Jpeg, ImageFormat.Png, ImageFormat.Bmp, ImageFormat.Tiff, ImageFormat.Gif, Nothing, ImageFormat.Emf}
+            Dim formats As ImageFormat() = {ImageFormat.Jpeg, ImageFormat.Png, ImageFormat.Bmp, ImageFormat.Tiff, ImageFormat.Gif, ImageFormat.Emf}
             Using file As New FileStream(imageFileName, FileMode.Create)
                 SaveImage(file, formats(format))
             End Using

@@ -11,21 +11,20 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     <Flags>
     Public Enum LabelAutoFitStyles
-        None = 0
-        DecreaseFont = 2
-        StaggeredLabels = 8
-        LabelsAngleStep30 = 32
-        WordWrap = 128
+        DecreaseFont = 1
+        StaggeredLabels = 2
+        LabelsAngleStep30 = 4
+        WordWrap = 8
     End Enum
 
     Public Enum ScrollBarButtonStyles
-        SmallScroll = 2
+        SmallScroll
     End Enum
 
     Public Enum ScrollType
         SmallIncrement
         SmallDecrement
-        First = 4
+        First
         Last
     End Enum
 
@@ -35,7 +34,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Bmp
         Tiff
         Gif
-        Emf = 6
+        Emf
     End Enum
 
     ''' <summary>A chart element found by its name in the chart's collections.</summary>
@@ -143,14 +142,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Private ReadOnly axis As Axis
 
         Public Property Zoomable As Boolean
-        Public ReadOnly Property Position As Double = Double.NaN
-        Public ReadOnly Property Size As Double = Double.NaN
+        Friend ReadOnly Property Position As Double = Double.NaN
+        Friend ReadOnly Property Size As Double = Double.NaN
 
         Friend Sub New(ByVal axis As Axis)
             Me.axis = axis
         End Sub
 
-        Public ReadOnly Property IsZoomed As Boolean
+        Friend ReadOnly Property IsZoomed As Boolean
             Get
                 Return Not Double.IsNaN(_Size)
             End Get
@@ -194,7 +193,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property Size As Double = 14
     End Class
 
-    ''' <summary>The user cursor and selection settings of an axis, held as set.</summary>
+    ''' <summary>The user cursor and selection settings of a chart area, held as set.</summary>
     Public Class Cursor
         Public Property IsUserEnabled As Boolean
         Public Property IsUserSelectionEnabled As Boolean
