@@ -1,0 +1,108 @@
+Public Class ClassicParserTests
+    Implements IDisposable
+
+    Private configSet As main
+
+    Public Sub New()
+        ' The program shows its MDI parent before any config set.
+        Config_Analyzer.My.MyProject.Forms.MDIMain.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        configSet.Close()
+    End Sub
+
+    Private Sub ShowNode(ByVal text As String)
+        configSet.tvController.SelectedNode = configSet.tvController.Nodes.Find("", True).First(Function(n) n.Text = text)
+    End Sub
+
+    Private Function LoadController(ByVal file As String) As controller
+        configSet = TestSet.Load(file)
+        Return CType(configSet.controllers(1), controller)
+    End Function
+
+    <Fact>
+    Public Sub LoadFillsWlansFlexGroupAndPassesLdap()
+        Dim c = LoadController("classic-wlc.txt")
+
+        Assert.Equal({"corp", "guest"}, c.WLANs.Select(Function(w) w.ssid))
+        Assert.True(c.WLANs(0).WPA2 And c.WLANs(0).WPA2AES And c.WLANs(0).Dot1x)
+        Assert.Equal(1, c.WLANsDictionary(2))
+        ' The FlexConnect section follows LDAP, so the group shows the LDAP section was passed.
+        Dim g As FlexGroup = c.FlexGroups("Store-1")
+        Assert.Equal({"AP-03", "AP-04"}, g.APs.Select(Function(a) a.name))
+        Assert.Equal(configSet.aps.FindIndex(Function(a) a.name = "AP-03"), g.APs(0).id)
+        Assert.Equal(100, g.NativeVlan)
+        Assert.Equal({1, 2}, g.WlanVlans.Select(Function(v) v.wlanID))
+        Assert.Same(g, configSet.Flexgroups.Single())
+        Assert.Equal(g.ID, configSet.aps.Find(Function(a) a.name = "AP-04").FlexGroupID)
+        Assert.Empty(configSet.ParsingGridInfo)
+        ' The controller's WLANs and Flex Groups nodes show them in the info grid.
+        ShowNode("WLANs")
+        Assert.Equal({"corp", "guest"}, configSet.gridInfo.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(3).Value))
+        ShowNode("Flex Groups")
+        Assert.Equal({"Store-1", 2}, {configSet.gridInfo(1, 0).Value, configSet.gridInfo(2, 0).Value})
+    End Sub
+
+    <Fact>
+    Public Sub WlanCheckFiresOnWpaWithWpa2()
+        Dim c = LoadController("classic-wlc.txt")
+
+        Dim wpa = c.messagesEnh.messages.Where(Function(m) m.ID = messages.msg_general_wpawpa2ID).ToList()
+        Assert.Single(wpa)
+        Assert.EndsWith("WLAN: guest", wpa(0).content)
+    End Sub
+
+    <Fact>
+    Public Sub RrmCheckStaysQuietOnDefaultTimersAndOneController()
+        Dim c = LoadController("classic-wlc.txt")
+
+        ' The RRM timer (signal strength interval) is left at its default, and no other controller
+        ' shares the RF group.
+        Dim rrm = {messages.msg_general_RRMTIMERID, messages.msg_general_RRM3600id, messages.msg_general_RRMMatchid, messages.msg_general_PowerThreshodlD, messages.msg_general_ChannelModeID}
+        Assert.DoesNotContain(c.messagesEnh.messages, Function(m) rrm.Contains(m.ID))
+    End Sub
+
+    <Fact>
+    Public Sub ControllerInfoExportWritesOneRowPerController()
+        LoadController("classic-wlc.txt")
+        Dim file As String = Path.Combine(Path.GetTempPath(), "classic-export")
+
+        parsefile.ExportControllerInfo(file, ",")
+
+        Dim lines = IO.File.ReadAllLines(file & "-Controllers.csv")
+        Assert.Equal("Name,Model,Serial Number,Version,Management IP,Up Time,Max APs,APs,Clients,WLANs,Mobility Group,RF Group", lines(1))
+        Assert.Equal("WLC-1,AIR-CT5520-K9,FCH0000A0B1,8.5.140.0,192.0.2.10,12 days 3 hrs 4 mins 5 secs,1500,4,12,2,lab-mobility,lab-rf", lines(3))
+        Assert.Equal(4, lines.Length)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 6: a too-short line, a line without value and a section cut off by the next
+    ''' controller reach the parsing-errors grid with the catalogue's text.
+    ''' </summary>
+    <Fact>
+    Public Sub ParsingErrorsReachTheirGridWithCatalogueText()
+        LoadController("classic-parse-errors.txt")
+
+        For Each id In {messages.msg_line_shortID, messages.msg_line_ValuenotFoundID, messages.msg_incomplete_configID}
+            Dim text As String = messages.messagesClassDB.Find(Function(m) m.ID = id).text
+            Assert.Single(configSet.ParsingGridInfo, Function(r) r.device = "WLC-A" And r.warning.StartsWith(id & parsefile.Delimiter & text))
+        Next
+        Assert.Equal(2, configSet.controllers.Count)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 6: the best-practice detail view names each practice by its catalogue entry.
+    ''' </summary>
+    <Fact>
+    Public Sub BestPracticeDetailsShowCatalogueEntry()
+        LoadController("classic-wlc.txt")
+
+        configSet.ShowBestPracticesAllControllerDetails(1, "General")
+
+        Dim row = configSet.gridInfo.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells(2).Value IsNot Nothing AndAlso r.Cells(2).Value.ToString() = CStr(messages.msg_general_wpawpa2ID))
+        Assert.Equal(messages.msg_general_wpawpa2, row.Cells(3).Value)
+        Assert.Equal("No", row.Cells(1).Value)
+    End Sub
+
+End Class
