@@ -1,6 +1,3 @@
-' The program's modules, My.Settings and messagesDB.xml are shared by every test: one test at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Loads sample files from tests/data into a new config set through MDIMain and
 ''' main.FileProcess, as a reload runs them (FileProcess shows no file dialog then).
