@@ -73,22 +73,79 @@ Public Class DiffTool
         End If
 
         ' Both checks may run, with APs first.
+        Differences.lview.Items.Clear()
         If chkAPs.Checked Then
             CompareAPs()
         End If
         If chkControllers.Checked Then
             CompareControllers()
         End If
+        Differences.MdiParent = MDIMain
+        Differences.Show()
 
 
     End Sub
 
+    ''' <summary>
+    ''' Lists the APs, matched by name, found in one set only or whose model, mode, controller or a
+    ''' radio's channel or power differ.
+    ''' </summary>
     Public Sub CompareAPs()
-
+        Dim index As Integer
+        For Each a As ap In Initial.aps
+            If Final.aps_namelist.TryGetValue(a.name, index) Then
+                Dim b As ap = Final.aps(index)
+                AddDifference("AP", a.name, "Model", a.model, b.model)
+                AddDifference("AP", a.name, "Mode", a.mode, b.mode)
+                AddDifference("AP", a.name, "Controller", a.controller, b.controller)
+                For s As Integer = 0 To 2
+                    AddDifference("AP", a.name, "Slot " & s & " Channel", a.slot(s).Channel, b.slot(s).Channel)
+                    AddDifference("AP", a.name, "Slot " & s & " Power", a.slot(s).Power, b.slot(s).Power)
+                Next
+            Else
+                AddDifference("AP", a.name, "Present", "Yes", "No")
+            End If
+        Next
+        For Each b As ap In Final.aps
+            If Not Initial.aps_namelist.ContainsKey(b.name) Then AddDifference("AP", b.name, "Present", "No", "Yes")
+        Next
     End Sub
 
+    ''' <summary>
+    ''' Lists the controllers, matched by name, found in one set only or whose software version or
+    ''' counts of WLANs, interfaces or APs differ.
+    ''' </summary>
     Public Sub CompareControllers()
+        For Each c As controller In Initial.controllers
+            Dim d As controller = FindController(Final, c.Name)
+            If d Is Nothing Then
+                AddDifference("Controller", c.Name, "Present", "Yes", "No")
+            Else
+                AddDifference("Controller", c.Name, "Software Version", c.Version, d.Version)
+                AddDifference("Controller", c.Name, "WLANs", c.WLANs.Count, d.WLANs.Count)
+                AddDifference("Controller", c.Name, "Interfaces", c.interfaces.Count, d.interfaces.Count)
+                AddDifference("Controller", c.Name, "APs", c.APCount, d.APCount)
+            End If
+        Next
+        For Each d As controller In Final.controllers
+            If FindController(Initial, d.Name) Is Nothing Then AddDifference("Controller", d.Name, "Present", "No", "Yes")
+        Next
+    End Sub
 
+    Private Function FindController(ByVal configSet As main, ByVal name As String) As controller
+        For Each c As controller In configSet.controllers
+            If c.Name = name Then Return c
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Adds a line to the Differences list when the two values differ; Nothing equals "".
+    ''' </summary>
+    Private Sub AddDifference(ByVal type As String, ByVal name As String, ByVal item As String, ByVal initialValue As String, ByVal finalValue As String)
+        If initialValue <> finalValue Then
+            Differences.lview.Items.Add(New ListViewItem(New String() {type, name, item, initialValue, finalValue})).Checked = True
+        End If
     End Sub
 
 
