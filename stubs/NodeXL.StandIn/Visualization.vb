@@ -31,7 +31,7 @@ Namespace Smrf.NodeXL.Visualization.Wpf
         Inherits Panel
 
         Public Property Graph As New Graph
-        Public Property Layout As LayoutBase = New FruchtermanReingoldLayout
+        Public Shadows Property Layout As LayoutBase = New FruchtermanReingoldLayout
         Public Property GraphZoom As Double = 1
         Public Property GraphScale As Double = 1
         Public Property MouseMode As MouseMode = MouseMode.Select
