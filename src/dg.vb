@@ -185,8 +185,8 @@ Public Class dg
 
             For i = 0 To MDIMain.CurrentConfigSet.aps.Count - 1
                 ' Item 0 is "All APs", so index 0 disables the group filter; any other item is
-                ' matched against the AP's group name.
-                If Me.cmbAPlist.SelectedIndex = 0 Or MDIMain.CurrentConfigSet.aps(i).groupname = Me.cmbAPlist.SelectedItem Then
+                ' matched against the AP's group name, lower-cased as the APGroupDic keys are.
+                If Me.cmbAPlist.SelectedIndex = 0 Or LCase(MDIMain.CurrentConfigSet.aps(i).groupname) = Me.cmbAPlist.SelectedItem Then
                     SeemeVertex = New Vertex()
                     ' Index 5 ("Power") matches no case, so those vertices get no shape or radius
                     ' here.
