@@ -72,8 +72,8 @@ Public Class DiffTool
             Exit Sub
         End If
 
-        ' Both checks may run, with APs first.
         Differences.lview.Items.Clear()
+        ' Both checks may run, with APs first.
         If chkAPs.Checked Then
             CompareAPs()
         End If
@@ -82,6 +82,7 @@ Public Class DiffTool
         End If
         Differences.MdiParent = MDIMain
         Differences.Show()
+        Differences.BringToFront()
 
 
     End Sub
