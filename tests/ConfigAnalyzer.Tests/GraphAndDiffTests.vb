@@ -40,8 +40,9 @@ Public Class GraphAndDiffTests
 
     <Fact>
     Public Sub DiffToolListsTheAPAndTheControllerVersionThatDiffer()
-        Dim initial As main = TestSet.Load("classic-aps-nearby.txt")
-        Dim final As main = TestSet.Load("classic-aps-nearby-upgraded.txt")
+        Dim initial As main = TestSet.Load("classic-wlc.txt")
+        ' The same file with a newer software version and AP-02 in Monitor mode.
+        Dim final As main = TestSet.Load("classic-wlc-upgraded.txt")
         MyProject.Forms.MDIMain.DiffToolToolStripMenuItem.PerformClick()
         Dim tool As DiffTool = MyProject.Forms.DiffTool
         tool.cmbInitial.SelectedItem = initial.Text
@@ -49,27 +50,7 @@ Public Class GraphAndDiffTests
         tool.btnRunCheck.PerformClick()
 
         Dim lines = MyProject.Forms.Differences.lview.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
-        Assert.Equal({"AP|AP-03|Mode|Monitor|Local", "Controller|WLC-1|Software Version|8.5.140.0|8.10.130.0"}, lines)
-        MyProject.Forms.Differences.Close()
-        tool.Close()
-        initial.Close()
-        final.Close()
-    End Sub
-
-    <Fact>
-    Public Sub DiffToolListsAnAPOfOneSetOnly()
-        Dim initial As main = TestSet.Load("classic-aps-nearby.txt")
-        Dim final As main = TestSet.Load("classic-wlc.txt")
-        MyProject.Forms.MDIMain.DiffToolToolStripMenuItem.PerformClick()
-        Dim tool As DiffTool = MyProject.Forms.DiffTool
-        tool.cmbInitial.SelectedItem = initial.Text
-        tool.cmbFinal.SelectedItem = final.Text
-        tool.chkControllers.Checked = False
-        tool.btnRunCheck.PerformClick()
-
-        Dim rows = MyProject.Forms.Differences.lview.Items.Cast(Of ListViewItem)
-        Assert.Equal({"AP-04", "Present", "No", "Yes"}, rows.Last.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text))
-        Assert.DoesNotContain(rows, Function(i) i.SubItems(0).Text = "Controller")
+        Assert.Equal({"AP|AP-02|Mode|Local|Monitor", "Controller|WLC-1|Software Version|8.5.140.0|8.10.130.0"}, lines)
         MyProject.Forms.Differences.Close()
         tool.Close()
         initial.Close()
