@@ -33,7 +33,7 @@ Public Class GraphAndDiffTests
         graph.cmbAPlist.SelectedItem = "floor-1"
         graph.Button1.PerformClick()
         Assert.Equal({"AP-01", "AP-02"}, CType(graph.ElementHost1.Child, NodeXLControl).Graph.Vertices.Select(Function(v) v.Name))
-        Assert.False(MyProject.Forms.ErrorBox.Visible)
+        Assert.False(MyProject.Forms.ErrorBox.Visible, MyProject.Forms.ErrorBox.lblHeading.Text & MyProject.Forms.ErrorBox.txtDetails.Text)
         graph.Close()
         configSet.Close()
     End Sub
