@@ -1,0 +1,107 @@
+''' <summary>
+''' The controller tree of a loaded classic set: a node is selected as a click selects it
+''' (main.22.vb / main.23.vb dispatch), then gridInfo is read.
+''' </summary>
+Public Class ControllerViewTests
+
+    Public Sub New()
+        Config_Analyzer.My.MyProject.Forms.MDIMain.Show()
+    End Sub
+
+    Private Shared Sub SelectNode(ByVal configSet As main, ByVal ParamArray path() As String)
+        Dim nodes As TreeNodeCollection = configSet.tvController.Nodes
+        Dim found As TreeNode = Nothing
+        For Each text As String In path
+            found = nodes.Cast(Of TreeNode).First(Function(n) n.Text = text)
+            nodes = found.Nodes
+        Next
+        configSet.tvController.SelectedNode = found
+    End Sub
+
+    Private Shared Function Column(ByVal configSet As main, ByVal index As Integer) As List(Of String)
+        Return configSet.gridInfo.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(index).Value)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub FlexGroupApsNodeListsTheGroupsAPs()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+
+        SelectNode(configSet, "Controllers", "WLC-1", "Flex Groups", "Flex Group APs")
+
+        Assert.Equal("Flex Group Aps", configSet.lblInfo.Text)
+        Assert.Equal({"AP-03", "AP-04"}, Column(configSet, 2))
+        Assert.Equal({"Store-1", "Store-1"}, Column(configSet, 1))
+        configSet.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The WLAN-VLAN maps of the FlexConnect APs announce their node in the AP Flex Summary.
+    ''' </summary>
+    <Fact>
+    Public Sub ApFlexSummaryListsTheApsWlanVlanMaps()
+        Dim parent As MDIMain = Config_Analyzer.My.MyProject.Forms.MDIMain
+        parent.CheckFlex = True
+        Try
+            Dim configSet As main = TestSet.Load("classic-wlc.txt")
+
+            SelectNode(configSet, "Access Points", "AP Flex Summary", "Flex AP Wlan Vlan Maps")
+
+            Assert.Equal({"AP-03", "AP-03", "AP-04", "AP-04"}, Column(configSet, 1))
+            Assert.Equal({"1", "2", "1", "2"}, Column(configSet, 2))
+            Assert.Equal("Group-specific", configSet.gridInfo(4, 0).Value)
+            configSet.Close()
+        Finally
+            parent.CheckFlex = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ControllerNodeShowsTheControllersInformation()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        SelectNode(configSet, "Controllers", "WLC-1", "Ports")
+
+        SelectNode(configSet, "Controllers", "WLC-1")
+
+        Dim value = Function(label As String) configSet.gridInfo.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells(1).Value = label).Cells(2).Value
+        Assert.Equal("Controller: WLC-1", configSet.gridInfo(0, 0).Value)
+        Assert.Equal("AIR-CT5520-K9", value("Model: "))
+        Assert.Equal("8.5.140.0", value("Version:"))
+        Assert.Equal("192.0.2.10", value("Management IP: "))
+        Assert.Equal(1500, value("Max APs supported:"))
+        Assert.Equal(4, value("Number of APs:"))
+        Assert.Equal("lab-mobility", value("Mobility Group: "))
+        ' EAP timers the file does not hold add no row.
+        Assert.DoesNotContain("EAP-Request Max Retries: ", Column(configSet, 1))
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub InterfaceNodeSelectsItsRow()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+
+        SelectNode(configSet, "Controllers", "WLC-1", "Interfaces", "corp-data")
+
+        Assert.Equal("Interfaces", configSet.lblInfo.Text)
+        Assert.Equal({"management", "corp-data", "guest"}, Column(configSet, 1))
+        Assert.Equal(1, configSet.gridInfo.CurrentCell.RowIndex)
+        Assert.Equal("corp-data", configSet.gridInfo.CurrentCell.Value)
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BestPracticesNodeSummarisesTheCategories()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+
+        SelectNode(configSet, "Controllers", "WLC-1", "Best Practices")
+
+        Dim general = configSet.gridInfo.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells(1).Value = "General")
+        Dim bp As BestPractices = CType(configSet.controllers(1), controller).BestPractices
+        Assert.Equal(bp.GeneralCompliance & "%", general.Cells(2).Value)
+        ' Passed plus failed make the enabled checks of the category.
+        Assert.Equal(general.Cells(3).Value, general.Cells(4).Value + general.Cells(5).Value)
+        Assert.Equal(bp.totalGeneralEnabled, general.Cells(5).Value)
+        Assert.Equal("Total:", configSet.gridInfo(0, configSet.gridInfo.Rows.Count - 1).Value)
+        configSet.Close()
+    End Sub
+
+End Class
