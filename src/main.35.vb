@@ -88,7 +88,8 @@ Partial Public Class main
             If item(1) <> -1 Then gridInfo.Rows.Add(New Object() {"", item(0), item(1)})
         Next
 
-        gridInfo.AutoResizeRows()
+        ' No AutoResizeRows: under Mono it sizes the rows by the grid's own font, too low for the
+        ' 15-point title, which is then not drawn.
         ShowInfoTab1(gridInfo)
         StopWait()
     End Sub
