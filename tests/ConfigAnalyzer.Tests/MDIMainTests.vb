@@ -63,6 +63,10 @@ Public Class MDIMainTests
         Assert.True(parent.CheckSecurity)
         Assert.Equal(before + 1, parent.ConfigSetCount)
         parent.CurrentConfigSet.Close()
+        ' The audit types chosen stay for the loads of later tests otherwise.
+        parent.CheckSecurity = False
+        parent.DoSiteSummary = False
+        parent.DisplaySiteSummary = False
     End Sub
 
     <Fact>
