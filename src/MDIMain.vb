@@ -9,7 +9,6 @@ Public Class MDIMain
     Public BestPracticesLists As New BestPracticesEnableLists
     Public NGBestPracticesLists As New BestPracticesEnableLists
     'Audit types chosen in checkstoapply
-    Public CheckVoiceCisco As Boolean = False
     Public CheckVoiceVocera As Boolean = False
     Public CheckVoiceSpectralink As Boolean = False
     Public CheckVoiceCalranex As Boolean = False

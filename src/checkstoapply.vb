@@ -4,12 +4,12 @@ Public Class checkstoapply
 
         ' With voice unchecked, all vendor flags are cleared whatever radio is selected.
         If chkVoice.Checked Then
-            MDIMain.CheckVoiceCisco = radChecksType.Checked
+            MDIMain.CheckVoiceCalranex = radChecksType.Checked
             MDIMain.CheckVoiceVocera = radChecksType2.Checked
             MDIMain.CheckVoiceSpectralink = radChecksType3.Checked
 
         Else
-            MDIMain.CheckVoiceCisco = False
+            MDIMain.CheckVoiceCalranex = False
             MDIMain.CheckVoiceVocera = False
             MDIMain.CheckVoiceSpectralink = False
         End If

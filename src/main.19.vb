@@ -107,7 +107,7 @@ Partial Public Class main
                     gridInfo.Rows.Add("Compliance Level: ", String.Format("{0:##0}", controllers(index).BestPractices.RFCompliance) & "%")
                     gridInfo.Rows(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New System.Drawing.Font("Arial", 15, FontStyle.Regular)
 
-                Case "Voice - Cisco"
+                Case "Voice - Calranex"
                     ShowBPDetails(MDIMain.BestPracticesLists.Voice, controllers(index).BestPractices.Voice, index)
                     gridInfo.Rows.Add("Compliance Level: ", String.Format("{0:##0}", controllers(index).BestPractices.voiceCompliance) & "%")
                     gridInfo.Rows(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New System.Drawing.Font("Arial", 15, FontStyle.Regular)

@@ -35,7 +35,7 @@ Partial Public Class main
         If My.Forms.MDIMain.BestPracticesLists.RF.Count > 0 Then
             gridInfo.Rows.Add("", "RF", String.Format("{0:##0}", bestpracticessummary.RFCompliance) & "%")
         End If
-        If My.Forms.MDIMain.BestPracticesLists.Voice.Count > 0 And My.Forms.MDIMain.CheckVoiceCisco Then
+        If My.Forms.MDIMain.BestPracticesLists.Voice.Count > 0 And My.Forms.MDIMain.CheckVoiceCalranex Then
             gridInfo.Rows.Add("", "Voice- Cisco", String.Format("{0:##0}", bestpracticessummary.voiceCompliance) & "%")
         End If
         If My.Forms.MDIMain.BestPracticesLists.Spectralink.Count > 0 And My.Forms.MDIMain.CheckVoiceSpectralink Then

@@ -125,7 +125,7 @@ Partial Public Class main
                 Call parsefile.refreshBestPractices()
                 Call ShowBestPracticesAllControllers()
                 Exit Select
-            Case "AP", "General", "Mobility", "RF", "Voice - Cisco", "Voice - Spectralink", _
+            Case "AP", "General", "Mobility", "RF", "Voice - Calranex", "Voice - Spectralink", _
                  "Voice - Vocera", "Mesh", "Flex", "BYOD", "Security"
                 ' The category label itself is passed on, so these labels must match what the
                 ' details view expects.

@@ -115,7 +115,7 @@ Partial Public Class main
             Case "Best Practices"
                 parsefile.refreshBestPractices()
                 Call ShowNGBestPracticesController(tvController.SelectedNode.Parent.Tag)
-            Case "AP", "General", "Mobility", "RF", "Voice - Cisco", "Voice - Spectralink", "Voice - Vocera", "Mesh", "Flex", "BYOD", "Security"
+            Case "AP", "General", "Mobility", "RF", "Voice - Calranex", "Voice - Spectralink", "Voice - Vocera", "Mesh", "Flex", "BYOD", "Security"
                 parsefile.refreshBestPractices()
                 Call ShowNGBestPracticesAllControllerDetails(tvController.SelectedNode.Parent.Tag, tvController.SelectedNode.Text)
             Case Else

@@ -123,7 +123,7 @@ Partial Public Class main
                 New Object() {"General", True, countBestPracticesEnabled("General", c, lists.General), bp.GeneralCompliance, bp.totalGeneralEnabled},
                 New Object() {"Mobility", True, countBestPracticesEnabled("Mobility", c, lists.Mobility), bp.MobilityCompliance, bp.totalMobilityEnabled},
                 New Object() {"RF", True, countBestPracticesEnabled("RF", c, lists.RF), bp.RFCompliance, bp.totalRFEnabled},
-                New Object() {"Voice- Cisco", MDIMain.CheckVoiceCisco, countBestPracticesEnabled("Voice", c, lists.Voice), bp.voiceCompliance, bp.totalVoiceEnabled},
+                New Object() {"Voice - Calranex", MDIMain.CheckVoiceCalranex, countBestPracticesEnabled("Voice", c, lists.Voice), bp.voiceCompliance, bp.totalVoiceEnabled},
                 New Object() {"Spectralink", MDIMain.CheckVoiceSpectralink, countBestPracticesEnabled("Spectralink", c, lists.Spectralink), bp.SpectralinkCompliance, bp.totalSpectralinkEnabled},
                 New Object() {"Vocera", MDIMain.CheckVoiceVocera, countBestPracticesEnabled("Vocera", c, lists.Vocera), bp.VoceraCompliance, bp.totalVoceraEnabled},
                 New Object() {"Mesh", MDIMain.CheckMesh, countBestPracticesEnabled("Mesh", c, lists.Mesh), bp.MeshCompliance, bp.totalMeshEnabled},

@@ -138,8 +138,8 @@ Partial Public Class main
                     If MDIMain.NGBestPracticesLists.General.Count > 0 Then nodeDevice.Nodes.Add("", "General")
                     If MDIMain.NGBestPracticesLists.Mobility.Count > 0 Then nodeDevice.Nodes.Add("", "Mobility")
                     ' And evaluates both sides, so the Voice list must exist even when
-                    ' CheckVoiceCisco is off; the same holds for Security below.
-                    If MDIMain.CheckVoiceCisco And MDIMain.NGBestPracticesLists.Voice.Count > 0 Then nodeDevice.Nodes.Add("", "Voice - Cisco")
+                    ' CheckVoiceCalranex is off; the same holds for Security below.
+                    If MDIMain.CheckVoiceCalranex And MDIMain.NGBestPracticesLists.Voice.Count > 0 Then nodeDevice.Nodes.Add("", "Voice - Calranex")
                     If MDIMain.CheckSecurity And MDIMain.NGBestPracticesLists.Security.Count > 0 Then nodeDevice.Nodes.Add("", "Security")
                 Next
                 'Workaround of Datagridview refresh.

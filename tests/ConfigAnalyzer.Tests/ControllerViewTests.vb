@@ -104,4 +104,23 @@ Public Class ControllerViewTests
         configSet.Close()
     End Sub
 
+    <Fact>
+    Public Sub VoiceAuditChosenShowsTheVoiceCategoryDetails()
+        ' The checks dialog's voice choice, as its OK button records it.
+        Dim checks As New checkstoapply
+        checks.Show()
+        checks.chkVoice.Checked = True
+        checks.radChecksType.Checked = True
+        checks.OK_Button.PerformClick()
+        Try
+            Dim configSet As main = TestSet.Load("classic-wlc.txt")
+            SelectNode(configSet, "Controllers", "WLC-1", "Best Practices", "Voice - Calranex")
+            Dim voice As Integer = CType(configSet.controllers(1), controller).BestPractices.voiceCompliance
+            Assert.Equal(voice & "%", configSet.gridInfo(1, configSet.gridInfo.Rows.Count - 1).Value)
+            configSet.Close()
+        Finally
+            Config_Analyzer.My.MyProject.Forms.MDIMain.CheckVoiceCalranex = False
+        End Try
+    End Sub
+
 End Class
