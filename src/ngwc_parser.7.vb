@@ -372,9 +372,9 @@ Partial Module ngwc_parser
                                     ' Slot 0 counts go to the B totals and any other slot to the A
                                     ' totals. toRSSILevel maps the dB value to a bucket index.
                                     If slot = 0 Then
-                                        MDIMain.CurrentConfigSet.ngcontrollers.Item(MDIMain.CurrentConfigSet.controllers.Count).ClientSignalStregthB(toRSSILevel(rssil.dB)) += rssil.Client_Count
+                                        MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).ClientSignalStregthB(toRSSILevel(rssil.dB)) += rssil.Client_Count
                                     Else
-                                        MDIMain.CurrentConfigSet.ngcontrollers.Item(MDIMain.CurrentConfigSet.controllers.Count).ClientSignalStregthA(toRSSILevel(rssil.dB)) += rssil.Client_Count
+                                        MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).ClientSignalStregthA(toRSSILevel(rssil.dB)) += rssil.Client_Count
 
                                     End If
 
@@ -402,9 +402,9 @@ Partial Module ngwc_parser
                                     ' As with RSSI, slot 0 feeds the B totals and other slots feed
                                     ' the A totals.
                                     If slot = 0 Then
-                                        MDIMain.CurrentConfigSet.ngcontrollers.Item(MDIMain.CurrentConfigSet.controllers.Count).ClientSNRB(toSNRLevel(snr.dB)) += snr.Client_Count
+                                        MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).ClientSNRB(toSNRLevel(snr.dB)) += snr.Client_Count
                                     Else
-                                        MDIMain.CurrentConfigSet.ngcontrollers.Item(MDIMain.CurrentConfigSet.controllers.Count).ClientSNRA(toSNRLevel(snr.dB)) += snr.Client_Count
+                                        MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).ClientSNRA(toSNRLevel(snr.dB)) += snr.Client_Count
 
                                     End If
 

@@ -66,4 +66,19 @@ Public Class NextGenParserTests
         Return configSet.gridInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = label).Cells(2).Value.ToString()
     End Function
 
+    ''' <summary>
+    ''' A set that holds a classic controller too: the next-generation client counts still go to
+    ''' the next-generation controller.
+    ''' </summary>
+    <Fact>
+    Public Sub ShowTechBesideAClassicControllerKeepsItsClientCounts()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt")
+        Dim wlc = configSet.ngcontrollers(0)
+        Assert.Equal(1, configSet.controllers.Count)
+        ' The 2.4 GHz RSSI lines of the sample: 1 + 2 + 1 clients.
+        Assert.Equal(4, wlc.ClientSignalStregthB.Sum())
+        Assert.DoesNotContain(wlc.messagesenh, Function(m) m.ID = msg_exceptionID)
+        configSet.Close()
+    End Sub
+
 End Class
