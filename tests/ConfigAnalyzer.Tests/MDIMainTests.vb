@@ -88,4 +88,27 @@ Public Class MDIMainTests
         second.Close()
     End Sub
 
+    <Fact>
+    Public Sub SettingsMenusOpenTheirDialogs()
+        Dim parent As MDIMain = MyProject.Forms.MDIMain
+        parent.Show()
+        Assert.IsType(Of generalsettings)(CloseModal(Sub() parent.GeneralSettingsToolStripMenuItem.PerformClick()))
+        Assert.IsType(Of AuditSettings)(CloseModal(Sub() parent.AuditSettingsToolStripMenuItem.PerformClick()))
+        Assert.IsType(Of ApplicationSettings)(CloseModal(Sub() parent.ApplicationSettingsToolStripMenuItem.PerformClick()))
+    End Sub
+
+    <Fact>
+    Public Sub ReportCenterListsTheReportTypes()
+        Dim parent As MDIMain = MyProject.Forms.MDIMain
+        parent.Show()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        parent.toolReportCenter.PerformClick()
+        Dim center As ReportCenter = MyProject.Forms.ReportCenter
+        Assert.True(center.Visible)
+        Assert.Equal(17, center.cmbReportType.Items.Count)
+        Assert.Equal("&Generated Warnings (HTML)", center.cmbReportType.SelectedItem)
+        center.Close()
+        configSet.Close()
+    End Sub
+
 End Class
