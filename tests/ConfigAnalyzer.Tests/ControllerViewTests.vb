@@ -123,4 +123,29 @@ Public Class ControllerViewTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub EveryTreeNodeShowsItsViewWithoutError()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt")
+        Dim box As ErrorBox = Config_Analyzer.My.MyProject.Forms.ErrorBox
+        Dim failed As New List(Of String)
+        Dim count As Integer = 0
+        For Each tree As TreeView In {configSet.tvController, configSet.tvNearby}
+            Dim pending As New Queue(Of TreeNode)(tree.Nodes.Cast(Of TreeNode))
+            Do While pending.Count > 0
+                Dim node As TreeNode = pending.Dequeue()
+                For Each child As TreeNode In node.Nodes
+                    pending.Enqueue(child)
+                Next
+                box.Hide()
+                tree.SelectedNode = node
+                count += 1
+                If box.Visible Then failed.Add(node.FullPath & ": " & box.lblHeading.Text & " " & box.lblMessage.Text)
+            Loop
+        Next
+        box.Hide()
+        Assert.True(count > 100)
+        Assert.Empty(failed)
+        configSet.Close()
+    End Sub
+
 End Class
