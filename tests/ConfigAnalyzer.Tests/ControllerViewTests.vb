@@ -148,4 +148,36 @@ Public Class ControllerViewTests
         configSet.Close()
     End Sub
 
+    <Fact>
+    Public Sub DoubleClickOnARuleTogglesItAndRedraws()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        Dim lists As BestPracticesEnableLists = Config_Analyzer.My.MyProject.Forms.MDIMain.BestPracticesLists
+        SelectNode(configSet, "Controllers", "WLC-1", "Best Practices", "General")
+        ' The first rule row: below the header row, in the Compliant column.
+        configSet.gridInfo.CurrentCell = configSet.gridInfo(1, 2)
+        Dim id As Integer = configSet.gridInfo(2, 2).Value
+        Dim rule As BestPracticesEnable = lists.General.First(Function(b) b.bestPracticesID = id)
+        Assert.True(rule.bestPracticesEnabled)
+        ' The confirmation box is answered Yes.
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        Dim yes = open.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                                        If open.Modal AndAlso yes IsNot Nothing Then
+                                            answer.Stop()
+                                            yes.PerformClick()
+                                        End If
+                                    Next
+                                End Sub
+        answer.Start()
+        Try
+            GetType(DataGridView).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(configSet.gridInfo, {EventArgs.Empty})
+            Assert.False(rule.bestPracticesEnabled)
+            Assert.Equal("Best Practices Details - Controller: WLC-1", configSet.lblInfo.Text)
+        Finally
+            rule.bestPracticesEnabled = True
+            configSet.Close()
+        End Try
+    End Sub
+
 End Class
