@@ -528,5 +528,13 @@ Partial Public Class main
             tvController.SelectedNode = e.Node
         End If
     End Sub
+    '****************************************************
+    Private Sub tvController_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvController.MouseDown
+        ' Mono opens the context menu before NodeMouseClick: the node is selected here, before
+        ' mnuControllerTree_Opening enables the items for it.
+        If e.Button = Windows.Forms.MouseButtons.Right AndAlso tvController.GetNodeAt(e.X, e.Y) IsNot Nothing Then
+            tvController.SelectedNode = tvController.GetNodeAt(e.X, e.Y)
+        End If
+    End Sub
 
 End Class

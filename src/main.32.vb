@@ -204,9 +204,9 @@ Partial Public Class main
         If apname <> "" Then
             found = ap_functions.FindApByName(apname, False)
             If found <> -1 Then
-                ' AP nodes in the controller tree sit under its second root, and their Tags are
-                ' aps indices.
-                For Each apnode As TreeNode In tvController.Nodes(1).Nodes
+                ' AP nodes in the controller tree carry the key "Access Points" (the first of them
+                ' under "Configuration"), and their Tags are aps indices.
+                For Each apnode As TreeNode In tvController.Nodes.Find("Access Points", True)
                     If apnode.Tag = found Then
                         tvController.SelectedNode = apnode
                         ShowApInfo(aps(found))
@@ -227,7 +227,7 @@ Partial Public Class main
         If macapinfo <> "" Then
             found = ap_functions.FindAPbyRadioMac(macapinfo)
             If found <> -1 Then
-                For Each apnode As TreeNode In tvController.Nodes(1).Nodes
+                For Each apnode As TreeNode In tvController.Nodes.Find("Access Points", True)
                     If apnode.Tag = found Then
                         tvController.SelectedNode = apnode
                         ShowApInfo(aps(found))
@@ -449,15 +449,18 @@ Partial Public Class main
     End Sub
 
     Private Sub mnuHideWarnings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHideWarnings.Click
-        If gridGlobalWarnings.CurrentCellAddress.X > -1 Then
-            gridGlobalWarnings.Columns(gridGlobalWarnings.CurrentCellAddress.X).Visible = False
+        ' mnuWarnings serves the AP messages grid too: the grid on the tab shown is the one meant.
+        Dim grid As DataGridView = If(gridAPMessages.Visible, gridAPMessages, gridGlobalWarnings)
+        If grid.CurrentCellAddress.X > -1 Then
+            grid.Columns(grid.CurrentCellAddress.X).Visible = False
         End If
     End Sub
 
     Private Sub mnuShowWarnings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles mnuShowWarnings.Click
-        For column = 0 To gridGlobalWarnings.Columns.Count - 1
-            gridGlobalWarnings.Columns(column).Visible = True
+        Dim grid As DataGridView = If(gridAPMessages.Visible, gridAPMessages, gridGlobalWarnings)
+        For column = 0 To grid.Columns.Count - 1
+            grid.Columns(column).Visible = True
         Next
     End Sub
 
@@ -533,11 +536,12 @@ Partial Public Class main
         End If
     End Sub
     Private Sub ToolStripMenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem11.Click
-        If gridGlobalWarnings.GetCellCount(DataGridViewElementStates.Selected) > 0 Then
+        Dim grid As DataGridView = If(gridAPMessages.Visible, gridAPMessages, gridGlobalWarnings)
+        If grid.GetCellCount(DataGridViewElementStates.Selected) > 0 Then
             Try
-                gridGlobalWarnings.SelectAll()
-                gridGlobalWarnings.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableAlwaysIncludeHeaderText
-                Clipboard.SetDataObject(gridGlobalWarnings.GetClipboardContent())
+                grid.SelectAll()
+                grid.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableAlwaysIncludeHeaderText
+                Clipboard.SetDataObject(grid.GetClipboardContent())
             Catch ex As System.Runtime.InteropServices.ExternalException
                 ErrorBox.notify("Internal Error", "Error while copying information to clipboard",
                                                               "Please send config file to support@mail.example, and description of steps to reproduce", "")

@@ -261,7 +261,8 @@ Partial Public Class main
     End Sub
 
     Private Sub gridInfo_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles gridInfo.MouseClick
-        If e.Button = Windows.Forms.MouseButtons.Right Then
+        ' A view that gives gridInfo its own menu (the WLANs' mnuWLAN) has it open already.
+        If e.Button = Windows.Forms.MouseButtons.Right And gridInfo.ContextMenuStrip Is Nothing Then
             mnuGridInfo.Show(Cursor.Position)
         End If
     End Sub
