@@ -76,8 +76,10 @@ Partial Public Class main
                 For i = 0 To gridGlobalWarnings.RowCount - 1
                     If IsNothing(tvController.SelectedNode.Text) = False Then
                         If CStr(tvController.SelectedNode.Text) = gridGlobalWarnings.Item(1, i).FormattedValue Then
-                            gridGlobalWarnings.CurrentCell = gridGlobalWarnings.Item(1, i)
+                            ' The tab first: Mono moves the current cell to the first one when the
+                            ' grid is shown for the first time.
                             tbControllers.SelectedTab = tbWarnings
+                            gridGlobalWarnings.CurrentCell = gridGlobalWarnings.Item(1, i)
                             Exit Sub
                         End If
                     End If

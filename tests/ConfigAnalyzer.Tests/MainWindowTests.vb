@@ -54,6 +54,68 @@ Public Class MainWindowTests
         configSet.Close()
     End Sub
 
+    <Fact>
+    Public Sub WarningsMenuActsOnTheGridShownAndAControllerJumpsToItsWarnings()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        ' The menu the global and the AP messages grids share acts on the AP one on its tab.
+        configSet.tbControllers.SelectedTab = configSet.tbAPMessages
+        configSet.gridAPMessages.CurrentCell = configSet.gridAPMessages(2, 0)
+        configSet.mnuHideWarnings.PerformClick()
+        Assert.False(configSet.gridAPMessages.Columns(2).Visible)
+        Assert.True(configSet.gridGlobalWarnings.Columns(2).Visible)
+        configSet.mnuShowWarnings.PerformClick()
+        Assert.True(configSet.gridAPMessages.Columns(2).Visible)
+        configSet.ToolStripMenuItem11.PerformClick()
+        Assert.StartsWith(vbTab & "Type" & vbTab & "Device" & vbTab & "Category" & vbTab & "Message" & Environment.NewLine & vbTab & "AP" & vbTab & "AP-01", Clipboard.GetText())
+
+        ' "Show Warnings" on a red controller node does what a double-click on it does.
+        configSet.tbControllers.SelectedTab = configSet.TabPage1
+        configSet.tvController.SelectedNode = configSet.tvController.Nodes(0).Nodes(0)
+        configSet.ShowWarningControllersMenu.PerformClick()
+        Assert.Same(configSet.tbWarnings, configSet.tbControllers.SelectedTab)
+        Assert.Equal("WLC-1", configSet.gridGlobalWarnings.CurrentCell.FormattedValue)
+        configSet.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PowerFilterColumnHidingAndFindApByName()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        ShowNearbyOfFirstAP(configSet)
+        ' Only neighbours heard above -60 dBm: AP-02 at -52 and -58.
+        configSet.numFilterPower.Value = -60
+        Assert.Equal({"AP-02", "AP-02"}, configSet.gridNeighbors.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        Answer("AP-04", Sub() configSet.FindApByNameToolStripMenuItem1.PerformClick())
+        Assert.Equal("AP-04", configSet.tvNearby.SelectedNode.Text)
+
+        configSet.tbControllers.SelectedTab = configSet.TabPage1
+        Answer("AP-03", Sub() configSet.ControllerFindApByNameToolStripMenuItem.PerformClick())
+        Assert.Equal("Access Points\Configuration\AP-03", configSet.tvController.SelectedNode.FullPath)
+        Assert.Equal("AP-03", configSet.gridAps.CurrentRow.Cells("colApName").Value)
+        configSet.HideColumnToolStripMenuItem.PerformClick()
+        Assert.False(configSet.gridAps.Columns("colApName").Visible)
+        configSet.ShowDefaultViewToolStripMenuItem.PerformClick()
+        Assert.True(configSet.gridAps.Columns("colApName").Visible)
+        configSet.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Runs an action that asks with InputBox and answers it with the text, as a user types it.
+    ''' </summary>
+    Private Shared Sub Answer(ByVal text As String, ByVal action As Action)
+        Dim typist As New Timer With {.Interval = 200}
+        AddHandler typist.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        If open.Modal Then
+                                            typist.Stop()
+                                            open.Controls.OfType(Of TextBox).First().Text = text
+                                            open.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                        End If
+                                    Next
+                                End Sub
+        typist.Start()
+        action()
+    End Sub
+
     Private Sub ShowNearbyOfFirstAP(ByVal configSet As main)
         configSet.tbControllers.SelectedTab = configSet.TabPage2
         configSet.tvNearby.Nodes(0).Expand()
