@@ -119,7 +119,12 @@ Public Class ControllerViewTests
             Assert.Equal(voice & "%", configSet.gridInfo(1, configSet.gridInfo.Rows.Count - 1).Value)
             configSet.Close()
         Finally
-            Config_Analyzer.My.MyProject.Forms.MDIMain.CheckVoiceCalranex = False
+            ' The dialog's other choices go back too, for the loads of later tests.
+            With Config_Analyzer.My.MyProject.Forms.MDIMain
+                .CheckVoiceCalranex = False
+                .DoSiteSummary = False
+                .DisplaySiteSummary = False
+            End With
         End Try
     End Sub
 

@@ -160,6 +160,7 @@ Public Class ReportTests
         Dim s = MySettings.Default
         s.ExportWarnings = True : s.exportAPList = True : s.ExportNearby = True : s.ExportSeeme = True : s.ExportControllerInfo = True : s.exportRFSummary = True
         MyProject.Forms.MDIMain.DoSiteSummary = True
+        MyProject.Forms.MDIMain.DisplaySiteSummary = False
         Try
             TestSet.Load(loaded).Close()
         Finally
