@@ -26,11 +26,16 @@ Partial Module ngwc_parser
                 ' Matched on the first 30 characters, padding included: the mode line and the
                 ' leader line share their first 29.
                 Select Case Left(parser.text_line, 30)
-                    Case "  Transmit Power Assignment Mo" : NGLineValue(Mode)
-                    Case "  Transmit Power Update Interv" : NGLineValue(Interval)
-                    Case "  Transmit Power Threshold    " : NGLineValue(Threshold)
-                    Case "  Min Transmit Power          " : NGLineValue(MinPower)
-                    Case "  Max Transmit Power          " : NGLineValue(MaxPower)
+                    Case "  Transmit Power Assignment Mo"
+                        NGLineValue(Mode)
+                    Case "  Transmit Power Update Interv"
+                        NGLineValue(Interval)
+                    Case "  Transmit Power Threshold    "
+                        NGLineValue(Threshold)
+                    Case "  Min Transmit Power          "
+                        NGLineValue(MinPower)
+                    Case "  Max Transmit Power          "
+                        NGLineValue(MaxPower)
                 End Select
             Loop Until parser.EndofFile
             MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(10006, "Error: Section delimiter not found. Reached end of file in Show txpower"))
@@ -50,14 +55,24 @@ Partial Module ngwc_parser
                     If InStr(parser.text_line, "*** show ") > 0 Or InStr(parser.text_line, "------------------ s") > 0 Then Exit Sub
 
                     Select Case Left(parser.text_line, 33)
-                        Case "  802.11a Coverage Hole Detection" : NGLineValue(.CHDEnable5)
-                        Case "  802.11a Coverage Voice Packet C" : NGLineValue(.CHDVoicePacketCount5)
-                        Case "  802.11a Coverage Voice Packet P" : NGLineValue(.CHDVoicePacketPercentage5)
-                        Case "  802.11a Coverage Voice RSSI Thr" : NGLineValue(.CHDVoicePacketRSSI5)
-                        Case "  802.11a Coverage Data Packet Co" : NGLineValue(.CHDDataPacketCount5)
-                        Case "  802.11a Coverage Data Packet Pe" : NGLineValue(.CHDDataPacketPercentage5)
-                        Case "  802.11a Coverage Data RSSI Thre" : NGLineValue(.CHDDataPacketRSSI5)
-                        Case "  802.11a Global client minimum e" : NGLineValue(.CHDClients5) : .Section5Coverage = True
+                        Case "  802.11a Coverage Hole Detection"
+                            NGLineValue(.CHDEnable5)
+                        Case "  802.11a Coverage Voice Packet C"
+                            NGLineValue(.CHDVoicePacketCount5)
+                        Case "  802.11a Coverage Voice Packet P"
+                            NGLineValue(.CHDVoicePacketPercentage5)
+                        Case "  802.11a Coverage Voice RSSI Thr"
+                            NGLineValue(.CHDVoicePacketRSSI5)
+                        Case "  802.11a Coverage Data Packet Co"
+                            NGLineValue(.CHDDataPacketCount5)
+                        Case "  802.11a Coverage Data Packet Pe"
+                            NGLineValue(.CHDDataPacketPercentage5)
+                        Case "  802.11a Coverage Data RSSI Thre"
+                            NGLineValue(.CHDDataPacketRSSI5)
+                        Case "  802.11a Global client minimum e"
+                            NGLineValue(.CHDClients5)
+                            ' Set whenever this line is seen, even when its value is missing.
+                            .Section5Coverage = True
                     End Select
                 Loop Until parser.EndofFile
                 .messagesenh.Add(New MessageItem(10006, "Error: Section delimiter not found. Reached end of file in Show 5 Coverage"))
@@ -84,8 +99,10 @@ Partial Module ngwc_parser
                     Ind = InStr(parser.text_line, "  :")
                     Ind2 = InStr(parser.text_line, "(")
                     Select Case Left(parser.text_line, 17)
-                        Case "  802.11a Group M" : NGLineValue(.RFGroupMode5)
-                        Case "  802.11a Group U" : NGLineValue(.RFGroupUpdateInterval5)
+                        Case "  802.11a Group M"
+                            NGLineValue(.RFGroupMode5)
+                        Case "  802.11a Group U"
+                            NGLineValue(.RFGroupUpdateInterval5)
                         Case "  802.11a Group L"
                             If Ind > 0 And Ind2 > 0 Then
                                 ' The name runs from the value up to the character before "(",
@@ -133,13 +150,20 @@ Partial Module ngwc_parser
 
                     ' The channels line has three leading spaces, the mode line two.
                     Select Case Left(parser.text_line, 15)
-                        Case "  802.11a Monit" : NGLineValue(.MonitorMode5)
-                        Case "   802.11a Moni" : NGLineValue(.MonitorChannels5)
-                        Case "  802.11a RRM N" : NGLineValue(.RRMDiscovery5)
-                        Case "  802.11a AP Co" : NGLineValue(.IntervalCoverage11a)
-                        Case "  802.11a AP Lo" : NGLineValue(.IntervalLoad11a)
-                        Case "  802.11a AP No" : NGLineValue(.IntervalNoise11a)
-                        Case "  802.11a AP Si" : NGLineValue(.IntervalSignal11a)
+                        Case "  802.11a Monit"
+                            NGLineValue(.MonitorMode5)
+                        Case "   802.11a Moni"
+                            NGLineValue(.MonitorChannels5)
+                        Case "  802.11a RRM N"
+                            NGLineValue(.RRMDiscovery5)
+                        Case "  802.11a AP Co"
+                            NGLineValue(.IntervalCoverage11a)
+                        Case "  802.11a AP Lo"
+                            NGLineValue(.IntervalLoad11a)
+                        Case "  802.11a AP No"
+                            NGLineValue(.IntervalNoise11a)
+                        Case "  802.11a AP Si"
+                            NGLineValue(.IntervalSignal11a)
                     End Select
                 Loop Until parser.EndofFile
                 .messagesenh.Add(New MessageItem(10006, "Error: Section delimiter not found. Reached end of file in Show 5 Monitor"))
@@ -164,13 +188,17 @@ Partial Module ngwc_parser
                     ' The value starts two characters after the colon, as in GetNGAPSummary.
                     cPos = InStr(text_line, ":")
                     Select Case Left(text_line, 11)
-                        Case "Global AP U", "Global AP S"
-                            If cPos = 0 Then
-                                .messagesenh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & text_line))
-                            ElseIf Left(text_line, 11) = "Global AP U" Then
+                        Case "Global AP U"
+                            If cPos > 0 Then
                                 .GlobalAPUsername = Trim(Mid(text_line, cPos + 2))
                             Else
+                                .messagesenh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & text_line))
+                            End If
+                        Case "Global AP S"
+                            If cPos > 0 Then
                                 .GlobalAPSyslog = Trim(Mid(text_line, cPos + 2))
+                            Else
+                                .messagesenh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & text_line))
                             End If
                     End Select
                 Loop Until EndofFile = True
