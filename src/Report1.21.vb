@@ -8,9 +8,11 @@ Partial Module report1
     ''' column 2 row labels and column 3 values.
     ''' </summary>
     Public Sub NGControllerRFSummarySheet(ByVal pck As ExcelPackage)
-        Dim sum, enabled, first, total As Integer
+        Dim sum As Integer
+        Dim enabled As Integer
+        Dim first As Integer
+        Dim total As Integer
         Dim row As Integer = 1
-        Dim bandname() As String = {"2.4", "5.0"}
 
         Dim wkst As ExcelWorksheet = pck.Workbook.Worksheets.Add("RF Summary UA Controllers")
         wkst.Column(1).Width = 35
@@ -19,59 +21,141 @@ Partial Module report1
 
         ' Power and channel shares are taken of the band's enabled radios: auto plus manual,
         ' minus disabled. A section with no row gets "No Enabled Radios".
-        For band = 0 To 1
-            wkst.Cells(row, 1).Value = "Power Level Distribution " & bandname(band) & " Band:"
-            row += 1
-            first = row
-            For b = 1 To 8
-                sum = 0
-                enabled = 0
-                For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
-                    sum = sum + ngc.PowerCount(band, b)
-                    enabled = enabled + If(band = 0, ngc.AutoRFPowerCount2 + ngc.ManualPowerCount2 - ngc.RadioDisabledCount2, ngc.AutoRFPowerCount5 + ngc.ManualPowerCount5 - ngc.RadioDisabledCount5)
-                Next
-                NGRFSummaryRow(wkst, row, "Number of " & bandname(band) & " Band Enabled Radios with Power Level " & b & ":", sum, enabled)
+        wkst.Cells(row, 1).Value = "Power Level Distribution 2.4 Band:"
+        row += 1
+        first = row
+        For b = 1 To 8
+            sum = 0
+            enabled = 0
+            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+                sum = sum + ngc.PowerCount(0, b)
+                enabled = enabled + (ngc.AutoRFPowerCount2 + ngc.ManualPowerCount2 - ngc.RadioDisabledCount2)
             Next
-            If row = first Then wkst.Cells(row, 2).Value = "No Enabled Radios" : row += 1
+            NGRFSummaryRow(wkst, row, "Number of 2.4 Band Enabled Radios with Power Level " & b & ":", sum, enabled)
         Next
-        For band = 0 To 1
-            wkst.Cells(row, 1).Value = "Channel Distribution " & bandname(band) & " Band: "
+        If row = first Then
+            wkst.Cells(row, 2).Value = "No Enabled Radios"
             row += 1
-            first = row
-            ' 2.4 GHz channels are the indexes 1 to 14 themselves; the 5 GHz slots 1 to 29 are
-            ' labelled by ChannelToIndex.
-            For b = 1 To If(band = 0, 14, 29)
-                sum = 0
-                enabled = 0
-                For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
-                    sum = sum + If(band = 0, ngc.ChannelB(b), ngc.ChannelA(b))
-                    enabled = enabled + If(band = 0, ngc.AutoRFChannelCount2 + ngc.ManualChannelCount2 - ngc.RadioDisabledCount2, ngc.AutoRFChannelCount5 + ngc.ManualChannelCount5 - ngc.RadioDisabledCount5)
-                Next
-                NGRFSummaryRow(wkst, row, "Number of Radios on channel " & If(band = 0, b, ChannelToIndex(b)) & ":", sum, enabled)
+        End If
+
+        wkst.Cells(row, 1).Value = "Power Level Distribution 5.0 Band:"
+        row += 1
+        first = row
+        For b = 1 To 8
+            sum = 0
+            enabled = 0
+            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+                sum = sum + ngc.PowerCount(1, b)
+                enabled = enabled + (ngc.AutoRFPowerCount5 + ngc.ManualPowerCount5 - ngc.RadioDisabledCount5)
             Next
-            If row = first Then wkst.Cells(row, 2).Value = "No Enabled Radios" : row += 1
+            NGRFSummaryRow(wkst, row, "Number of 5.0 Band Enabled Radios with Power Level " & b & ":", sum, enabled)
         Next
+        If row = first Then
+            wkst.Cells(row, 2).Value = "No Enabled Radios"
+            row += 1
+        End If
+
+        ' 2.4 GHz channels are the indexes 1 to 14 themselves.
+        wkst.Cells(row, 1).Value = "Channel Distribution 2.4 Band: "
+        row += 1
+        first = row
+        For b = 1 To 14
+            sum = 0
+            enabled = 0
+            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+                sum = sum + ngc.ChannelB(b)
+                enabled = enabled + (ngc.AutoRFChannelCount2 + ngc.ManualChannelCount2 - ngc.RadioDisabledCount2)
+            Next
+            NGRFSummaryRow(wkst, row, "Number of Radios on channel " & b & ":", sum, enabled)
+        Next
+        If row = first Then
+            wkst.Cells(row, 2).Value = "No Enabled Radios"
+            row += 1
+        End If
+
+        ' The 5 GHz slots 1 to 29 are labelled by ChannelToIndex.
+        wkst.Cells(row, 1).Value = "Channel Distribution 5.0 Band: "
+        row += 1
+        first = row
+        For b = 1 To 29
+            sum = 0
+            enabled = 0
+            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+                sum = sum + ngc.ChannelA(b)
+                enabled = enabled + (ngc.AutoRFChannelCount5 + ngc.ManualChannelCount5 - ngc.RadioDisabledCount5)
+            Next
+            NGRFSummaryRow(wkst, row, "Number of Radios on channel " & ChannelToIndex(b) & ":", sum, enabled)
+        Next
+        If row = first Then
+            wkst.Cells(row, 2).Value = "No Enabled Radios"
+            row += 1
+        End If
 
         ' Client shares are taken of the band's clients in all buckets, 5.0 listed first as in the
         ' view. The A arrays hold 5 GHz and the B arrays 2.4 GHz; RSSI has the buckets 1 to 7 and
         ' SNR 1 to 10.
-        For Each measure As String In {"RSSI", "SNR"}
-            For band = 1 To 0 Step -1
-                wkst.Cells(row, 1).Value = "Client " & measure & " Distribution " & bandname(band) & " Band: "
-                row += 1
-                Dim clients(10) As Integer
-                total = 0
-                For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
-                    Dim counts() As Integer = If(measure = "RSSI", If(band = 0, ngc.ClientSignalStregthB, ngc.ClientSignalStregthA), If(band = 0, ngc.ClientSNRB, ngc.ClientSNRA))
-                    For b = 1 To counts.Length - 1
-                        clients(b) += counts(b)
-                        total += counts(b)
-                    Next
-                Next
-                For b = 1 To If(measure = "RSSI", 7, 10)
-                    NGRFSummaryRow(wkst, row, "Number of Clients with " & measure & " " & If(measure = "RSSI", fromRSSILevel(b), fromSNRLevel(b)) & ": ", clients(b), total)
-                Next
+        wkst.Cells(row, 1).Value = "Client RSSI Distribution 5.0 Band: "
+        row += 1
+        total = 0
+        For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+            For b = 1 To 7
+                total = total + ngc.ClientSignalStregthA(b)
             Next
+        Next
+        For b = 1 To 7
+            sum = 0
+            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+                sum = sum + ngc.ClientSignalStregthA(b)
+            Next
+            NGRFSummaryRow(wkst, row, "Number of Clients with RSSI " & fromRSSILevel(b) & ": ", sum, total)
+        Next
+
+        wkst.Cells(row, 1).Value = "Client RSSI Distribution 2.4 Band: "
+        row += 1
+        total = 0
+        For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+            For b = 1 To 7
+                total = total + ngc.ClientSignalStregthB(b)
+            Next
+        Next
+        For b = 1 To 7
+            sum = 0
+            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+                sum = sum + ngc.ClientSignalStregthB(b)
+            Next
+            NGRFSummaryRow(wkst, row, "Number of Clients with RSSI " & fromRSSILevel(b) & ": ", sum, total)
+        Next
+
+        wkst.Cells(row, 1).Value = "Client SNR Distribution 5.0 Band: "
+        row += 1
+        total = 0
+        For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+            For b = 1 To 10
+                total = total + ngc.ClientSNRA(b)
+            Next
+        Next
+        For b = 1 To 10
+            sum = 0
+            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+                sum = sum + ngc.ClientSNRA(b)
+            Next
+            NGRFSummaryRow(wkst, row, "Number of Clients with SNR " & fromSNRLevel(b) & ": ", sum, total)
+        Next
+
+        wkst.Cells(row, 1).Value = "Client SNR Distribution 2.4 Band: "
+        row += 1
+        total = 0
+        For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+            For b = 1 To 10
+                total = total + ngc.ClientSNRB(b)
+            Next
+        Next
+        For b = 1 To 10
+            sum = 0
+            For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
+                sum = sum + ngc.ClientSNRB(b)
+            Next
+            NGRFSummaryRow(wkst, row, "Number of Clients with SNR " & fromSNRLevel(b) & ": ", sum, total)
         Next
 
         ' Role shares are taken of all APs in a role, as stats.TotalAPs is for the classic sheet;
@@ -89,20 +173,31 @@ Partial Module report1
             roles(8) += ngc.RadioDisabledCount2
             roles(9) += ngc.RadioDisabledCount5
         Next
-        Dim rolenames() As String = {"Local", "Reap", "Flex", "Sniffer", "Bridge", "Monitor", "Rogue Detection"}
+        total = roles(0) + roles(1) + roles(2) + roles(3) + roles(4) + roles(5) + roles(6)
         wkst.Cells(row, 1).Value = "AP Role Distribution: "
         row += 1
-        For b = 0 To 6
-            NGRFSummaryRow(wkst, row, "Number of APs in " & rolenames(b) & " Mode:", roles(b), roles(0) + roles(1) + roles(2) + roles(3) + roles(4) + roles(5) + roles(6))
-        Next
-        Dim disablednames() As String = {"Disabled APs:", "Disabled Radios 2.4 GHz:", "Disabled Radios 5.0 GHz:"}
-        For b = 7 To 9
-            If roles(b) > 0 Then
-                wkst.Cells(row, 2).Value = "Number of " & disablednames(b - 7)
-                wkst.Cells(row, 3).Value = roles(b)
-                row += 1
-            End If
-        Next
+        NGRFSummaryRow(wkst, row, "Number of APs in Local Mode:", roles(0), total)
+        NGRFSummaryRow(wkst, row, "Number of APs in Reap Mode:", roles(1), total)
+        NGRFSummaryRow(wkst, row, "Number of APs in Flex Mode:", roles(2), total)
+        NGRFSummaryRow(wkst, row, "Number of APs in Sniffer Mode:", roles(3), total)
+        NGRFSummaryRow(wkst, row, "Number of APs in Bridge Mode:", roles(4), total)
+        NGRFSummaryRow(wkst, row, "Number of APs in Monitor Mode:", roles(5), total)
+        NGRFSummaryRow(wkst, row, "Number of APs in Rogue Detection Mode:", roles(6), total)
+        If roles(7) > 0 Then
+            wkst.Cells(row, 2).Value = "Number of Disabled APs:"
+            wkst.Cells(row, 3).Value = roles(7)
+            row += 1
+        End If
+        If roles(8) > 0 Then
+            wkst.Cells(row, 2).Value = "Number of Disabled Radios 2.4 GHz:"
+            wkst.Cells(row, 3).Value = roles(8)
+            row += 1
+        End If
+        If roles(9) > 0 Then
+            wkst.Cells(row, 2).Value = "Number of Disabled Radios 5.0 GHz:"
+            wkst.Cells(row, 3).Value = roles(9)
+            row += 1
+        End If
 
         ' Each auto and manual pair is a share of auto plus manual for the same band and setting.
         Dim rrm(7) As Integer
@@ -116,13 +211,16 @@ Partial Module report1
             rrm(6) += ngc.AutoRFChannelCount2
             rrm(7) += ngc.ManualChannelCount2
         Next
-        Dim rrmnames() As String = {"With AutoRF for Power 5GHz:", "with Manual Power Selection 5GHz:", "With AutoRF for Power 2.4GHz:", "with Manual Power Selection 2.4GHz:", "with AutoRF for Channel 5GHz:", "with Manual Channel Selection 5GHz:", "with AutoRF for Channel 2.4GHz:", "with Manual Channel Selection 2.4GHz:"}
         wkst.Cells(row, 1).Value = "RRM Configuration Mode: "
         row += 1
-        For b = 0 To 7
-            ' b Xor 1 is the other member of the pair: 0 and 1, 2 and 3, and so on.
-            NGRFSummaryRow(wkst, row, "Number of Radios " & rrmnames(b), rrm(b), rrm(b) + rrm(b Xor 1))
-        Next
+        NGRFSummaryRow(wkst, row, "Number of Radios With AutoRF for Power 5GHz:", rrm(0), rrm(0) + rrm(1))
+        NGRFSummaryRow(wkst, row, "Number of Radios with Manual Power Selection 5GHz:", rrm(1), rrm(1) + rrm(0))
+        NGRFSummaryRow(wkst, row, "Number of Radios With AutoRF for Power 2.4GHz:", rrm(2), rrm(2) + rrm(3))
+        NGRFSummaryRow(wkst, row, "Number of Radios with Manual Power Selection 2.4GHz:", rrm(3), rrm(3) + rrm(2))
+        NGRFSummaryRow(wkst, row, "Number of Radios with AutoRF for Channel 5GHz:", rrm(4), rrm(4) + rrm(5))
+        NGRFSummaryRow(wkst, row, "Number of Radios with Manual Channel Selection 5GHz:", rrm(5), rrm(5) + rrm(4))
+        NGRFSummaryRow(wkst, row, "Number of Radios with AutoRF for Channel 2.4GHz:", rrm(6), rrm(6) + rrm(7))
+        NGRFSummaryRow(wkst, row, "Number of Radios with Manual Channel Selection 2.4GHz:", rrm(7), rrm(7) + rrm(6))
     End Sub
 
     ''' <summary>
