@@ -7,11 +7,6 @@ Partial Public Class main
     ''' </summary>
     Public Sub ShowControllerInfo(ByVal index As Integer)
         Dim c As controller = controllers.Item(index)
-        ' A heading is a one-cell row in bold.
-        Dim heading = Sub(text As String)
-                          gridInfo.Rows.Add(New Object() {text})
-                          gridInfo.Rows.Item(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
-                      End Sub
         Wait()
         ClearInfoGrid()
         gridInfo.Columns.Add("colgridInfodata", "")
@@ -23,7 +18,9 @@ Partial Public Class main
         gridInfo.Rows.Add(New Object() {"Controller: " & c.Name})
         gridInfo.Rows.Item(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 15, FontStyle.Regular)
 
-        heading("Global Info")
+        ' A heading is a one-cell row in bold.
+        gridInfo.Rows.Add(New Object() {"Global Info"})
+        gridInfo.Rows.Item(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
         gridInfo.Rows.Add(New Object() {"", "Model: ", c.Model})
         gridInfo.Rows.Add(New Object() {"", "Serial Number: ", c.SerialNumber})
         gridInfo.Rows.Add(New Object() {"", "Version:", c.Version})
@@ -48,23 +45,30 @@ Partial Public Class main
         gridInfo.Rows.Add(New Object() {"", "Management Over Wireless: ", IIf(c.ManagementOverWireless, "Enabled", "Disabled")})
         gridInfo.Rows.Add(New Object() {"", "User Idle Timeout: ", c.UserIdleTimeout})
 
-        heading("APs")
+        gridInfo.Rows.Add(New Object() {"APs"})
+        gridInfo.Rows.Item(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
         ' A count of zero adds no row, so the section can be just its heading.
-        For Each item As Object() In New Object()() {New Object() {"Max APs supported:", c.maxAPs}, New Object() {"Number of APs:", c.APs.Count},
-                                                    New Object() {"Number of APs in Local Mode:", c.LocalCount}, New Object() {"Number of APs in Flex Mode:", c.HReapcount},
-                                                    New Object() {"Number of APs in Bridge Mode:", c.BridgeCount}, New Object() {"Number of APs in Monitor Mode:", c.MonitorCount},
-                                                    New Object() {"Number of APs in Sniffer Mode:", c.SnifferCount}, New Object() {"Number of APs in Rogue Detection Mode:", c.RogueDetectCount},
-                                                    New Object() {"Number of Disabled APs:", c.APDisabledCount},
-                                                    New Object() {"Number of Disabled Radios 2.4 GHz:", c.RadioDisabledCount2}, New Object() {"Number of Disabled Radios 5.0 GHz:", c.RadioDisabledCount5},
-                                                    New Object() {"Number of Down Radios 2.4 GHz:", c.RadioDownCount2}, New Object() {"Number of Down Radios 5.0 GHz:", c.RadioDownCount5}}
-            If item(1) > 0 Then gridInfo.Rows.Add(New Object() {"", item(0), item(1)})
-        Next
+        If c.maxAPs > 0 Then gridInfo.Rows.Add(New Object() {"", "Max APs supported:", c.maxAPs})
+        If c.APs.Count > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of APs:", c.APs.Count})
+        If c.LocalCount > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of APs in Local Mode:", c.LocalCount})
+        If c.HReapcount > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of APs in Flex Mode:", c.HReapcount})
+        If c.BridgeCount > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of APs in Bridge Mode:", c.BridgeCount})
+        If c.MonitorCount > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of APs in Monitor Mode:", c.MonitorCount})
+        If c.SnifferCount > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of APs in Sniffer Mode:", c.SnifferCount})
+        If c.RogueDetectCount > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of APs in Rogue Detection Mode:", c.RogueDetectCount})
+        If c.APDisabledCount > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of Disabled APs:", c.APDisabledCount})
+        If c.RadioDisabledCount2 > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of Disabled Radios 2.4 GHz:", c.RadioDisabledCount2})
+        If c.RadioDisabledCount5 > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of Disabled Radios 5.0 GHz:", c.RadioDisabledCount5})
+        If c.RadioDownCount2 > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of Down Radios 2.4 GHz:", c.RadioDownCount2})
+        If c.RadioDownCount5 > 0 Then gridInfo.Rows.Add(New Object() {"", "Number of Down Radios 5.0 GHz:", c.RadioDownCount5})
 
-        heading("Groups")
+        gridInfo.Rows.Add(New Object() {"Groups"})
+        gridInfo.Rows.Item(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
         gridInfo.Rows.Add(New Object() {"", "Mobility Group: ", c.MobilityGroup})
         gridInfo.Rows.Add(New Object() {"", "RF Group: ", c.RFGroup})
 
-        heading("Wireless")
+        gridInfo.Rows.Add(New Object() {"Wireless"})
+        gridInfo.Rows.Item(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
         gridInfo.Rows.Add(New Object() {"", "802.11b status: ", IIf(c.Network80211b, "Enabled", "Disabled")})
         gridInfo.Rows.Add(New Object() {"", "802.11g status: ", IIf(c.Network80211g, "Enabled", "Disabled")})
         gridInfo.Rows.Add(New Object() {"", "802.11n 2.4 Band status: ", IIf(c.Network80211bN, "Enabled", "Disabled")})
@@ -74,19 +78,24 @@ Partial Public Class main
 
         ' These values start at -1 in the controller and keep it when the file does not hold
         ' them; -1 adds no row, any other value (0 included) does.
-        heading("EAP Configuration")
-        For Each item As Object() In New Object()() {New Object() {"EAP-Identity-Request Timeout (seconds): ", c.EAPIDRequestTimeout}, New Object() {"EAP-Identity-Request Max Retries: ", c.EAPIDRequestRetries},
-                                                    New Object() {"EAP-Request Timeout (seconds): ", c.EAPRequestTimeout}, New Object() {"EAP-Request Max Retries: ", c.EAPRequestRetries},
-                                                    New Object() {"EAPOL-Key Timeout (milliseconds): ", c.EAPoLTimeout}, New Object() {"EAPOL-Key Max Retries: ", c.EAPoLRetries}}
-            If item(1) <> -1 Then gridInfo.Rows.Add(New Object() {"", item(0), item(1)})
-        Next
-        heading("RRM Configuration")
-        For Each item As Object() In New Object()() {New Object() {"802.11a AP Coverage Interval: ", c.IntervalCoverage11a}, New Object() {"802.11a AP Load Interval: ", c.IntervalLoad11a},
-                                                    New Object() {"802.11a AP Noise Interval: ", c.IntervalNoise11a}, New Object() {"802.11a AP Signal Strength  Interval: ", c.IntervalSignal11a},
-                                                    New Object() {"802.11b AP Coverage Interval: ", c.IntervalCoverage11b}, New Object() {"802.11b AP Load Interval: ", c.IntervalLoad11b},
-                                                    New Object() {"802.11b AP Noise Interval: ", c.IntervalNoise11b}, New Object() {"802.11b AP Signal Strength  Interval: ", c.IntervalSignal11b}}
-            If item(1) <> -1 Then gridInfo.Rows.Add(New Object() {"", item(0), item(1)})
-        Next
+        gridInfo.Rows.Add(New Object() {"EAP Configuration"})
+        gridInfo.Rows.Item(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
+        If c.EAPIDRequestTimeout <> -1 Then gridInfo.Rows.Add(New Object() {"", "EAP-Identity-Request Timeout (seconds): ", c.EAPIDRequestTimeout})
+        If c.EAPIDRequestRetries <> -1 Then gridInfo.Rows.Add(New Object() {"", "EAP-Identity-Request Max Retries: ", c.EAPIDRequestRetries})
+        If c.EAPRequestTimeout <> -1 Then gridInfo.Rows.Add(New Object() {"", "EAP-Request Timeout (seconds): ", c.EAPRequestTimeout})
+        If c.EAPRequestRetries <> -1 Then gridInfo.Rows.Add(New Object() {"", "EAP-Request Max Retries: ", c.EAPRequestRetries})
+        If c.EAPoLTimeout <> -1 Then gridInfo.Rows.Add(New Object() {"", "EAPOL-Key Timeout (milliseconds): ", c.EAPoLTimeout})
+        If c.EAPoLRetries <> -1 Then gridInfo.Rows.Add(New Object() {"", "EAPOL-Key Max Retries: ", c.EAPoLRetries})
+        gridInfo.Rows.Add(New Object() {"RRM Configuration"})
+        gridInfo.Rows.Item(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
+        If c.IntervalCoverage11a <> -1 Then gridInfo.Rows.Add(New Object() {"", "802.11a AP Coverage Interval: ", c.IntervalCoverage11a})
+        If c.IntervalLoad11a <> -1 Then gridInfo.Rows.Add(New Object() {"", "802.11a AP Load Interval: ", c.IntervalLoad11a})
+        If c.IntervalNoise11a <> -1 Then gridInfo.Rows.Add(New Object() {"", "802.11a AP Noise Interval: ", c.IntervalNoise11a})
+        If c.IntervalSignal11a <> -1 Then gridInfo.Rows.Add(New Object() {"", "802.11a AP Signal Strength  Interval: ", c.IntervalSignal11a})
+        If c.IntervalCoverage11b <> -1 Then gridInfo.Rows.Add(New Object() {"", "802.11b AP Coverage Interval: ", c.IntervalCoverage11b})
+        If c.IntervalLoad11b <> -1 Then gridInfo.Rows.Add(New Object() {"", "802.11b AP Load Interval: ", c.IntervalLoad11b})
+        If c.IntervalNoise11b <> -1 Then gridInfo.Rows.Add(New Object() {"", "802.11b AP Noise Interval: ", c.IntervalNoise11b})
+        If c.IntervalSignal11b <> -1 Then gridInfo.Rows.Add(New Object() {"", "802.11b AP Signal Strength  Interval: ", c.IntervalSignal11b})
 
         ' No AutoResizeRows: under Mono it sizes the rows by the grid's own font, too low for the
         ' 15-point title, which is then not drawn.
@@ -104,6 +113,7 @@ Partial Public Class main
         Dim c As controller = controllers(index)
         Dim bp As BestPractices = c.BestPractices
         Dim lists As BestPracticesEnableLists = MDIMain.BestPracticesLists
+        Dim checks As Integer
         Dim count, total As Integer
         Wait()
         ClearInfoGrid()
@@ -112,30 +122,73 @@ Partial Public Class main
         Next
         lblInfo.Text = "Best Practices. Controller: " & c.Name
         If c.Incomplete Then gridInfo.Rows.Add("------ Incomplete Configuration ------")
+        ' This header row has no "%" in column 2, so the colouring loop below skips it.
         gridInfo.Rows.Add("", "Category", "Compliance Level", "Total Checks", "Passed Checks", "Failed Checks")
         gridInfo.Rows(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
 
-        ' Each entry: label, whether the category is audited, the enabled checks of its list,
-        ' its compliance and its failed checks. countBestPracticesEnabled stores the failed count
-        ' of its category before the entry reads it, as the array is built left to right.
-        For Each cat As Object() In New Object()() {
-                New Object() {"AP", True, countBestPracticesEnabled("AP", c, lists.AP), bp.APCompliance, bp.totalAPEnabled},
-                New Object() {"General", True, countBestPracticesEnabled("General", c, lists.General), bp.GeneralCompliance, bp.totalGeneralEnabled},
-                New Object() {"Mobility", True, countBestPracticesEnabled("Mobility", c, lists.Mobility), bp.MobilityCompliance, bp.totalMobilityEnabled},
-                New Object() {"RF", True, countBestPracticesEnabled("RF", c, lists.RF), bp.RFCompliance, bp.totalRFEnabled},
-                New Object() {"Voice - Calranex", MDIMain.CheckVoiceCalranex, countBestPracticesEnabled("Voice", c, lists.Voice), bp.voiceCompliance, bp.totalVoiceEnabled},
-                New Object() {"Spectralink", MDIMain.CheckVoiceSpectralink, countBestPracticesEnabled("Spectralink", c, lists.Spectralink), bp.SpectralinkCompliance, bp.totalSpectralinkEnabled},
-                New Object() {"Vocera", MDIMain.CheckVoiceVocera, countBestPracticesEnabled("Vocera", c, lists.Vocera), bp.VoceraCompliance, bp.totalVoceraEnabled},
-                New Object() {"Mesh", MDIMain.CheckMesh, countBestPracticesEnabled("Mesh", c, lists.Mesh), bp.MeshCompliance, bp.totalMeshEnabled},
-                New Object() {"Flexconnect", MDIMain.CheckFlex, countBestPracticesEnabled("Flex", c, lists.Flex), bp.FlexCompliance, bp.totalFlexEnabled},
-                New Object() {"BYOD", MDIMain.CheckBYOD, countBestPracticesEnabled("BYOD", c, lists.BYOD), bp.BYODCompliance, bp.totalBYODEnabled},
-                New Object() {"Security", MDIMain.CheckSecurity, countBestPracticesEnabled("Security", c, lists.Security), bp.SecurityCompliance, bp.totalSecurityEnabled}}
-            If cat(1) And cat(2) > 0 Then
-                gridInfo.Rows.Add("", cat(0), String.Format("{0:##0}", cat(3)) & "%", cat(2), cat(2) - cat(4), cat(4))
+        ' countBestPracticesEnabled runs for every category, audited or not, and stores the failed
+        ' count of its category before the row reads it.
+        checks = countBestPracticesEnabled("AP", c, lists.AP)
+        If checks > 0 Then
+            gridInfo.Rows.Add("", "AP", String.Format("{0:##0}", bp.APCompliance) & "%", checks, checks - bp.totalAPEnabled, bp.totalAPEnabled)
+        End If
+        checks = countBestPracticesEnabled("General", c, lists.General)
+        If checks > 0 Then
+            gridInfo.Rows.Add("", "General", String.Format("{0:##0}", bp.GeneralCompliance) & "%", checks, checks - bp.totalGeneralEnabled, bp.totalGeneralEnabled)
+        End If
+        checks = countBestPracticesEnabled("Mobility", c, lists.Mobility)
+        If checks > 0 Then
+            gridInfo.Rows.Add("", "Mobility", String.Format("{0:##0}", bp.MobilityCompliance) & "%", checks, checks - bp.totalMobilityEnabled, bp.totalMobilityEnabled)
+        End If
+        checks = countBestPracticesEnabled("RF", c, lists.RF)
+        If checks > 0 Then
+            gridInfo.Rows.Add("", "RF", String.Format("{0:##0}", bp.RFCompliance) & "%", checks, checks - bp.totalRFEnabled, bp.totalRFEnabled)
+        End If
+        ' The categories below also need their MDIMain check flag to be set.
+        checks = countBestPracticesEnabled("Voice", c, lists.Voice)
+        If MDIMain.CheckVoiceCalranex And checks > 0 Then
+            gridInfo.Rows.Add("", "Voice - Calranex", String.Format("{0:##0}", bp.voiceCompliance) & "%", checks, checks - bp.totalVoiceEnabled, bp.totalVoiceEnabled)
+        End If
+        checks = countBestPracticesEnabled("Spectralink", c, lists.Spectralink)
+        If MDIMain.CheckVoiceSpectralink And checks > 0 Then
+            gridInfo.Rows.Add("", "Spectralink", String.Format("{0:##0}", bp.SpectralinkCompliance) & "%", checks, checks - bp.totalSpectralinkEnabled, bp.totalSpectralinkEnabled)
+        End If
+        checks = countBestPracticesEnabled("Vocera", c, lists.Vocera)
+        If MDIMain.CheckVoiceVocera And checks > 0 Then
+            gridInfo.Rows.Add("", "Vocera", String.Format("{0:##0}", bp.VoceraCompliance) & "%", checks, checks - bp.totalVoceraEnabled, bp.totalVoceraEnabled)
+        End If
+        checks = countBestPracticesEnabled("Mesh", c, lists.Mesh)
+        If MDIMain.CheckMesh And checks > 0 Then
+            gridInfo.Rows.Add("", "Mesh", String.Format("{0:##0}", bp.MeshCompliance) & "%", checks, checks - bp.totalMeshEnabled, bp.totalMeshEnabled)
+        End If
+        checks = countBestPracticesEnabled("Flex", c, lists.Flex)
+        If MDIMain.CheckFlex And checks > 0 Then
+            gridInfo.Rows.Add("", "Flexconnect", String.Format("{0:##0}", bp.FlexCompliance) & "%", checks, checks - bp.totalFlexEnabled, bp.totalFlexEnabled)
+        End If
+        checks = countBestPracticesEnabled("BYOD", c, lists.BYOD)
+        If MDIMain.CheckBYOD And checks > 0 Then
+            gridInfo.Rows.Add("", "BYOD", String.Format("{0:##0}", bp.BYODCompliance) & "%", checks, checks - bp.totalBYODEnabled, bp.totalBYODEnabled)
+        End If
+        checks = countBestPracticesEnabled("Security", c, lists.Security)
+        If MDIMain.CheckSecurity And checks > 0 Then
+            gridInfo.Rows.Add("", "Security", String.Format("{0:##0}", bp.SecurityCompliance) & "%", checks, checks - bp.totalSecurityEnabled, bp.totalSecurityEnabled)
+        End If
+
+        ' The category rows are those with "%" in column 2. The overall figure is the plain
+        ' average of their percentages.
+        Dim myrow As DataGridViewRow
+        For Each myrow In gridInfo.Rows
+            If myrow.Cells(2).Value IsNot Nothing And InStr(myrow.Cells(2).Value, "%") > 0 Then
                 ' 80 and above is green, above 40 orange, 40 or below red.
-                gridInfo.Rows(gridInfo.Rows.Count - 1).Cells(2).Style.BackColor = IIf(cat(3) >= 80, Color.Green, IIf(cat(3) > 40, Color.Orange, Color.Red))
+                If Val(myrow.Cells(2).Value) >= 80 Then
+                    myrow.Cells(2).Style.BackColor = Color.Green
+                ElseIf Val(myrow.Cells(2).Value) > 40 Then
+                    myrow.Cells(2).Style.BackColor = Color.Orange
+                Else
+                    myrow.Cells(2).Style.BackColor = Color.Red
+                End If
                 count = count + 1
-                total = total + cat(3)
+                total = total + Val(myrow.Cells(2).Value)
             End If
         Next
         If count > 0 Then
