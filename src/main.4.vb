@@ -221,8 +221,12 @@ Partial Public Class main
         Dim controller As Integer
         Dim messageclass As MessageClass
         Try
-            ' Only the grid rows are cleared. The four GridInfo lists are appended to, so they
-            ' must be empty before a fresh load.
+            ' The grids and the four GridInfo lists behind them are rebuilt from all the
+            ' controllers and APs of the set, on a first load, a reload or an added controller.
+            APGridInfo.Clear()
+            GlobalGridInfo.Clear()
+            ParsingGridInfo.Clear()
+            VoiceGridInfo.Clear()
             gridGlobalWarnings.Rows.Clear()
             gridAPMessages.Rows.Clear()
             gridVoiceMessages.Rows.Clear()
