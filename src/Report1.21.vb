@@ -73,18 +73,18 @@ Partial Module report1
             row += 1
         End If
 
-        ' The 5 GHz slots 1 to 29 are labelled by ChannelToIndex.
+        ' The 5 GHz counts are indexed by the channel number itself, as GetNGAPConfig5GHz counts them.
         wkst.Cells(row, 1).Value = "Channel Distribution 5.0 Band: "
         row += 1
         first = row
-        For b = 1 To 29
+        For b = 1 To 165
             sum = 0
             enabled = 0
             For Each ngc As ngwc_mem_struct.ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
                 sum = sum + ngc.ChannelA(b)
                 enabled = enabled + (ngc.AutoRFChannelCount5 + ngc.ManualChannelCount5 - ngc.RadioDisabledCount5)
             Next
-            NGRFSummaryRow(wkst, row, "Number of Radios on channel " & ChannelToIndex(b) & ":", sum, enabled)
+            NGRFSummaryRow(wkst, row, "Number of Radios on channel " & b & ":", sum, enabled)
         Next
         If row = first Then
             wkst.Cells(row, 2).Value = "No Enabled Radios"

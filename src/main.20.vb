@@ -152,16 +152,15 @@ Partial Public Class main
             End If
         Next
         first = True
-        For i = 1 To 29
+        For i = 1 To 165
             If ngcontrollers(index).ChannelA(i) > 0 Then
                 If first Then
                     gridInfo.Rows.Add("Channel Distribution 5.0 Band: ")
                     gridInfo.Rows(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
                     first = False
                 End If
-                ' ChannelA is indexed by slot 1 to 29, and the label shows the channel number that
-                ' ap_functions.ChannelToIndex returns for that slot.
-                gridInfo.Rows.Add("", "Number of Radios on channel " & CStr(ap_functions.ChannelToIndex(i)) & ":", CStr(ngcontrollers(index).ChannelA(i)) & vbTab)
+                ' ChannelA is indexed by the channel number itself, as GetNGAPConfig5GHz counts it.
+                gridInfo.Rows.Add("", "Number of Radios on channel " & CStr(i) & ":", CStr(ngcontrollers(index).ChannelA(i)) & vbTab)
             End If
         Next
         first = True

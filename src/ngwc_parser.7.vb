@@ -94,7 +94,7 @@ Partial Module ngwc_parser
                             Case "MAC Add"
                                 searchapos = InStr(parser.text_line, "  :", CompareMethod.Binary)
                                 If searchapos > 0 Then
-                                    MDIMain.CurrentConfigSet.aps(ap_index).ethmac = Trim(Mid(parser.text_line, searchapos))
+                                    MDIMain.CurrentConfigSet.aps(ap_index).ethmac = Trim(Mid(parser.text_line, searchapos + 4))
                                 Else
                                     MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).messagesenh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & parser.text_line))
 

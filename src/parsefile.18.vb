@@ -44,6 +44,7 @@ Partial Module parsefile
         For Each apItem As ap In MDIMain.CurrentConfigSet.aps
             ' A blank model is rewritten on the access point itself, not only in the count.
             If apItem.model = "" Then apItem.model = "Unknown"
+            If apItem.controllerID = 0 Then Continue For
             With CType(MDIMain.CurrentConfigSet.controllers.Item(apItem.controllerID), controller)
                 Try
                     ' The first access point of a model stores 1, and each later one adds 1, so

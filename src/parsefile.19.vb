@@ -24,6 +24,8 @@ Partial Module parsefile
 
 
         For Each AP In MDIMain.CurrentConfigSet.aps
+            ' Next-generation APs (controllerID 0) have no classic controller to check against.
+            If AP.controllerID = 0 Then Continue For
 
             ' Either slot lacking a radio type flags a possibly corrupted file, but the remaining
             ' checks still run for this AP.

@@ -24,6 +24,7 @@ Partial Module parsefile
 
         For t = 0 To MDIMain.CurrentConfigSet.aps.Count - 1
             Dim ap1 As ap = MDIMain.CurrentConfigSet.aps(t)
+            If ap1.controllerID = 0 Then Continue For
             Dim c As controller = MDIMain.CurrentConfigSet.controllers(ap1.controllerID)
             For z = 0 To 1
                 'channel count

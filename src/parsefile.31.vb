@@ -15,6 +15,7 @@ Partial Module parsefile
         ' -------------------------------------------------------------------------------------------
         Dim cur_channel_stats As ChannelStats
         For Each at As ap In MDIMain.CurrentConfigSet.aps
+            If at.controllerID = 0 Then Continue For
             ' Each AP is read as two radio slots. The band index comes from the slot's Band, not
             ' from the slot number.
             For s = 0 To 1

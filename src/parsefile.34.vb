@@ -12,6 +12,7 @@ Partial Module parsefile 'partial file for AP Mesh checks
         Try
 
             For Each cap In MDIMain.CurrentConfigSet.aps
+                If cap.controllerID = 0 Then Continue For
 
                 cwc = MDIMain.CurrentConfigSet.controllers(cap.controllerID)
                 ' Only radio slots 0 and 1 are examined. Band 0 picks the 2.4GHz message code and

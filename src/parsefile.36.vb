@@ -251,6 +251,7 @@ Partial Module parsefile
         Dim theclass As messages.MessageClass
         ' each message from the AP place in this listing
         For Each C In MDIMain.CurrentConfigSet.aps  ' Each ap will have a different controller object number.
+            If C.controllerID = 0 Then Continue For
             For Each message In C.messagesEnh.messages
                 ' Every message ID must exist in messagesClassDB. For a missing one FindIndex
                 ' returns -1, and indexing with -1 throws ArgumentOutOfRangeException.

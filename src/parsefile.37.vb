@@ -62,7 +62,7 @@ Partial Module parsefile
                 ap.slot(1).WLANList = New List(Of Integer)
 
                 ' An AP with ApGroupID 0 keeps empty lists for both slots.
-                If MDIMain.CurrentConfigSet.controllers(ap.controllerID).ApGroupsList.Count > 0 And ap.ApGroupID > 0 Then
+                If ap.controllerID <> 0 AndAlso MDIMain.CurrentConfigSet.controllers(ap.controllerID).ApGroupsList.Count > 0 And ap.ApGroupID > 0 Then
                     With CType(MDIMain.CurrentConfigSet.controllers(ap.controllerID), controller)
                         If ap.ApGroupID <= .ApGroupsList.Count Then
                             Dim wkApGroup As APGroup = .ApGroupsList(ap.ApGroupID)

@@ -78,14 +78,47 @@ Public Class MDIMainTests
         first.Activate()
         Assert.Same(first, parent.CurrentConfigSet)
         first.tvController.Nodes.Clear()
+        Dim warnings As Integer = first.gridGlobalWarnings.RowCount
         parent.ReloadCurreToolStripMenuItem.PerformClick()
         Assert.Equal(1, first.controllers.Count)
+        Assert.Equal(warnings, first.gridGlobalWarnings.RowCount)
         Assert.NotEmpty(first.tvController.Nodes)
         Assert.StartsWith("Config Set# ", first.Text)
         second.Activate()
         Assert.Same(second, parent.CurrentConfigSet)
         first.Close()
         second.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AddingANextGenerationControllerKeepsBothKindsInTheSet()
+        Dim parent As MDIMain = MyProject.Forms.MDIMain
+        parent.Show()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        ' The file dialog is answered with the next-generation sample, whose APs are new to the set.
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        If open.Modal Then
+                                            answer.Stop()
+                                            ' Mono's file dialog: the file name box and the Open button.
+                                            open.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = TestSet.DataFile("ng-wlc.txt")
+                                            open.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                        End If
+                                    Next
+                                End Sub
+        answer.Start()
+        parent.AddControllerToLoadedFileToolStripMenuItem.PerformClick()
+
+        Assert.Equal(1, configSet.controllers.Count)
+        Assert.Equal("WLC-9800", configSet.ngcontrollers.Single().Name)
+        Assert.Equal({"AP-01", "AP-02", "AP-03", "AP-04", "UA-01", "UA-02"}, configSet.aps.Select(Function(a) a.name))
+        Assert.Contains("UA Controllers", configSet.tvController.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        ' Each controller's warnings once, those of the classic controller too.
+        Dim warnings = configSet.gridGlobalWarnings.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value) & " " & Split(r.Cells(3).Value, ",")(0)).ToList()
+        Assert.Single(warnings, Function(w) w = "WLC-1 30076")
+        Assert.Single(warnings, Function(w) w = "WLC-9800 230088")
+        configSet.Close()
     End Sub
 
     <Fact>

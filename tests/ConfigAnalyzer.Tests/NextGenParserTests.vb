@@ -27,11 +27,11 @@ Public Class NextGenParserTests
         Assert.Equal({"11b", "11b", "11b"}, wlc.RFGroup11b.Cast(Of RFGroupMember).Select(Function(m) m.band))
         Assert.Equal({"Leader", "Member", "Member"}, wlc.RFGroup11a.Cast(Of RFGroupMember).Select(Function(m) m.role))
         ' The slot summaries reach the AP named on each row; "6*" is channel 6.
-        Dim ap2 As ap = configSet.aps.Single(Function(a) a.name = "AP-02")
+        Dim ap2 As ap = configSet.aps.Single(Function(a) a.name = "UA-02")
         Assert.Equal({6, 2, 44, 2}, {ap2.slot(0).Channel, ap2.slot(0).Power, ap2.slot(1).Channel, ap2.slot(1).Power})
 
         Dim node As TreeNode = configSet.tvController.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "UA Controllers").Nodes(0)
-        Assert.Equal("WLC-1", node.Text)
+        Assert.Equal("WLC-9800", node.Text)
         For Each section As String In {"RRM Configuration", "2.4 Configuration", "5.x Configuration", "RF Summary", "RF Group"}
             Assert.Contains(section, node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
         Next
@@ -41,6 +41,7 @@ Public Class NextGenParserTests
         configSet.tvController.SelectedNode = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "RF Summary")
         Assert.Equal("25", GridValue(configSet, "Max TX power 5.0 Band:"))
         Assert.Equal("Mandatory", GridValue(configSet, "11 Mbps:"))
+        Assert.Equal("1" & vbTab, GridValue(configSet, "Number of Radios on channel 44:"))
         configSet.Close()
     End Sub
 
@@ -56,7 +57,12 @@ Public Class NextGenParserTests
             ' 5 GHz clients from the auto-rf section: 2 of 5 at -60 dBm, 3 at -52 dBm.
             Dim at As Integer = rows.IndexOf("Client RSSI Distribution 5.0 Band: ||")
             Assert.Equal({"|Number of Clients with RSSI -60: |2" & vbTab & " (40.00%)", "|Number of Clients with RSSI -52: |3" & vbTab & " (60.00%)"}, rows.Skip(at + 1).Take(2))
-            Assert.Contains("|No Enabled Radios|", rows)
+            ' The radios counted by their channel numbers, 36 and 44.
+            at = rows.IndexOf("Channel Distribution 5.0 Band: ||")
+            Assert.Equal({"|Number of Radios on channel 36:|1" & vbTab & " (50.00%)", "|Number of Radios on channel 44:|1" & vbTab & " (50.00%)"}, rows.Skip(at + 1).Take(2))
+            ' Model, radio MAC and Ethernet MAC of the first AP.
+            Dim apConfig As ExcelWorksheet = pck.Workbook.Worksheets("AP Config")
+            Assert.Equal({"UA-01", "C9120AXI-B", "0000.5e00.53a0", "00:00:5e:00:53:a0"}, {apConfig.Cells(2, 2).Text, apConfig.Cells(2, 3).Text, apConfig.Cells(2, 5).Text, apConfig.Cells(2, 6).Text})
         End Using
         File.Delete(outBase & "-ConfigSummary.xlsx")
         configSet.Close()
