@@ -522,8 +522,7 @@ Public Class GroupSlotStats
     Public TotalAPLowSNRCient As Integer
 
     ''' <summary>
-    ''' The constructor's ReDim without Preserve replaces these -1 values. The array ends up with
-    ''' six zeros, at indices 0 to 5.
+    ''' Up to five AP indexes, busiest first; -1 marks an unused entry.
     ''' </summary>
     Public BusiestAPClients() As Integer = {-1, -1, -1, -1, -1}
     ''' <summary>
@@ -545,7 +544,6 @@ Public Class GroupSlotStats
     End Function
 
     Sub New()
-        ReDim BusiestAPClients(5)
         ReDim LowestSNRClients(5)
 
         Dim i As Integer

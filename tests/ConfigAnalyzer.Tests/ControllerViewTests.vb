@@ -129,6 +129,23 @@ Public Class ControllerViewTests
     End Sub
 
     <Fact>
+    Public Sub BusiestAPsAreListedByTheirClients()
+        ' The classic sample with 1, 5, 2 and 4 clients on both radios of AP-01 to AP-04.
+        Dim attached As String = "    Attached Clients............................. "
+        Dim changes As New List(Of String)
+        For Each count As Integer In {1, 1, 5, 5, 2, 2, 4, 4}
+            changes.Add(attached & "3 clients")
+            changes.Add(attached & count & " clients")
+        Next
+        Dim configSet As main = TestSet.Load(TestSet.Changed("classic-wlc.txt", changes.ToArray()))
+
+        SelectNode(configSet, "RF Stats", "Band 2.4 GHz")
+        Dim at As Integer = Column(configSet, 0).IndexOf("Busiest APs 2.4 GHz Band")
+        Assert.Equal({"AP Name:AP-02", "AP Name:AP-04", "AP Name:AP-03", "AP Name:AP-01", Nothing}, Column(configSet, 1).Skip(at + 1).Take(5))
+        configSet.Close()
+    End Sub
+
+    <Fact>
     Public Sub EveryTreeNodeShowsItsViewWithoutError()
         Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt")
         Dim box As ErrorBox = Config_Analyzer.My.MyProject.Forms.ErrorBox

@@ -41,8 +41,9 @@ Public Class GraphAndDiffTests
     <Fact>
     Public Sub DiffToolListsTheAPAndTheControllerVersionThatDiffer()
         Dim initial As main = TestSet.Load("classic-wlc.txt")
-        ' The same file with a newer software version and AP-02 in Monitor mode.
-        Dim final As main = TestSet.Load("classic-wlc-upgraded.txt")
+        ' The same file with a newer software version and AP-01 in Monitor mode.
+        Dim final As main = TestSet.Load(TestSet.Changed("classic-wlc.txt", "Product Version.................................. 8.5.140.0", "Product Version.................................. 8.10.130.0",
+                                                         "AP Mode ......................................... Local", "AP Mode ......................................... Monitor"))
         MyProject.Forms.MDIMain.DiffToolToolStripMenuItem.PerformClick()
         Dim tool As DiffTool = MyProject.Forms.DiffTool
         tool.cmbInitial.SelectedItem = initial.Text
@@ -50,7 +51,7 @@ Public Class GraphAndDiffTests
         tool.btnRunCheck.PerformClick()
 
         Dim lines = MyProject.Forms.Differences.lview.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
-        Assert.Equal({"AP|AP-02|Mode|Local|Monitor", "Controller|WLC-1|Software Version|8.5.140.0|8.10.130.0"}, lines)
+        Assert.Equal({"AP|AP-01|Mode|Local|Monitor", "Controller|WLC-1|Software Version|8.5.140.0|8.10.130.0"}, lines)
         MyProject.Forms.Differences.Close()
         tool.Close()
         initial.Close()

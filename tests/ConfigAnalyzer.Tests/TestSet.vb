@@ -12,6 +12,20 @@ Friend Module TestSet
         Return Path.Combine(dir, "tests", "data", name)
     End Function
 
+    ''' <summary>
+    ''' Writes a copy of a sample to the temporary folder, each pair of lines (old, new) replaced in
+    ''' turn at the first line that still reads old, and returns its path.
+    ''' </summary>
+    Friend Function Changed(ByVal name As String, ByVal ParamArray lines() As String) As String
+        Dim text As List(Of String) = File.ReadAllLines(DataFile(name)).ToList()
+        For i = 0 To lines.Length - 1 Step 2
+            text(text.IndexOf(lines(i))) = lines(i + 1)
+        Next
+        Dim copy As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & "-" & name)
+        File.WriteAllLines(copy, text)
+        Return copy
+    End Function
+
     Friend Function Load(ByVal ParamArray names() As String) As main
         Dim parent As MDIMain = Config_Analyzer.My.MyProject.Forms.MDIMain
         parent.ConfigSetCount += 1
