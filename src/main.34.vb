@@ -11,9 +11,9 @@ Partial Public Class main
     ''' <summary>
     ''' Header clicks sort the list; columns 0 to 3 map to type, device, category and warning.
     ''' </summary>
-    Private Sub gridAPMessages_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridAPMessages.CellClick
+    Private Sub gridAPMessages_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gridAPMessages.ColumnHeaderMouseClick
 
-        ' Negated before the header test, so a click on a data cell also changes this value.
+        ' Each header click turns the order around.
         compareState *= -1
 
         ' Row index -1 is the column header row.
@@ -56,7 +56,7 @@ Partial Public Class main
     ''' <summary>
     ''' Same rules as the access point grid handler, applied to the global warnings list.
     ''' </summary>
-    Private Sub gridGlobalWarnings_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridGlobalWarnings.CellClick
+    Private Sub gridGlobalWarnings_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gridGlobalWarnings.ColumnHeaderMouseClick
 
         compareState *= -1
 
@@ -95,7 +95,7 @@ Partial Public Class main
     ''' <summary>
     ''' Same rules as the access point grid handler, applied to the parsing errors list.
     ''' </summary>
-    Private Sub gridParsingErrors_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridParsingErrors.CellClick
+    Private Sub gridParsingErrors_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gridParsingErrors.ColumnHeaderMouseClick
 
         compareState *= -1
 
@@ -134,7 +134,7 @@ Partial Public Class main
     ''' <summary>
     ''' Same rules as the access point grid handler, applied to the voice messages list.
     ''' </summary>
-    Private Sub gridVoiceMessages_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridVoiceMessages.CellClick
+    Private Sub gridVoiceMessages_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gridVoiceMessages.ColumnHeaderMouseClick
 
         compareState *= -1
 

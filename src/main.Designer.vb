@@ -1464,24 +1464,28 @@ Partial Class main
         Me.colType.HeaderText = "Type"
         Me.colType.Name = "colType"
         Me.colType.ReadOnly = True
+        Me.colType.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'colName
         '
         Me.colName.HeaderText = "Device"
         Me.colName.Name = "colName"
         Me.colName.ReadOnly = True
+        Me.colName.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'colGlobalCategory
         '
         Me.colGlobalCategory.HeaderText = "Category"
         Me.colGlobalCategory.Name = "colGlobalCategory"
         Me.colGlobalCategory.ReadOnly = True
+        Me.colGlobalCategory.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'colText
         '
         Me.colText.HeaderText = "Message"
         Me.colText.Name = "colText"
         Me.colText.ReadOnly = True
+        Me.colText.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'tbAPMessages
         '
@@ -1512,24 +1516,28 @@ Partial Class main
         Me.DataGridViewTextBoxColumn128.HeaderText = "Type"
         Me.DataGridViewTextBoxColumn128.Name = "DataGridViewTextBoxColumn128"
         Me.DataGridViewTextBoxColumn128.ReadOnly = True
+        Me.DataGridViewTextBoxColumn128.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'DataGridViewTextBoxColumn129
         '
         Me.DataGridViewTextBoxColumn129.HeaderText = "Device"
         Me.DataGridViewTextBoxColumn129.Name = "DataGridViewTextBoxColumn129"
         Me.DataGridViewTextBoxColumn129.ReadOnly = True
+        Me.DataGridViewTextBoxColumn129.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'colAPCategory
         '
         Me.colAPCategory.HeaderText = "Category"
         Me.colAPCategory.Name = "colAPCategory"
         Me.colAPCategory.ReadOnly = True
+        Me.colAPCategory.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'DataGridViewTextBoxColumn130
         '
         Me.DataGridViewTextBoxColumn130.HeaderText = "Message"
         Me.DataGridViewTextBoxColumn130.Name = "DataGridViewTextBoxColumn130"
         Me.DataGridViewTextBoxColumn130.ReadOnly = True
+        Me.DataGridViewTextBoxColumn130.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'tbVoiceMessages
         '
@@ -1559,24 +1567,28 @@ Partial Class main
         Me.DataGridViewTextBoxColumn131.HeaderText = "Type"
         Me.DataGridViewTextBoxColumn131.Name = "DataGridViewTextBoxColumn131"
         Me.DataGridViewTextBoxColumn131.ReadOnly = True
+        Me.DataGridViewTextBoxColumn131.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'DataGridViewTextBoxColumn132
         '
         Me.DataGridViewTextBoxColumn132.HeaderText = "Device"
         Me.DataGridViewTextBoxColumn132.Name = "DataGridViewTextBoxColumn132"
         Me.DataGridViewTextBoxColumn132.ReadOnly = True
+        Me.DataGridViewTextBoxColumn132.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'colvoiceCategory
         '
         Me.colvoiceCategory.HeaderText = "Category"
         Me.colvoiceCategory.Name = "colvoiceCategory"
         Me.colvoiceCategory.ReadOnly = True
+        Me.colvoiceCategory.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'DataGridViewTextBoxColumn133
         '
         Me.DataGridViewTextBoxColumn133.HeaderText = "Message"
         Me.DataGridViewTextBoxColumn133.Name = "DataGridViewTextBoxColumn133"
         Me.DataGridViewTextBoxColumn133.ReadOnly = True
+        Me.DataGridViewTextBoxColumn133.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'tbParsingErrors
         '
@@ -1606,24 +1618,28 @@ Partial Class main
         Me.DataGridViewTextBoxColumn134.HeaderText = "Type"
         Me.DataGridViewTextBoxColumn134.Name = "DataGridViewTextBoxColumn134"
         Me.DataGridViewTextBoxColumn134.ReadOnly = True
+        Me.DataGridViewTextBoxColumn134.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'DataGridViewTextBoxColumn135
         '
         Me.DataGridViewTextBoxColumn135.HeaderText = "Device"
         Me.DataGridViewTextBoxColumn135.Name = "DataGridViewTextBoxColumn135"
         Me.DataGridViewTextBoxColumn135.ReadOnly = True
+        Me.DataGridViewTextBoxColumn135.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'colErrorCategory
         '
         Me.colErrorCategory.HeaderText = "Category"
         Me.colErrorCategory.Name = "colErrorCategory"
         Me.colErrorCategory.ReadOnly = True
+        Me.colErrorCategory.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'DataGridViewTextBoxColumn136
         '
         Me.DataGridViewTextBoxColumn136.HeaderText = "Message"
         Me.DataGridViewTextBoxColumn136.Name = "DataGridViewTextBoxColumn136"
         Me.DataGridViewTextBoxColumn136.ReadOnly = True
+        Me.DataGridViewTextBoxColumn136.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Programmatic
         '
         'TabPage3
         '
