@@ -265,6 +265,7 @@ Partial Class MDIMain
         Me.SearchBox.Enabled = False
         Me.SearchBox.Name = "SearchBox"
         Me.SearchBox.Size = New System.Drawing.Size(200, 25)
+        Me.SearchBox.TextBox.MinimumSize = New System.Drawing.Size(200, 0)
         '
         'MDIMain
         '

@@ -173,8 +173,9 @@ Public Class Search
     End Sub
     Public Sub ResetLastSearch()
         ' The main tree must be laid out as follows: Nodes(0) holds the controllers,
-        ' Nodes(1).Nodes(0) the AP configuration and Nodes(1).Nodes(2) Clean Air. markSearch
-        ' relies on the same indexes.
+        ' Nodes(1).Nodes(0) the AP configuration and Nodes(1).Nodes(3) Clean Air, or
+        ' Nodes(1).Nodes(4) after the Flexible Radio Role branch of a set with FRA APs.
+        ' markSearch relies on the same indexes.
         Select Case LastSearchOpt
             Case "Controller"
                 MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
@@ -183,7 +184,7 @@ Public Class Search
                 MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
                 MDIMain.CurrentConfigSet.tvController.Nodes(1).Collapse()
             Case "Clean"
-                MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(2).Nodes(LastSearchIndex).BackColor = Color.White
+                MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(IIf(MDIMain.CurrentConfigSet.FRAAPs, 4, 3)).Nodes(LastSearchIndex).BackColor = Color.White
                 MDIMain.CurrentConfigSet.tvController.Nodes(1).Collapse()
             Case "GroupsAPs"
                 ' The group cases store no controller, so every node under each controller's
@@ -193,22 +194,28 @@ Public Class Search
                     For j As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Count - 1
                         ' Mid(text, 1) returns the whole text, so this is an exact match on the
                         ' branch title.
-                        If Mid(MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Text, 1) = "AP Groups - APs" Then
-                            For k As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes.Count - 1
-                                MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes.Item(k).BackColor = Color.White
-                            Next
-                        End If
+                        ' The group branches sit under the controller's "AP Groups" node.
+                        For Each branch As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
+                            If Mid(branch.Text, 1) = "AP Groups - APs" Then
+                                For k As Integer = 0 To branch.Nodes.Count - 1
+                                    branch.Nodes.Item(k).BackColor = Color.White
+                                Next
+                            End If
+                        Next
                     Next
                 Next
             Case "GroupsWLANs"
                 MDIMain.CurrentConfigSet.tvController.Nodes(0).Collapse()
                 For i As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Count - 1
                     For j As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Count - 1
-                        If Mid(MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Text, 1) = "AP Groups - WLANs" Then
-                            For k As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes.Count - 1
-                                MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes.Item(k).BackColor = Color.White
-                            Next
-                        End If
+                        ' The group branches sit under the controller's "AP Groups" node.
+                        For Each branch As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
+                            If Mid(branch.Text, 1) = "AP Groups - WLANs" Then
+                                For k As Integer = 0 To branch.Nodes.Count - 1
+                                    branch.Nodes.Item(k).BackColor = Color.White
+                                Next
+                            End If
+                        Next
                     Next
                 Next
             Case Else
@@ -247,7 +254,7 @@ Public Class Search
                 Next
             Case "Clean"
                 LastSearchOpt = "Clean"
-                For Each node As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(2).Nodes
+                For Each node As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(IIf(MDIMain.CurrentConfigSet.FRAAPs, 4, 3)).Nodes
                     If node.Text = tvSearch.SelectedNode.Tag Then
                         LastSearchIndex = node.Index
                         node.BackColor = Color.Yellow
@@ -261,19 +268,21 @@ Public Class Search
                 APs = Split(tvSearch.SelectedNode.Tag, "@")
                 For i As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Count - 1
                     For j As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Count - 1
-                        ' The group node must sit in a branch with this exact title and under the
-                        ' controller named in the Tag.
-                        If Mid(MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Text, 1) = "AP Groups - APs" And APs(1) = MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Text Then
-                            For Each node As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
-                                If node.Text = APs(0) Then
-                                    LastSearchIndex = node.Index
-                                    node.BackColor = Color.Yellow
-                                    node.EnsureVisible()
-                                    MDIMain.CurrentConfigSet.tvController.SelectedNode = node
-                                    Exit Sub
-                                End If
-                            Next
-                        End If
+                        ' The group node must sit in a branch with this exact title, under the
+                        ' controller's "AP Groups" node of the controller named in the Tag.
+                        For Each branch As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
+                            If Mid(branch.Text, 1) = "AP Groups - APs" And APs(1) = MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Text Then
+                                For Each node As TreeNode In branch.Nodes
+                                    If node.Text = APs(0) Then
+                                        LastSearchIndex = node.Index
+                                        node.BackColor = Color.Yellow
+                                        node.EnsureVisible()
+                                        MDIMain.CurrentConfigSet.tvController.SelectedNode = node
+                                        Exit Sub
+                                    End If
+                                Next
+                            End If
+                        Next
                     Next
                 Next
             Case "GroupsWLANs"
@@ -281,17 +290,19 @@ Public Class Search
                 APs = Split(tvSearch.SelectedNode.Tag, "@")
                 For i As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Count - 1
                     For j As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Count - 1
-                        If Mid(MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Text, 1) = "AP Groups - WLANs" And APs(1) = MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Text Then
-                            For Each node As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
-                                If node.Text = APs(0) Then
-                                    LastSearchIndex = node.Index
-                                    node.BackColor = Color.Yellow
-                                    node.EnsureVisible()
-                                    MDIMain.CurrentConfigSet.tvController.SelectedNode = node
-                                    Exit Sub
-                                End If
-                            Next
-                        End If
+                        For Each branch As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
+                            If Mid(branch.Text, 1) = "AP Groups - WLANs" And APs(1) = MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Text Then
+                                For Each node As TreeNode In branch.Nodes
+                                    If node.Text = APs(0) Then
+                                        LastSearchIndex = node.Index
+                                        node.BackColor = Color.Yellow
+                                        node.EnsureVisible()
+                                        MDIMain.CurrentConfigSet.tvController.SelectedNode = node
+                                        Exit Sub
+                                    End If
+                                Next
+                            End If
+                        Next
                     Next
                 Next
             Case Else

@@ -33,6 +33,29 @@ Public Class ToolWindowTests
     End Sub
 
     <Fact>
+    Public Sub SearchHitsOfCleanAirAndAPGroupsAreMarkedInTheTreeAndReset()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        Dim results As TreeView = Search("AP-01")
+        results.SelectedNode = results.Nodes(0).Nodes(1).Nodes(0)
+        Raise(results, "OnDoubleClick", EventArgs.Empty)
+        Dim clean As TreeNode = configSet.tvController.SelectedNode
+        Assert.Equal("Access Points\CleanAir Persistent Devices\AP-01", clean.FullPath)
+        Assert.Equal(System.Drawing.Color.Yellow, clean.BackColor)
+
+        results = Search("Floor")
+        results.SelectedNode = results.Nodes(0).Nodes(0).Nodes(0)
+        Raise(results, "OnDoubleClick", EventArgs.Empty)
+        Dim group As TreeNode = configSet.tvController.SelectedNode
+        Assert.Equal("Controllers\WLC-1\AP Groups\AP Groups - APs\Floor-1", group.FullPath)
+        Assert.Equal(System.Drawing.Color.Yellow, group.BackColor)
+        Assert.Equal(System.Drawing.Color.White, clean.BackColor)
+        ' Closing the window takes the mark away.
+        MyProject.Forms.Search.Close()
+        Assert.Equal(System.Drawing.Color.White, group.BackColor)
+        configSet.Close()
+    End Sub
+
+    <Fact>
     Public Sub ProfilesShowTheRadioProfilesAndRecalculateThePredictedOnes()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
         ' Opening the window twice lists each AP once.
@@ -225,10 +248,10 @@ Public Class ToolWindowTests
     End Sub
 
     ''' <summary>
-    ''' Raises a grid event as a click on a cell does.
+    ''' Raises a control's event as a click on it does.
     ''' </summary>
-    Private Shared Sub Raise(ByVal grid As DataGridView, ByVal method As String, ByVal e As DataGridViewCellEventArgs)
-        GetType(DataGridView).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {e})
+    Private Shared Sub Raise(ByVal control As Control, ByVal method As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {e})
     End Sub
 
 End Class
