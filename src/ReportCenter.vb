@@ -48,6 +48,10 @@ Public Class ReportCenter
                 Case 7
                     report1.ExportSeeme(strOutputFile)
                 Case 8
+                    ' The groups are calculated here when the RF Groups window has not done it.
+                    If MDIMain.CurrentConfigSet.RFGroups(0).Count = 0 And MDIMain.CurrentConfigSet.RFGroups(1).Count = 0 Then
+                        parsefile.CalculateRFGroups()
+                    End If
                     report1.ExportRFGroups(strOutputFile)
                 Case 9
                     parsefile.ExportControllerInfo(strOutputFile, parsefile.Delimiter)

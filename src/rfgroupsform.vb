@@ -126,7 +126,7 @@ Public Class rfgroupsform
             progress.Close()
 
             If My.Settings.ExportRFGroups Then
-                report1.ExportRFGroups(main.filename)
+                report1.ExportRFGroups(MDIMain.CurrentConfigSet.filename)
             End If
         End If
     End Sub

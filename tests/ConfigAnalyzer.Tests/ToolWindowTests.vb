@@ -82,8 +82,16 @@ Public Class ToolWindowTests
 
     <Fact>
     Public Sub RFGroupsListTheGroupsAndRegroupAtANewThreshold()
-        Dim configSet As main = TestSet.Load("classic-wlc.txt")
-        parent.toolRFGroups.PerformClick()
+        ' Loaded from a copy in the temporary folder: the groups export goes beside it.
+        Dim loaded As String = TestSet.Changed("classic-wlc.txt")
+        Dim configSet As main = TestSet.Load(loaded)
+        MySettings.Default.ExportRFGroups = True
+        Try
+            parent.toolRFGroups.PerformClick()
+        Finally
+            MySettings.Default.Reload()
+        End Try
+        Assert.Equal("RF Groups per Band, at -80 dBm", File.ReadAllLines(loaded & "-RFGRoups.csv")(0))
         Dim form As rfgroupsform = MyProject.Forms.rfgroupsform
         Assert.Equal({"1 AP-01", "1 AP-02", "1 AP-03", "1 AP-04"}, GroupRows(form.grdRFGBG))
 
