@@ -96,19 +96,7 @@ Public Class MDIMainTests
         parent.Show()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
         ' The file dialog is answered with the next-generation sample, whose APs are new to the set.
-        Dim answer As New Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If open.Modal Then
-                                            answer.Stop()
-                                            ' Mono's file dialog: the file name box and the Open button.
-                                            open.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = TestSet.DataFile("ng-wlc.txt")
-                                            open.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                                        End If
-                                    Next
-                                End Sub
-        answer.Start()
-        parent.AddControllerToLoadedFileToolStripMenuItem.PerformClick()
+        TestSet.AnswerFileDialog(TestSet.DataFile("ng-wlc.txt"), Sub() parent.AddControllerToLoadedFileToolStripMenuItem.PerformClick())
 
         Assert.Equal(1, configSet.controllers.Count)
         Assert.Equal("WLC-9800", configSet.ngcontrollers.Single().Name)

@@ -116,20 +116,7 @@ Public Class ReportTests
     <Fact>
     Public Sub RFGroupsReportCalculatesTheGroupsOfTheSet()
         ' Report Center's save dialog is answered with the path, then its closing message.
-        Dim answer As New Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If open.Modal AndAlso open.Controls.OfType(Of ComboBox).Any() Then
-                                            open.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = out
-                                            open.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
-                                        ElseIf open.Modal Then
-                                            answer.Stop()
-                                            open.Close()
-                                        End If
-                                    Next
-                                End Sub
-        answer.Start()
-        MyProject.Forms.ReportCenter.RunReport(8)
+        TestSet.AnswerFileDialog(out, Sub() MyProject.Forms.ReportCenter.RunReport(8))
         MyProject.Forms.ReportCenter.Close()
 
         Dim rows = Lines("-RFGRoups.csv")

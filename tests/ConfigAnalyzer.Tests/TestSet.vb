@@ -40,6 +40,28 @@ Friend Module TestSet
     End Function
 
     ''' <summary>
+    ''' Answers the file dialog that the action opens with the path, through Mono's file name box
+    ''' and its Open or Save button, and closes a message box that follows it.
+    ''' </summary>
+    Friend Sub AnswerFileDialog(ByVal path As String, ByVal action As Action)
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                        If open.Modal AndAlso open.Controls.OfType(Of ComboBox).Any() Then
+                                            open.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
+                                            open.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+                                        ElseIf open.Modal Then
+                                            answer.Stop()
+                                            open.Close()
+                                        End If
+                                    Next
+                                End Sub
+        answer.Start()
+        action()
+        answer.Stop()
+    End Sub
+
+    ''' <summary>
     ''' Closes the modal window that the action opens, once its message loop runs.
     ''' </summary>
     Friend Function CloseModal(ByVal action As Action) As Form
