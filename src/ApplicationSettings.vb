@@ -10,6 +10,9 @@ Public Class ApplicationSettings
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btOK.Click
+        ' Mono does not push the text of a drop-down list into its bound setting.
+        My.Settings.APIdentity = cmbAPIdentity.Text
+        My.Settings.ApplicationChecks = cmdCheckTypes.Text
         My.Settings.Save()
 
         Me.Close()

@@ -994,7 +994,7 @@ Public Module messages
 
         'STARTING DB LOADING
         Try
-            readerDB = New System.IO.StreamReader("smessagesDB.xml")
+            readerDB = New System.IO.StreamReader("messagesDB.xml")
             ' clear just to know that we are using only the XML Stored data
             messagesClassDB.Clear()
             ' Deserialize creates a new list and this line replaces the module field with it. Any

@@ -80,9 +80,9 @@ Partial Public Class main
                                     Else
                                         node11 = e.Node.Nodes.Add("neigh", aps(index).name)
                                     End If
-                                Case "Radio Mac"
+                                Case "Radio MAC"
                                     node11 = e.Node.Nodes.Add("neigh", aps(apindex).slot(slot11).nearMac(ln))
-                                Case "Ethernet Mac"
+                                Case "Ethernet MAC"
                                     If index = -1 Then
                                         node11 = e.Node.Nodes.Add("neigh", aps(apindex).slot(slot11).nearMac(ln))
                                     Else
@@ -108,9 +108,9 @@ Partial Public Class main
                         Select Case My.Settings.APIdentity
                             Case "AP Name", ""
                                 node11 = e.Node.Nodes.Add("neigh", aps(index).name)
-                            Case "Radio Mac"
+                            Case "Radio MAC"
                                 node11 = e.Node.Nodes.Add("neigh", aps(index).radiomac)
-                            Case "Ethernet Mac"
+                            Case "Ethernet MAC"
                                 node11 = e.Node.Nodes.Add("neigh", aps(index).ethmac)
 
                         End Select

@@ -34,6 +34,13 @@ Public Class msgActivationList
         grdMessages.AutoResizeColumns()
     End Sub
 
+    ''' <summary>
+    ''' The catalogue is saved with its activation flags, so the next start reads them back.
+    ''' </summary>
+    Private Sub msgActivationList_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        messages.saveMessagesDB()
+    End Sub
+
     Public Sub New()
         ' This call is required by the designer.
         InitializeComponent()

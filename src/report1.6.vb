@@ -21,9 +21,9 @@ Partial Module report1
         Select Case strtemp
             Case "AP Name"
                 s1.WriteLine("Detecting Ap Mac" & Delimiter & " Neigh AP Name" & Delimiter & " Heard Power" & Delimiter & " Compensated Heard Power" & Delimiter & " Slot" & Delimiter & " Channel")
-            Case "Ethernet(MAC)"
+            Case "Ethernet MAC"
                 s1.WriteLine("Detecting Ap Mac" & Delimiter & " Neigh Ethernet Mac" & Delimiter & " Heard Power" & Delimiter & " Compensated Heard Power" & Delimiter & " Slot" & Delimiter & " Channel")
-            Case "radio(MAC)"
+            Case "Radio MAC"
                 s1.WriteLine("Detecting Ap Mac" & Delimiter & " Neigh Radio Mac" & Delimiter & " Heard Power" & Delimiter & " Compensated Heard Power" & Delimiter & " Slot" & Delimiter & " Channel")
         End Select
         s1.WriteLine("---")
@@ -55,14 +55,14 @@ Partial Module report1
                                 ' slot "0".
                                 s1.WriteLine(MDIMain.CurrentConfigSet.aps(tempint1).name & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(0).nearMac(tempint2) & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(0).nearPower(tempint2) & Delimiter & "0" & Delimiter & "0" & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(0).nearChannel(tempint2))
                             End If
-                        Case "Ethernet(MAC)"
+                        Case "Ethernet MAC"
                             If (tempint3 <> -1) Then
                                 intreal = CompensatedPower(MDIMain.CurrentConfigSet.aps(tempint1), MDIMain.CurrentConfigSet.aps(tempint3), tempint2, 0)
                                 s1.WriteLine(MDIMain.CurrentConfigSet.aps(tempint1).ethmac & Delimiter & MDIMain.CurrentConfigSet.aps(tempint3).ethmac & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(0).nearPower(tempint2) & Delimiter & intreal & Delimiter & "0" & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(0).nearChannel(tempint2))
                             Else
                                 s1.WriteLine(MDIMain.CurrentConfigSet.aps(tempint1).ethmac & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(0).nearMac(tempint2) & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(0).nearPower(tempint2) & Delimiter & "0" & Delimiter & "0" & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(0).nearChannel(tempint2))
                             End If
-                        Case "radio(MAC)"
+                        Case "Radio MAC"
                             If (tempint3 <> -1) Then
                                 intreal = CompensatedPower(MDIMain.CurrentConfigSet.aps(tempint1), MDIMain.CurrentConfigSet.aps(tempint3), tempint2, 0)
                             Else
@@ -97,14 +97,14 @@ Partial Module report1
                                 ' followed by the slot "1".
                                 s1.WriteLine(MDIMain.CurrentConfigSet.aps(tempint1).name & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(1).nearMac(tempint2) & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(1).nearPower(tempint2) & Delimiter & "0" & Delimiter & "1" & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(1).nearChannel(tempint2))
                             End If
-                        Case "Ethernet(MAC)"
+                        Case "Ethernet MAC"
                             If (tempint3 <> -1) Then
                                 intreal = CompensatedPower(MDIMain.CurrentConfigSet.aps(tempint1), MDIMain.CurrentConfigSet.aps(tempint3), tempint2, 1)
                                 s1.WriteLine(MDIMain.CurrentConfigSet.aps(tempint1).ethmac & Delimiter & MDIMain.CurrentConfigSet.aps(tempint3).ethmac & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(1).nearPower(tempint2) & Delimiter & intreal & Delimiter & "1" & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(1).nearChannel(tempint2))
                             Else
                                 s1.WriteLine(MDIMain.CurrentConfigSet.aps(tempint1).ethmac & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(1).nearMac(tempint2) & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(1).nearPower(tempint2) & Delimiter & "0" & Delimiter & "1" & Delimiter & MDIMain.CurrentConfigSet.aps(tempint1).slot(1).nearChannel(tempint2))
                             End If
-                        Case "radio(MAC)"
+                        Case "Radio MAC"
                             If (tempint3 <> -1) Then
                                 intreal = CompensatedPower(MDIMain.CurrentConfigSet.aps(tempint1), MDIMain.CurrentConfigSet.aps(tempint3), tempint2, 1)
                             Else

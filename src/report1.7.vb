@@ -31,7 +31,7 @@ Partial Module report1
                         Next
                     Next
                 Next
-            Case "Ethernet(MAC)"
+            Case "Ethernet MAC"
                 strfilename.WriteLine("Seen Ap Name, Neigh AP Ethernet Mac, Heard Power, Compensated Heard Power, Slot, Channel")
                 strfilename.WriteLine("---")
                 For index = 0 To MDIMain.CurrentConfigSet.aps.Count - 1
@@ -42,7 +42,7 @@ Partial Module report1
                         Next
                     Next
                 Next
-            Case "radio(MAC)"
+            Case "Radio MAC"
                 strfilename.WriteLine("Seen Ap Name, Neigh Radio Mac, Heard Power, Compensated Heard Power, Slot, Channel")
                 strfilename.WriteLine("---")
                 For index = 0 To MDIMain.CurrentConfigSet.aps.Count - 1

@@ -103,7 +103,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub SeemeByEthernetMacNamesTheHearingApByItsMac()
-        MySettings.Default.APIdentity = "Ethernet(MAC)"
+        MySettings.Default.APIdentity = "Ethernet MAC"
         Try
             report1.ExportSeeme(out)
         Finally

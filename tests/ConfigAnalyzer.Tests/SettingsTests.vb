@@ -43,6 +43,30 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub ApplicationSettingsDropDownsAreSavedAndTheNearbyExportNamesTheChosenIdentity()
+        Dim dialog = MyProject.Forms.ApplicationSettings
+        dialog.Show()
+        dialog.cmbAPIdentity.SelectedItem = "Radio MAC"
+        dialog.cmdCheckTypes.SelectedItem = "Vocera"
+        dialog.btOK.PerformClick()
+        Try
+            MySettings.Default.Reload()
+            Assert.Equal("Vocera", MySettings.Default.ApplicationChecks)
+            Dim out As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+            Dim configSet As main = TestSet.Load("classic-wlc.txt")
+            report1.ExportNearby(out)
+            configSet.Close()
+
+            Dim lines = File.ReadAllLines(out & "-Nearby.csv")
+            Assert.Equal("Detecting Ap Mac, Neigh Radio Mac, Heard Power, Compensated Heard Power, Slot, Channel", lines(1))
+            Assert.StartsWith("00:00:5e:00:53:81,00:00:5e:00:53:82,-52,", lines(3))
+        Finally
+            MySettings.Default.Reset()
+            MySettings.Default.Save()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FailedWarningsExportShowsErrorBox()
         TestSet.Load("classic-wlc.txt")
 

@@ -193,11 +193,19 @@ Public Class ToolWindowTests
             Assert.DoesNotContain(30057, general)
             Assert.Contains(30061, general)
             configSet.Close()
+            ' Closing the window saves the catalogue, and the next start reads it back.
+            form.Close()
+            messages.loadMessagesClassDB()
+            Assert.False(messages.messagesClassDB.Single(Function(m) m.ID = 30057).Activated)
+            Assert.DoesNotContain(parent.BestPracticesLists.General, Function(b) b.bestPracticesID = 30057)
         Finally
+            parent.MessageActivationToolStripMenuItem.PerformClick()
+            form = MyProject.Forms.msgActivationList
+            toggle = Sub() Raise(form.grdMessages, "OnCellContentClick", New DataGridViewCellEventArgs(1, row))
             toggle()
+            form.Close()
         End Try
         Assert.True(messages.messagesClassDB(row).Activated)
-        form.Close()
     End Sub
 
     <Fact>
