@@ -31,13 +31,3 @@ Namespace Smrf.NodeXL.Layouts
         Inherits LayoutBase
     End Class
 End Namespace
-
-' The program imports these namespaces without using a member of them.
-Namespace Smrf.NodeXL.Algorithms
-End Namespace
-Namespace Smrf.NodeXL.Control.Wpf
-End Namespace
-Namespace Smrf.NodeXL.Visualization.Wpf.ColorConverters
-End Namespace
-Namespace Smrf.NodeXL.Visualization.Wpf.MappingUserControls
-End Namespace

@@ -85,9 +85,3 @@ Namespace Smrf.NodeXL.Visualization.Wpf
         End Sub
     End Class
 End Namespace
-
-' The program imports this namespace without using a member of it.
-Namespace Smrf.NodeXL.Visualization
-End Namespace
-Namespace Smrf.NodeXL.Control
-End Namespace

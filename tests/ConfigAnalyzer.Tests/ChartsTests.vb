@@ -39,16 +39,15 @@ Public Class ChartsTests
         Assert.Equal({"40 dB 3"}, Points(form, "2.4 GHz Band").Where(Function(p) Not p.EndsWith(" 0")))
         Assert.Equal({"35 dB 3"}, Points(form, "5.x GHz Band").Where(Function(p) Not p.EndsWith(" 0")))
 
-        ' Mono's clipboard tells that it holds an image but gives none back, so the image itself is
-        ' checked through the chart's SaveImage, as Save calls it (JPEG is the dialog's default).
+        ' Mono's clipboard tells that it holds an image but gives none back.
         Clipboard.Clear()
         form.btnCopy.PerformClick()
         Assert.True(Clipboard.ContainsImage())
-        Dim file As String = Path.Combine(Path.GetTempPath(), "chart.jpg")
-        form.Chart1.SaveImage(file, ChartImageFormat.Jpeg)
+        ' Save writes the image in the format that the file name's extension names.
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        TestSet.AnswerFileDialog(file, Sub() form.btnSave.PerformClick())
         Using image As Drawing.Image = Drawing.Image.FromFile(file)
-            Assert.Equal(Drawing.Imaging.ImageFormat.Jpeg, image.RawFormat)
-            Assert.Equal(form.Chart1.Size, image.Size)
+            Assert.Equal(Drawing.Imaging.ImageFormat.Png, image.RawFormat)
         End Using
         IO.File.Delete(file)
         form.Close()

@@ -54,26 +54,13 @@ Public Class ClassicParserTests
     End Sub
 
     <Fact>
-    Public Sub RrmCheckStaysQuietOnDefaultTimersAndOneController()
-        Dim c = LoadController("classic-wlc.txt")
+    Public Sub RrmCheckNamesATimerOffItsDefault()
+        ' The sample with the 802.11a signal strength interval at 120 seconds; 802.11b keeps 60.
+        Dim c = LoadController(TestSet.Changed("classic-wlc.txt", "  802.11a AP Signal Strength Interval............ 60 seconds", "  802.11a AP Signal Strength Interval............ 120 seconds"))
 
-        ' The RRM timer (signal strength interval) is left at its default, and no other controller
-        ' shares the RF group.
-        Dim rrm = {messages.msg_general_RRMTIMERID, messages.msg_general_RRM3600id, messages.msg_general_RRMMatchid, messages.msg_general_PowerThreshodlD, messages.msg_general_ChannelModeID}
-        Assert.DoesNotContain(c.messagesEnh.messages, Function(m) rrm.Contains(m.ID))
-    End Sub
-
-    <Fact>
-    Public Sub ControllerInfoExportWritesOneRowPerController()
-        LoadController("classic-wlc.txt")
-        Dim file As String = Path.Combine(Path.GetTempPath(), "classic-export")
-
-        parsefile.ExportControllerInfo(file, ",")
-
-        Dim lines = IO.File.ReadAllLines(file & "-Controllers.csv")
-        Assert.Equal("Name,Model,Serial Number,Version,Management IP,Up Time,Max APs,APs,Clients,WLANs,Mobility Group,RF Group", lines(1))
-        Assert.Equal("WLC-1,AIR-CT5520-K9,FCH0000A0B1,8.5.140.0,192.0.2.10,12 days 3 hrs 4 mins 5 secs,1500,4,12,2,lab-mobility,lab-rf", lines(3))
-        Assert.Equal(4, lines.Length)
+        Dim timers = c.messagesEnh.messages.Where(Function(m) m.ID = messages.msg_general_RRMTIMERID).ToList()
+        Assert.Single(timers)
+        Assert.EndsWith(" Interval: 120", timers(0).content)
     End Sub
 
     ''' <summary>

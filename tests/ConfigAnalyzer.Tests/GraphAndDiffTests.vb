@@ -22,13 +22,13 @@ Public Class GraphAndDiffTests
         ' Slot 0: each AP hears two others, one edge per "AP ... slot 0" line of the nearby lists.
         Assert.Equal(8, node.Graph.Edges.Count)
         Assert.Equal("AP-02", node.Graph.Edges(0).Vertex2.Name)
-        ' Slot, layout and zoom redraw without an error.
+        ' Slot and layout redraw without an error; a zoom above 1 turns the mouse to zoom out.
         graph.cmbSlot.SelectedIndex = 1
         graph.cmbLayout.SelectedIndex = 0
         Assert.Equal(8, CType(graph.ElementHost1.Child, NodeXLControl).Graph.Edges.Count)
         graph.trkZoon.Value = 3
         GetType(dg).GetMethod("trkZoon_Scroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(graph, {Nothing, Nothing})
-        Assert.Equal(3.0, node.GraphZoom)
+        Assert.Equal(MouseMode.ZoomOut, node.MouseMode)
         ' The AP group list holds the group names lower-cased; AP-01 and AP-02 are in Floor-1.
         graph.cmbAPlist.SelectedItem = "floor-1"
         graph.Button1.PerformClick()

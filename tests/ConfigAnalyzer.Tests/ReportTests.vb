@@ -70,35 +70,13 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub CsvListsWriteTheSetsRows()
-        parsefile.ExportWarnings(out, parsefile.Delimiter)
-        report1.ExportAPs(out)
-        parsefile.ExportControllerInfo(out, parsefile.Delimiter)
-        report1.ExportRFSummary(out)
+    Public Sub GroupListsWriteTheSetsGroups()
         report1.ExportAPGroupListCSV(out)
         report1.ExportFlexGroups(out)
 
-        Assert.Contains("WLC-1,30076,General: Controller without time source,  please configure a valid NTP server", Lines("-Warnings.csv"))
-        Assert.Contains("AP-02,20029,AP: TCP-MSS feature should be enabled", Lines("-Warnings.csv"))
-        Assert.Equal("AP-01,00:00:5e:00:53:01,00:00:5e:00:53:81,192.0.2.21,WLC-1", Lines("-APs.csv")(3))
-        Assert.Equal("WLC-1,AIR-CT5520-K9,FCH0000A0B1,8.5.140.0,192.0.2.10,12 days 3 hrs 4 mins 5 secs,1500,4,12,2,lab-mobility,lab-rf", Lines("-Controllers.csv")(3))
-        Assert.Contains("AP-03,00:00:5e:00:53:03,00:00:5e:00:53:83,1,2,2,12,PASSED,PASSED", Lines("-RFSummmary.csv"))
         Assert.Equal({"WLC-1,Floor-1,1,corp,corp,corp-data,,", "WLC-1,Floor-1,2,guest,guest,guest,,"}, Lines("-APGRoups.csv").Skip(2))
         Assert.Equal({"AP-03,100,1,20,Group-specific,Store-1,Enabled", "AP-03,100,2,30,Group-specific,Store-1,Enabled",
                       "AP-04,100,1,20,Group-specific,Store-1,Enabled", "AP-04,100,2,30,Group-specific,Store-1,Enabled"}, Lines("-Flex.csv").Skip(2))
-    End Sub
-
-    <Fact>
-    Public Sub NearbyAndSeemeListWhatEachRadioHearsAndWhoHearsIt()
-        report1.ExportNearby(out)
-        report1.ExportSeeme(out)
-
-        ' AP-02 hears AP-04 on channel 1 at -66 dBm; AP-04 sends at level 2, 3 dB under level 1.
-        Assert.Contains("AP-02,AP-04,-66,-69,0,1", Lines("-Nearby.csv"))
-        ' The same reading from AP-04's side, on the band of the seeme entry.
-        Assert.Contains("AP-04,AP-02,-66,-69,0,1", Lines("-Seeme.csv"))
-        Assert.Contains("AP-04,AP-03,-55,-55,1,157", Lines("-Seeme.csv"))
-        Assert.Equal(19, Lines("-Seeme.csv").Length)
     End Sub
 
     <Fact>
@@ -169,11 +147,18 @@ Public Class ReportTests
             MyProject.Forms.MDIMain.DoSiteSummary = False
         End Try
 
+        Assert.Contains("WLC-1,30076,General: Controller without time source,  please configure a valid NTP server", File.ReadAllLines(loaded & "-Warnings.csv"))
         Assert.Contains("AP-02,20029,AP: TCP-MSS feature should be enabled", File.ReadAllLines(loaded & "-Warnings.csv"))
-        Assert.Contains("AP-04,00:00:5e:00:53:04,00:00:5e:00:53:84,192.0.2.24,WLC-1", File.ReadAllLines(loaded & "-APs.csv"))
+        Assert.Equal("AP-01,00:00:5e:00:53:01,00:00:5e:00:53:81,192.0.2.21,WLC-1", File.ReadAllLines(loaded & "-APs.csv")(3))
+        ' AP-02 hears AP-04 on channel 1 at -66 dBm; AP-04 sends at level 2, 3 dB under level 1.
         Assert.Contains("AP-02,AP-04,-66,-69,0,1", File.ReadAllLines(loaded & "-Nearby.csv"))
-        Assert.Contains("AP-04,AP-02,-66,-69,0,1", File.ReadAllLines(loaded & "-Seeme.csv"))
-        Assert.StartsWith("WLC-1,AIR-CT5520-K9,", File.ReadAllLines(loaded & "-Controllers.csv")(3))
+        ' The same reading from AP-04's side, on the band of the seeme entry.
+        Dim seeme = File.ReadAllLines(loaded & "-Seeme.csv")
+        Assert.Contains("AP-04,AP-02,-66,-69,0,1", seeme)
+        Assert.Contains("AP-04,AP-03,-55,-55,1,157", seeme)
+        Assert.Equal(19, seeme.Length)
+        Assert.Equal({"Name,Model,Serial Number,Version,Management IP,Up Time,Max APs,APs,Clients,WLANs,Mobility Group,RF Group",
+                      "WLC-1,AIR-CT5520-K9,FCH0000A0B1,8.5.140.0,192.0.2.10,12 days 3 hrs 4 mins 5 secs,1500,4,12,2,lab-mobility,lab-rf"}, File.ReadAllLines(loaded & "-Controllers.csv").Skip(1).Where(Function(l) l <> "---"))
         Assert.Contains("AP-03,00:00:5e:00:53:03,00:00:5e:00:53:83,1,2,2,12,PASSED,PASSED", File.ReadAllLines(loaded & "-RFSummmary.csv"))
         Assert.Contains("<h2> <span class=""style5"">AP-04</span></h2>", File.ReadAllText(loaded & "-Report.html"))
     End Sub
