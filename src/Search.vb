@@ -172,20 +172,22 @@ Public Class Search
         Search_Load(Me, e)
     End Sub
     Public Sub ResetLastSearch()
-        ' The main tree must be laid out as follows: Nodes(0) holds the controllers,
-        ' Nodes(1).Nodes(0) the AP configuration and Nodes(1).Nodes(3) Clean Air, or
-        ' Nodes(1).Nodes(4) after the Flexible Radio Role branch of a set with FRA APs.
-        ' markSearch relies on the same indexes.
+        ' The main tree must be laid out as follows: Nodes(0) holds the controllers, and the
+        ' Access Points branch, after the UA Controllers branch of a set that holds both kinds,
+        ' holds the AP configuration in Nodes(0) and Clean Air in Nodes(3), or in Nodes(4) after
+        ' the Flexible Radio Role branch of a set with FRA APs. markSearch relies on the same
+        ' indexes.
+        Dim apBranch As Integer = IIf(MDIMain.CurrentConfigSet.controllers.Count > 0 And MDIMain.CurrentConfigSet.ngcontrollers.Count > 0, 2, 1)
         Select Case LastSearchOpt
             Case "Controller"
                 MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
                 MDIMain.CurrentConfigSet.tvController.Nodes(0).Collapse()
             Case "APConf"
-                MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
-                MDIMain.CurrentConfigSet.tvController.Nodes(1).Collapse()
+                MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
+                MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Collapse()
             Case "Clean"
-                MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(IIf(MDIMain.CurrentConfigSet.FRAAPs, 4, 3)).Nodes(LastSearchIndex).BackColor = Color.White
-                MDIMain.CurrentConfigSet.tvController.Nodes(1).Collapse()
+                MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Nodes(IIf(MDIMain.CurrentConfigSet.FRAAPs, 4, 3)).Nodes(LastSearchIndex).BackColor = Color.White
+                MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Collapse()
             Case "GroupsAPs"
                 ' The group cases store no controller, so every node under each controller's
                 ' matching group branch is cleared instead of using LastSearchIndex.
@@ -223,6 +225,7 @@ Public Class Search
     End Sub
     Private Sub markSearch()
         Dim APs() As String
+        Dim apBranch As Integer = IIf(MDIMain.CurrentConfigSet.controllers.Count > 0 And MDIMain.CurrentConfigSet.ngcontrollers.Count > 0, 2, 1)
         ' This gives the main tree focus before a node is selected in it.
         MDIMain.CurrentConfigSet.tvController.Select()
         ' The category comes from the parent's Tag. Parents without one, such as the "APs" and
@@ -243,7 +246,7 @@ Public Class Search
                 Next
             Case "APConf"
                 LastSearchOpt = "APConf"
-                For Each node As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(0).Nodes
+                For Each node As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Nodes(0).Nodes
                     If node.Text = tvSearch.SelectedNode.Tag Then
                         LastSearchIndex = node.Index
                         node.BackColor = Color.Yellow
@@ -254,7 +257,7 @@ Public Class Search
                 Next
             Case "Clean"
                 LastSearchOpt = "Clean"
-                For Each node As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(1).Nodes(IIf(MDIMain.CurrentConfigSet.FRAAPs, 4, 3)).Nodes
+                For Each node As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Nodes(IIf(MDIMain.CurrentConfigSet.FRAAPs, 4, 3)).Nodes
                     If node.Text = tvSearch.SelectedNode.Tag Then
                         LastSearchIndex = node.Index
                         node.BackColor = Color.Yellow

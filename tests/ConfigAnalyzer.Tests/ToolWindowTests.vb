@@ -34,7 +34,8 @@ Public Class ToolWindowTests
 
     <Fact>
     Public Sub SearchHitsOfCleanAirAndAPGroupsAreMarkedInTheTreeAndReset()
-        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        ' A set of both kinds: the UA Controllers branch stands before Access Points.
+        Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt")
         Dim results As TreeView = Search("AP-01")
         results.SelectedNode = results.Nodes(0).Nodes(1).Nodes(0)
         Raise(results, "OnDoubleClick", EventArgs.Empty)
