@@ -106,8 +106,8 @@ Partial Public Class main
         If ngcontrollers(index).Incomplete Then
             gridInfo.Rows.Add("------ Incomplete Configuration ------")
         End If
-        ' Shows aps.Count as it stands, without using index.
-        gridInfo.Rows.Add("", "Total APs: ", aps.Count)
+        ' The APs of this controller only.
+        gridInfo.Rows.Add("", "Total APs: ", ngcontrollers(index).APCount)
         gridInfo.Rows.Add("RF Summary")
         gridInfo.Rows(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 8, FontStyle.Bold)
         Dim i As Integer

@@ -8,8 +8,8 @@ Partial Public Class main
     '****************************************************    
     Private Sub main_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Clearing the shared config set here lets other windows see that no data set is open once
-        ' this window is gone.
-        MDIMain.CurrentConfigSet = Nothing
+        ' this window is gone. Another set that Mono has already brought to the front stays current.
+        If MDIMain.CurrentConfigSet Is Me Then MDIMain.CurrentConfigSet = Nothing
         Me.Dispose()
     End Sub
     '****************************************************    
@@ -17,7 +17,7 @@ Partial Public Class main
         If Me.WindowState = FormWindowState.Maximized Then
             Me.WindowState = FormWindowState.Normal
         End If
-        Call ClearInfo()
+        Call ClearInfo(True)
     End Sub
     '****************************************************    
     Private Sub main_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -85,14 +85,15 @@ Partial Public Class main
                     End If
                 Next
             Case 3
-                ' Parent.Parent.Parent of a level 3 node is its root. Root 3 is taken to be "RF
-                ' Stats" and root 2 "RF Health". The first sibling with matching text is selected.
+                ' Parent.Parent.Parent of a level 3 node is its root. A node under "RF Stats" is
+                ' looked up under "RF Health" and the other way round; the first one with matching
+                ' text is selected.
                 If tvController.SelectedNode.Parent.Parent.Parent.Text = "RF Stats" Then
                     'search for controller by index
                     n = tvController.SelectedNode.Parent.Parent.Index
                     'search for wlan by index
                     t = tvController.SelectedNode.Parent.Index
-                    For Each newnode In tvController.Nodes(3).Nodes(n).Nodes(t).Nodes
+                    For Each newnode In tvController.Nodes(RootIndex("RF Health")).Nodes(n).Nodes(t).Nodes
                         If newnode.Text = tvController.SelectedNode.Text Then
                             tvController.SelectedNode = newnode
                             Exit Sub
@@ -104,7 +105,7 @@ Partial Public Class main
                     n = tvController.SelectedNode.Parent.Parent.Index
                     'search for wlan by index
                     t = tvController.SelectedNode.Parent.Index
-                    For Each newnode In tvController.Nodes(2).Nodes(n).Nodes(t).Nodes
+                    For Each newnode In tvController.Nodes(RootIndex("RF Stats")).Nodes(n).Nodes(t).Nodes
                         If newnode.Text = tvController.SelectedNode.Text Then
                             tvController.SelectedNode = newnode
                             Exit Sub
@@ -122,7 +123,7 @@ Partial Public Class main
                     n = tvController.SelectedNode.Parent.Index
                     'serach for ap index
                     m = tvController.SelectedNode.Parent.Parent.Index
-                    For Each newnode In tvController.Nodes(3).Nodes(i).Nodes(1).Nodes(m).Nodes(n).Nodes
+                    For Each newnode In tvController.Nodes(RootIndex("RF Health")).Nodes(i).Nodes(1).Nodes(m).Nodes(n).Nodes
                         If newnode.Text = tvController.SelectedNode.Text Then
                             tvController.SelectedNode = newnode
                             Exit Sub
@@ -135,7 +136,7 @@ Partial Public Class main
                     n = tvController.SelectedNode.Parent.Index
                     'serach for ap index
                     m = tvController.SelectedNode.Parent.Parent.Index
-                    For Each newnode In tvController.Nodes(2).Nodes(i).Nodes(0).Nodes(m).Nodes(n).Nodes
+                    For Each newnode In tvController.Nodes(RootIndex("RF Stats")).Nodes(i).Nodes(0).Nodes(m).Nodes(n).Nodes
                         If newnode.Text = tvController.SelectedNode.Text Then
                             tvController.SelectedNode = newnode
                             Exit Sub
@@ -151,10 +152,11 @@ Partial Public Class main
         Me.Close()
     End Sub
     '****************************************************    
-    Sub ClearInfo()
+    Sub ClearInfo(Optional ByVal Closing As Boolean = False)
         ' Resets the window to the empty state: grids and trees are emptied, the four result tabs
         ' are hidden, dependent forms are closed, and the MDI menu items stay disabled until a
-        ' load reaches its last file without a parse error.
+        ' load reaches its last file without a parse error. A set that closes while another set
+        ' stays open leaves the MDI menu items as they are.
         With Me
             'main
             txtInfo.Text = "No Data Loaded"
@@ -179,6 +181,7 @@ Partial Public Class main
             rfproblemfinder.Close()
             roaming_prediction.Close()
             'main form
+            If Closing AndAlso MDIMain.MdiChildren.Any(Function(f) TypeOf f Is main AndAlso f IsNot Me) Then Exit Sub
             MDIMain.AddControllerToLoadedFileToolStripMenuItem.Enabled = False
             MDIMain.RFAnalysisToolStripMenuItem.Enabled = False
             MDIMain.ReportCenterToolStripMenuItem.Enabled = False
@@ -224,9 +227,9 @@ Partial Public Class main
             If OpenFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 filename = OpenFileDialog.FileName
                 WorkingDirectory = Path.GetDirectoryName(filename)
-                FileNames = OpenFileDialog.FileNames
                 If FirstFile Then LoadedFiles.Clear()
-                LoadedFiles.AddRange(FileNames)
+                LoadedFiles.AddRange(OpenFileDialog.FileNames)
+                FileNames = LoadedFiles.ToArray
             Else
                 Call StopWait()
                 Exit Sub
@@ -243,13 +246,9 @@ Partial Public Class main
         Me.Refresh()
         progress.Show()
         Dim fixedFiles As Integer
-        ' A first load reinitialises the parser. Otherwise only the shared data is cleared, for
-        ' adding to a set already loaded.
-        If FirstFile = True Then
-            Call parser.init()
-        Else
-            Call parsefile.ClearSharedData()
-        End If
+        ' Every load reinitialises the parser: a controller added to a set is parsed together with
+        ' the set's earlier files from a fresh start, as a reload parses them.
+        Call parser.init()
         fixedFiles = 0
         If filename <> "" Then
             ' Reuses the filename field as the loop variable, so after the loop it holds the last

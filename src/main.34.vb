@@ -173,7 +173,7 @@ Partial Public Class main
 
     ''' <summary>
     ''' Double-clicking a name in the first column moves the tree selection to the matching node
-    ''' under the other of the two top-level nodes at index 2 and 3.
+    ''' under the other of the two top-level nodes "RF Stats" and "RF Health".
     ''' </summary>
     Private Sub gridInfo_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gridInfo.CellMouseDoubleClick
 
@@ -201,13 +201,13 @@ Partial Public Class main
                             i = tvController.SelectedNode.Parent.Parent.Parent.Parent.Index
                             j = tvController.SelectedNode.Parent.Index
                             k = tvController.SelectedNode.Parent.Parent.Index
-                            ' The root index (2 or 3) tells which top-level tree holds the
-                            ' selection. The same path is then followed in the other tree, so both
+                            ' The root ("RF Stats" or "RF Health") tells which top-level tree holds
+                            ' the selection. The same path is then followed in the other tree, so both
                             ' trees must list controllers, groups and members in the same order.
-                            If tvController.SelectedNode.Parent.Parent.Parent.Parent.Parent.Index = 2 Then
-                                ' Under node 3 the matching children sit under child 1 of the
-                                ' controller, under node 2 under child 0.
-                                Me.tvController.SelectedNode = Me.tvController.Nodes(3).Nodes(i).Nodes(1).Nodes(k).Nodes(j).Nodes(tvController.SelectedNode.Index)
+                            If tvController.SelectedNode.Parent.Parent.Parent.Parent.Parent.Index = RootIndex("RF Stats") Then
+                                ' Under "RF Health" the matching children sit under child 1 of the
+                                ' controller, under "RF Stats" under child 0.
+                                Me.tvController.SelectedNode = Me.tvController.Nodes(RootIndex("RF Health")).Nodes(i).Nodes(1).Nodes(k).Nodes(j).Nodes(tvController.SelectedNode.Index)
                                 ' After the tree selection moves, the grid row whose first cell
                                 ' equals the double-clicked value becomes the current cell again.
                                 For w = 0 To Me.gridInfo.Rows.Count - 1
@@ -216,8 +216,8 @@ Partial Public Class main
                                         Exit For
                                     End If
                                 Next
-                            ElseIf tvController.SelectedNode.Parent.Parent.Parent.Parent.Parent.Index = 3 Then
-                                Me.tvController.SelectedNode = Me.tvController.Nodes(2).Nodes(i).Nodes(0).Nodes(k).Nodes(j).Nodes(tvController.SelectedNode.Index)
+                            ElseIf tvController.SelectedNode.Parent.Parent.Parent.Parent.Parent.Index = RootIndex("RF Health") Then
+                                Me.tvController.SelectedNode = Me.tvController.Nodes(RootIndex("RF Stats")).Nodes(i).Nodes(0).Nodes(k).Nodes(j).Nodes(tvController.SelectedNode.Index)
                                 For w = 0 To Me.gridInfo.Rows.Count - 1
                                     If gridInfo.Rows(w).Cells(0).Value = parentNode Then
                                         Me.gridInfo.CurrentCell = Me.gridInfo.Rows(w).Cells(0)
@@ -229,8 +229,8 @@ Partial Public Class main
                             i = tvController.SelectedNode.Parent.Parent.Parent.Index
                             j = tvController.SelectedNode.Index()
                             k = tvController.SelectedNode.Parent.Index()
-                            If tvController.SelectedNode.Parent.Parent.Parent.Parent.Index = 2 Then
-                                Me.tvController.SelectedNode = Me.tvController.Nodes(3).Nodes(i).Nodes(1).Nodes(k).Nodes(j)
+                            If tvController.SelectedNode.Parent.Parent.Parent.Parent.Index = RootIndex("RF Stats") Then
+                                Me.tvController.SelectedNode = Me.tvController.Nodes(RootIndex("RF Health")).Nodes(i).Nodes(1).Nodes(k).Nodes(j)
                                 ' Selects the child whose text equals the clicked value and stops;
                                 ' if none matches, the group node stays selected.
                                 For Each node In Me.tvController.SelectedNode.Nodes
@@ -239,8 +239,8 @@ Partial Public Class main
                                         Exit Sub
                                     End If
                                 Next
-                            ElseIf tvController.SelectedNode.Parent.Parent.Parent.Parent.Index = 3 Then
-                                Me.tvController.SelectedNode = Me.tvController.Nodes(2).Nodes(i).Nodes(0).Nodes(k).Nodes(j)
+                            ElseIf tvController.SelectedNode.Parent.Parent.Parent.Parent.Index = RootIndex("RF Health") Then
+                                Me.tvController.SelectedNode = Me.tvController.Nodes(RootIndex("RF Stats")).Nodes(i).Nodes(0).Nodes(k).Nodes(j)
                                 For Each node In Me.tvController.SelectedNode.Nodes
                                     If node.Text = parentNode Then
                                         Me.tvController.SelectedNode = node
@@ -255,16 +255,16 @@ Partial Public Class main
                         If tvController.SelectedNode.Parent.Text = "AP Groups" Or tvController.SelectedNode.Parent.Text = "Flex Groups" Then
                             i = tvController.SelectedNode.Parent.Parent.Index
                             j = tvController.SelectedNode.Parent.Index()
-                            If tvController.SelectedNode.Parent.Parent.Parent.Index = 2 Then
-                                Me.tvController.SelectedNode = Me.tvController.Nodes(3).Nodes(i).Nodes(j).Nodes(tvController.SelectedNode.Index)
+                            If tvController.SelectedNode.Parent.Parent.Parent.Index = RootIndex("RF Stats") Then
+                                Me.tvController.SelectedNode = Me.tvController.Nodes(RootIndex("RF Health")).Nodes(i).Nodes(j).Nodes(tvController.SelectedNode.Index)
                                 For w = 0 To Me.gridInfo.Rows.Count - 1
                                     If gridInfo.Rows(w).Cells(0).Value = parentNode Then
                                         Me.gridInfo.CurrentCell = Me.gridInfo.Rows(w).Cells(0)
                                         Exit For
                                     End If
                                 Next
-                            ElseIf tvController.SelectedNode.Parent.Parent.Parent.Index = 3 Then
-                                Me.tvController.SelectedNode = Me.tvController.Nodes(2).Nodes(i).Nodes(j).Nodes(tvController.SelectedNode.Index)
+                            ElseIf tvController.SelectedNode.Parent.Parent.Parent.Index = RootIndex("RF Health") Then
+                                Me.tvController.SelectedNode = Me.tvController.Nodes(RootIndex("RF Stats")).Nodes(i).Nodes(j).Nodes(tvController.SelectedNode.Index)
                                 For w = 0 To Me.gridInfo.Rows.Count - 1
                                     If gridInfo.Rows(w).Cells(0).Value = parentNode Then
                                         Me.gridInfo.CurrentCell = Me.gridInfo.Rows(w).Cells(0)
@@ -275,16 +275,16 @@ Partial Public Class main
                         ElseIf tvController.SelectedNode.Text = "AP Groups" Or tvController.SelectedNode.Text = "Flex Groups" Then
                             i = tvController.SelectedNode.Parent.Index
                             j = tvController.SelectedNode.Index
-                            If tvController.SelectedNode.Parent.Parent.Index = 2 Then
-                                Me.tvController.SelectedNode = Me.tvController.Nodes(3).Nodes(i).Nodes(j)
+                            If tvController.SelectedNode.Parent.Parent.Index = RootIndex("RF Stats") Then
+                                Me.tvController.SelectedNode = Me.tvController.Nodes(RootIndex("RF Health")).Nodes(i).Nodes(j)
                                 For Each node In Me.tvController.SelectedNode.Nodes
                                     If node.Text = parentNode Then
                                         Me.tvController.SelectedNode = node
                                         Exit Sub
                                     End If
                                 Next
-                            ElseIf tvController.SelectedNode.Parent.Parent.Index = 3 Then
-                                Me.tvController.SelectedNode = Me.tvController.Nodes(2).Nodes(i).Nodes(j)
+                            ElseIf tvController.SelectedNode.Parent.Parent.Index = RootIndex("RF Health") Then
+                                Me.tvController.SelectedNode = Me.tvController.Nodes(RootIndex("RF Stats")).Nodes(i).Nodes(j)
                                 For Each node In Me.tvController.SelectedNode.Nodes
                                     If node.Text = parentNode Then
                                         Me.tvController.SelectedNode = node
@@ -298,5 +298,16 @@ Partial Public Class main
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' The index of the tvController root with this text, or -1. The roots are added with an empty
+    ''' key, and a next-generation controller in the set puts "UA Controllers" before the others.
+    ''' </summary>
+    Function RootIndex(ByVal text As String) As Integer
+        For Each root As TreeNode In tvController.Nodes
+            If root.Text = text Then Return root.Index
+        Next
+        Return -1
+    End Function
 
 End Class

@@ -145,7 +145,7 @@ Partial Module ngwc_parser
             If MDIMain.BestPracticesLists.Security.Count <> 0 Then
 
 
-                total = countNGBestPracticesEnabled("Security", c, MDIMain.BestPracticesLists.Security)
+                total = countNGBestPracticesEnabled("Security", c, MDIMain.NGBestPracticesLists.Security)
 
 
                 If total = 0 And c.BestPractices.totalSecurityEnabled = 0 Then

@@ -97,6 +97,7 @@ Partial Module parsefile
         Try
 
             For i = 0 To MDIMain.CurrentConfigSet.aps.Count() - 1
+                If MDIMain.CurrentConfigSet.aps(i).controllerID = 0 Then Continue For
                 For k = 0 To 1
                     ' Val returns 0 for empty or non-numeric text, so a missing gain also counts
                     ' as zero. Only radios with a RadioType are checked.

@@ -86,6 +86,7 @@ Partial Module parsefile 'partial file for AP Mesh checks
 
         Try
             For APs = 0 To MDIMain.CurrentConfigSet.aps.Count - 1
+                If MDIMain.CurrentConfigSet.aps(APs).controllerID = 0 Then Continue For
                 For x = 0 To 1
                     ' An empty RadioType marks the slot as unused. AndAlso keeps Diversity from
                     ' being read for such slots.

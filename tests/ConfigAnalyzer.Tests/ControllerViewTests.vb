@@ -171,6 +171,16 @@ Public Class ControllerViewTests
     End Sub
 
     <Fact>
+    Public Sub DoubleClickOnAnRFStatsGroupJumpsToItsRFHealthNodeInAMixedSet()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt")
+        SelectNode(configSet, "RF Stats", "Band 2.4 GHz", "AP Groups")
+        Dim group As String = configSet.gridInfo(0, 0).Value
+        GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(configSet.gridInfo, {New DataGridViewCellMouseEventArgs(0, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))})
+        Assert.Equal("RF Health\Band 2.4 GHz\AP Groups\" & group, configSet.tvController.SelectedNode.FullPath)
+        configSet.Close()
+    End Sub
+
+    <Fact>
     Public Sub DoubleClickOnARuleTogglesItAndRedraws()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
         Dim lists As BestPracticesEnableLists = Config_Analyzer.My.MyProject.Forms.MDIMain.BestPracticesLists

@@ -86,8 +86,11 @@ Public Class MDIMainTests
         Assert.StartsWith("Config Set# ", first.Text)
         second.Activate()
         Assert.Same(second, parent.CurrentConfigSet)
-        first.Close()
+        ' Closing the set in front leaves the other one current, with the toolbar enabled.
         second.Close()
+        Assert.Same(first, parent.CurrentConfigSet)
+        Assert.True(parent.toolReportCenter.Enabled)
+        first.Close()
     End Sub
 
     <Fact>
@@ -95,6 +98,7 @@ Public Class MDIMainTests
         Dim parent As MDIMain = MyProject.Forms.MDIMain
         parent.Show()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        Dim clients As Integer = configSet.controllers(1).band(0).TotalAssociatedClients + configSet.controllers(1).band(1).TotalAssociatedClients
         ' The file dialog is answered with the next-generation sample, whose APs are new to the set.
         TestSet.AnswerFileDialog(TestSet.DataFile("ng-wlc.txt"), Sub() parent.AddControllerToLoadedFileToolStripMenuItem.PerformClick())
 
@@ -106,6 +110,8 @@ Public Class MDIMainTests
         Dim warnings = configSet.gridGlobalWarnings.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value) & " " & Split(r.Cells(3).Value, ",")(0)).ToList()
         Assert.Single(warnings, Function(w) w = "WLC-1 30076")
         Assert.Single(warnings, Function(w) w = "WLC-9800 230088")
+        ' The classic controller's figures are counted once, as with its file loaded alone.
+        Assert.Equal(clients, configSet.controllers(1).band(0).TotalAssociatedClients + configSet.controllers(1).band(1).TotalAssociatedClients)
         configSet.Close()
     End Sub
 

@@ -87,4 +87,30 @@ Public Class NextGenParserTests
         configSet.Close()
     End Sub
 
+    ''' <summary>
+    ''' In a set with a classic controller: the next-generation Security figure is taken of its own
+    ''' rules, its APs get no classic antenna gain warning, and its RF summary counts its own APs.
+    ''' </summary>
+    <Fact>
+    Public Sub ShowTechBesideAClassicControllerIsScoredOnItsOwn()
+        Dim parent As MDIMain = Config_Analyzer.My.MyProject.Forms.MDIMain
+        parent.CheckSecurity = True
+        Try
+            Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt")
+            ' Recalculated as a toggled rule recalculates it.
+            ngwc_parser.refreshNGBestPractices()
+            Dim node As TreeNode = configSet.tvController.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "UA Controllers").Nodes(0)
+            configSet.tvController.SelectedNode = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Best Practices")
+            Dim security = configSet.gridInfo.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "Security")
+            Assert.True(security.Cells(5).Value > 0)
+            Assert.Equal(String.Format("{0:##0}", 100 - security.Cells(5).Value * 100 / security.Cells(3).Value) & "%", security.Cells(2).Value)
+            Assert.DoesNotContain(configSet.aps.Where(Function(a) a.controllerID = 0).SelectMany(Function(a) a.messagesEnh.messages), Function(m) m.ID = 20010)
+            configSet.tvController.SelectedNode = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "RF Summary")
+            Assert.Equal("2", GridValue(configSet, "Total APs: "))
+            configSet.Close()
+        Finally
+            parent.CheckSecurity = False
+        End Try
+    End Sub
+
 End Class
