@@ -38,8 +38,13 @@ Public Class MDIMain
 
     Private Sub OpenShRunToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenShRunToolStripMenuItem.Click, toolOpen.Click
         ' When audit types are asked for, loading starts only if the checks dialog ends with OK.
+        ' Otherwise the voice checks follow the Default Check Type of the application settings.
         If My.Settings.AskForAuditTypes Then
             If checkstoapply.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Else
+            CheckVoiceCalranex = My.Settings.ApplicationChecks = "Voice (792x)"
+            CheckVoiceVocera = My.Settings.ApplicationChecks = "Vocera"
+            CheckVoiceSpectralink = My.Settings.ApplicationChecks = "Spectralink"
         End If
         ConfigSetCount = ConfigSetCount + 1
         CurrentConfigSet = New main

@@ -31,7 +31,11 @@ Public Class checkstoapply
     End Sub
 
     Private Sub checkstoapply_Load(sender As Object, e As EventArgs) Handles Me.Load
-
+        ' Voice and its radio start from the Default Check Type of the application settings;
+        ' "Voice (792x)" is the Cisco radio, checked by the designer.
+        chkVoice.Checked = My.Settings.ApplicationChecks <> "None"
+        radChecksType2.Checked = My.Settings.ApplicationChecks = "Vocera"
+        radChecksType3.Checked = My.Settings.ApplicationChecks = "Spectralink"
     End Sub
 
     ''' <summary>

@@ -28,9 +28,9 @@ Partial Module ngwc_parser
                 ' Every message ID must have an entry in messagesClassDB. FindIndex returns -1
                 ' when none matches, and indexing with -1 throws.
                 Dim index As Integer = messages.messagesClassDB.FindIndex(New Predicate(Of messages.MessageClass)(Function(match) String.Equals(match.ID, msg.ID)))
-                ' Only category 1 messages count as best-practice findings. All other messages are
-                ' ignored.
-                If messages.messagesClassDB(index).Category = 1 Then
+                ' Only activated category 1 messages count as best-practice findings. All other
+                ' messages are ignored.
+                If messages.messagesClassDB(index).Category = 1 And messages.messagesClassDB(index).Activated = True Then
                     ' The ID range picks the category list. IDs outside these ranges are dropped
                     ' even when their category is 1.
                     If (msg.ID >= 220000) And (msg.ID <= 229999) Then
@@ -65,7 +65,7 @@ Partial Module ngwc_parser
         For Each ap In MDIMain.CurrentConfigSet.aps
             For Each msg In ap.messagesEnh.messages
                 Dim index As Integer = messages.messagesClassDB.FindIndex(New Predicate(Of messages.MessageClass)(Function(match) String.Equals(match.ID, msg.ID)))
-                If messages.messagesClassDB(index).Category = 1 Then
+                If messages.messagesClassDB(index).Category = 1 And messages.messagesClassDB(index).Activated = True Then
                     If (msg.ID >= 220000) And (msg.ID <= 229999) Then
                         ' ap.controllerID is used as a position in ngcontrollers, so it must be a
                         ' valid index into that list.

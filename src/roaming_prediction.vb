@@ -87,6 +87,7 @@ Public Class roaming_prediction
                     Tx = gridRoaming.Rows(line).Tag
                     Rx = gridRoaming.Rows(line + 2).Tag
                     aNDistance = 0
+                    Time = 0
                     TxPower = 0
                     aNRxPower = 0
                     RXPower = 0

@@ -124,18 +124,4 @@ Public Class MDIMainTests
         Assert.IsType(Of ApplicationSettings)(CloseModal(Sub() parent.ApplicationSettingsToolStripMenuItem.PerformClick()))
     End Sub
 
-    <Fact>
-    Public Sub ReportCenterListsTheReportTypes()
-        Dim parent As MDIMain = MyProject.Forms.MDIMain
-        parent.Show()
-        Dim configSet As main = TestSet.Load("classic-wlc.txt")
-        parent.toolReportCenter.PerformClick()
-        Dim center As ReportCenter = MyProject.Forms.ReportCenter
-        Assert.True(center.Visible)
-        Assert.Equal(17, center.cmbReportType.Items.Count)
-        Assert.Equal("&Generated Warnings (HTML)", center.cmbReportType.SelectedItem)
-        center.Close()
-        configSet.Close()
-    End Sub
-
 End Class

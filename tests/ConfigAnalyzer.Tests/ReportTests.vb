@@ -93,9 +93,13 @@ Public Class ReportTests
 
     <Fact>
     Public Sub RFGroupsReportCalculatesTheGroupsOfTheSet()
-        ' Report Center's save dialog is answered with the path, then its closing message.
-        TestSet.AnswerFileDialog(out, Sub() MyProject.Forms.ReportCenter.RunReport(8))
-        MyProject.Forms.ReportCenter.Close()
+        ' Report Center, opened from the toolbar: its save dialog is answered with the path, then
+        ' its closing message.
+        MyProject.Forms.MDIMain.toolReportCenter.PerformClick()
+        Dim center As ReportCenter = MyProject.Forms.ReportCenter
+        center.cmbReportType.SelectedIndex = 8
+        TestSet.AnswerFileDialog(out, Sub() center.btnGenerateReport.PerformClick())
+        center.Close()
 
         Dim rows = Lines("-RFGRoups.csv")
         Assert.Equal("RF Groups per Band, at -80 dBm", rows(0))
@@ -137,7 +141,12 @@ Public Class ReportTests
         Dim loaded = Path.Combine(dir, "classic-wlc.txt")
         File.Copy(TestSet.DataFile("classic-wlc.txt"), loaded)
         Dim s = MySettings.Default
-        s.ExportWarnings = True : s.exportAPList = True : s.ExportNearby = True : s.ExportSeeme = True : s.ExportControllerInfo = True : s.exportRFSummary = True
+        s.ExportWarnings = True
+        s.exportAPList = True
+        s.ExportNearby = True
+        s.ExportSeeme = True
+        s.ExportControllerInfo = True
+        s.exportRFSummary = True
         MyProject.Forms.MDIMain.DoSiteSummary = True
         MyProject.Forms.MDIMain.DisplaySiteSummary = False
         Try

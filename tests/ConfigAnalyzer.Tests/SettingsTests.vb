@@ -67,6 +67,22 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub DefaultCheckTypeChoosesTheVoiceChecksOfALoadWithoutTheChecksDialog()
+        Dim parent = MyProject.Forms.MDIMain
+        parent.Show()
+        MySettings.Default.ApplicationChecks = "Voice (792x)"
+        Try
+            TestSet.AnswerFileDialog(TestSet.DataFile("classic-wlc.txt"), Sub() parent.OpenShRunToolStripMenuItem.PerformClick())
+            Assert.True(parent.CheckVoiceCalranex)
+            Assert.True(parent.CurrentConfigSet.gridVoiceMessages.RowCount > 0)
+            parent.CurrentConfigSet.Close()
+        Finally
+            MySettings.Default.Reload()
+            parent.CheckVoiceCalranex = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FailedWarningsExportShowsErrorBox()
         TestSet.Load("classic-wlc.txt")
 

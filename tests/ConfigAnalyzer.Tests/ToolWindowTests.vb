@@ -210,6 +210,25 @@ Public Class ToolWindowTests
     End Sub
 
     <Fact>
+    Public Sub MessageActivationTurnsANextGenerationFindingOutOfItsCompliance()
+        parent.MessageActivationToolStripMenuItem.PerformClick()
+        Dim form As msgActivationList = MyProject.Forms.msgActivationList
+        Dim toggle As Action = Sub() Raise(form.grdMessages, "OnCellContentClick", New DataGridViewCellEventArgs(1, messages.messagesClassDB.FindIndex(Function(m) m.ID = 230058)))
+        toggle()
+        Try
+            Dim configSet As main = TestSet.Load("ng-wlc.txt")
+            Assert.DoesNotContain(230058, configSet.ngcontrollers(0).BestPractices.General)
+            configSet.tvController.SelectedNode = configSet.tvController.Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Best Practices")
+            Dim general = configSet.gridInfo.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "General")
+            Assert.Equal(String.Format("{0:##0}", 100 - general.Cells(5).Value * 100 / general.Cells(3).Value) & "%", general.Cells(2).Value)
+            configSet.Close()
+        Finally
+            toggle()
+            form.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub APInfoShowsTheAPFromTheAPGridAndTheNearbyTree()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
         ' Selecting the tree's "Access Points" shows the AP grid with the first AP current.
