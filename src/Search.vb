@@ -8,19 +8,17 @@ Public Class Search
     Public SearchStringUp As String
     ''' <summary>
     ''' LastSearchOpt names the branch of the main tree that holds the yellow node, and
-    ''' LastSearchIndex is that node's index in its parent. ResetLastSearch uses both, so they are
-    ''' only valid while the main tree keeps its layout.
+    ''' LastSearchIndex is that node's index in its parent. LastSearchSet is the config set whose
+    ''' main tree holds it. ResetLastSearch uses all three, so they are only valid while that tree
+    ''' keeps its layout.
     ''' </summary>
     Public LastSearchIndex, LastSearchControllerIndex As Integer
     Public LastSearchOpt As String
+    Public LastSearchSet As main
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Close()
     End Sub
     Private Sub Search_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' With no config set loaded there is no main tree to reset.
-        If MDIMain.CurrentConfigSet Is Nothing Then
-            Exit Sub
-        End If
         ResetLastSearch()
     End Sub
     Private Sub Search_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -177,27 +175,31 @@ Public Class Search
         ' holds the AP configuration in Nodes(0) and Clean Air in Nodes(3), or in Nodes(4) after
         ' the Flexible Radio Role branch of a set with FRA APs. markSearch relies on the same
         ' indexes.
-        Dim apBranch As Integer = IIf(MDIMain.CurrentConfigSet.controllers.Count > 0 And MDIMain.CurrentConfigSet.ngcontrollers.Count > 0, 2, 1)
+        ' With nothing marked, or its config set closed, there is no main tree to reset.
+        If LastSearchSet Is Nothing OrElse LastSearchSet.IsDisposed Then
+            Exit Sub
+        End If
+        Dim apBranch As Integer = IIf(LastSearchSet.controllers.Count > 0 And LastSearchSet.ngcontrollers.Count > 0, 2, 1)
         Select Case LastSearchOpt
             Case "Controller"
-                MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
-                MDIMain.CurrentConfigSet.tvController.Nodes(0).Collapse()
+                LastSearchSet.tvController.Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
+                LastSearchSet.tvController.Nodes(0).Collapse()
             Case "APConf"
-                MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
-                MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Collapse()
+                LastSearchSet.tvController.Nodes(apBranch).Nodes(0).Nodes(LastSearchIndex).BackColor = Color.White
+                LastSearchSet.tvController.Nodes(apBranch).Collapse()
             Case "Clean"
-                MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Nodes(IIf(MDIMain.CurrentConfigSet.FRAAPs, 4, 3)).Nodes(LastSearchIndex).BackColor = Color.White
-                MDIMain.CurrentConfigSet.tvController.Nodes(apBranch).Collapse()
+                LastSearchSet.tvController.Nodes(apBranch).Nodes(IIf(LastSearchSet.FRAAPs, 4, 3)).Nodes(LastSearchIndex).BackColor = Color.White
+                LastSearchSet.tvController.Nodes(apBranch).Collapse()
             Case "GroupsAPs"
                 ' The group cases store no controller, so every node under each controller's
                 ' matching group branch is cleared instead of using LastSearchIndex.
-                MDIMain.CurrentConfigSet.tvController.Nodes(0).Collapse()
-                For i As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Count - 1
-                    For j As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Count - 1
+                LastSearchSet.tvController.Nodes(0).Collapse()
+                For i As Integer = 0 To LastSearchSet.tvController.Nodes(0).Nodes.Count - 1
+                    For j As Integer = 0 To LastSearchSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Count - 1
                         ' Mid(text, 1) returns the whole text, so this is an exact match on the
                         ' branch title.
                         ' The group branches sit under the controller's "AP Groups" node.
-                        For Each branch As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
+                        For Each branch As TreeNode In LastSearchSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
                             If Mid(branch.Text, 1) = "AP Groups - APs" Then
                                 For k As Integer = 0 To branch.Nodes.Count - 1
                                     branch.Nodes.Item(k).BackColor = Color.White
@@ -207,11 +209,11 @@ Public Class Search
                     Next
                 Next
             Case "GroupsWLANs"
-                MDIMain.CurrentConfigSet.tvController.Nodes(0).Collapse()
-                For i As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Count - 1
-                    For j As Integer = 0 To MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Count - 1
+                LastSearchSet.tvController.Nodes(0).Collapse()
+                For i As Integer = 0 To LastSearchSet.tvController.Nodes(0).Nodes.Count - 1
+                    For j As Integer = 0 To LastSearchSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Count - 1
                         ' The group branches sit under the controller's "AP Groups" node.
-                        For Each branch As TreeNode In MDIMain.CurrentConfigSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
+                        For Each branch As TreeNode In LastSearchSet.tvController.Nodes(0).Nodes.Item(i).Nodes.Item(j).Nodes
                             If Mid(branch.Text, 1) = "AP Groups - WLANs" Then
                                 For k As Integer = 0 To branch.Nodes.Count - 1
                                     branch.Nodes.Item(k).BackColor = Color.White
@@ -229,7 +231,8 @@ Public Class Search
         ' This gives the main tree focus before a node is selected in it.
         MDIMain.CurrentConfigSet.tvController.Select()
         ' The category comes from the parent's Tag. Parents without one, such as the "APs" and
-        ' "Groups" nodes, fall through to Case Else.
+        ' "Groups" nodes, fall through to Case Else. The set is kept with the branch it marks in.
+        If tvSearch.SelectedNode.Parent.Tag IsNot Nothing Then LastSearchSet = MDIMain.CurrentConfigSet
         Select Case tvSearch.SelectedNode.Parent.Tag
             Case "Controller"
                 ' LastSearchOpt is set before the loop, so it changes even when no node matches.

@@ -98,6 +98,7 @@ Public Class parser
         MDIMain.CurrentConfigSet.stats.MessagesConfigError = 0
         MDIMain.CurrentConfigSet.stats.MessagesInformation = 0
         MDIMain.CurrentConfigSet.stats.MessagesParsingError = 0
+        MDIMain.CurrentConfigSet.stats.TotalAPs = 0
         MDIMain.CurrentConfigSet.bestpracticessummary.compliance = 0
         ' ReDim without Preserve gives fresh zeroed arrays; an upper bound of 10 means 11 SNR
         ' buckets (0 to 10).

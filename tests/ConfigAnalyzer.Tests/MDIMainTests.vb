@@ -99,6 +99,7 @@ Public Class MDIMainTests
         parent.Show()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
         Dim clients As Integer = configSet.controllers(1).band(0).TotalAssociatedClients + configSet.controllers(1).band(1).TotalAssociatedClients
+        Dim aps As Integer = configSet.stats.TotalAPs
         ' The file dialog is answered with the next-generation sample, whose APs are new to the set.
         TestSet.AnswerFileDialog(TestSet.DataFile("ng-wlc.txt"), Sub() parent.AddControllerToLoadedFileToolStripMenuItem.PerformClick())
 
@@ -112,6 +113,7 @@ Public Class MDIMainTests
         Assert.Single(warnings, Function(w) w = "WLC-9800 230088")
         ' The classic controller's figures are counted once, as with its file loaded alone.
         Assert.Equal(clients, configSet.controllers(1).band(0).TotalAssociatedClients + configSet.controllers(1).band(1).TotalAssociatedClients)
+        Assert.Equal(aps, configSet.stats.TotalAPs)
         configSet.Close()
     End Sub
 

@@ -57,6 +57,22 @@ Public Class ToolWindowTests
     End Sub
 
     <Fact>
+    Public Sub ClosingSearchAfterAnotherSetCameToTheFrontClearsTheMarkInItsOwnSet()
+        Dim first As main = TestSet.Load("classic-wlc.txt")
+        Dim results As TreeView = Search("AP-04")
+        results.SelectedNode = results.Nodes(0).Nodes(0).Nodes(0)
+        Raise(results, "OnDoubleClick", EventArgs.Empty)
+        Dim marked As TreeNode = first.tvController.SelectedNode
+        ' The next-generation set's Access Points branch holds two APs, fewer than AP-04's index.
+        Dim second As main = TestSet.Load("ng-wlc.txt")
+        MyProject.Forms.Search.Close()
+        Assert.Equal(System.Drawing.Color.White, marked.BackColor)
+        Assert.Same(second, parent.CurrentConfigSet)
+        second.Close()
+        first.Close()
+    End Sub
+
+    <Fact>
     Public Sub ProfilesShowTheRadioProfilesAndRecalculateThePredictedOnes()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
         ' Opening the window twice lists each AP once.
