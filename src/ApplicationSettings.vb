@@ -26,10 +26,10 @@ Public Class ApplicationSettings
     End Sub
 
     Private Sub btnWorkingDirectory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWorkingDirectory.Click
-        FolderBrowserDialog1.ShowDialog()
-        ' If the dialog is cancelled, SelectedPath keeps its previous value, and the binding
-        ' copies this text into the setting.
-        txtWorkingDirectory.Text = FolderBrowserDialog1.SelectedPath
+        If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
+            ' The binding copies this text into the setting.
+            txtWorkingDirectory.Text = FolderBrowserDialog1.SelectedPath
+        End If
     End Sub
 
     Private Sub ApplicationSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
