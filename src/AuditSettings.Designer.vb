@@ -246,7 +246,6 @@ Partial Class AuditSettings
         '
         Me.chk80211aLoadACM.AutoSize = True
         Me.chk80211aLoadACM.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chk80211aLoadACM.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "checkLB", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.chk80211aLoadACM.Location = New System.Drawing.Point(12, 42)
         Me.chk80211aLoadACM.Name = "chk80211aLoadACM"
         Me.chk80211aLoadACM.Size = New System.Drawing.Size(151, 17)
@@ -360,7 +359,6 @@ Partial Class AuditSettings
         '
         Me.chkVoiceHighRates11a.AutoSize = True
         Me.chkVoiceHighRates11a.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkVoiceHighRates11a.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "checkVoiceTSM11a", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.chkVoiceHighRates11a.Location = New System.Drawing.Point(12, 110)
         Me.chkVoiceHighRates11a.Name = "chkVoiceHighRates11a"
         Me.chkVoiceHighRates11a.Size = New System.Drawing.Size(216, 17)
@@ -522,7 +520,6 @@ Partial Class AuditSettings
         '
         Me.chk80211bBeacon.AutoSize = True
         Me.chk80211bBeacon.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chk80211bBeacon.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "checkRFGroup", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.chk80211bBeacon.Location = New System.Drawing.Point(12, 42)
         Me.chk80211bBeacon.Name = "chk80211bBeacon"
         Me.chk80211bBeacon.Size = New System.Drawing.Size(97, 17)
@@ -622,7 +619,7 @@ Partial Class AuditSettings
         '
         'numPowerThreshold
         '
-        Me.numPowerThreshold.DataBindings.Add(New System.Windows.Forms.Binding("Enabled", My.MySettings.Default, "checkSpectralinkMulticastMode", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.numPowerThreshold.DataBindings.Add(New System.Windows.Forms.Binding("Enabled", My.MySettings.Default, "checkPowerThreshold", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.numPowerThreshold.Location = New System.Drawing.Point(174, 114)
         Me.numPowerThreshold.Maximum = New Decimal(New Integer() {50, 0, 0, -2147483648})
         Me.numPowerThreshold.Minimum = New Decimal(New Integer() {80, 0, 0, -2147483648})
