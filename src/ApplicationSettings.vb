@@ -2,10 +2,10 @@ Public Class ApplicationSettings
 
 
     ''' <summary>
-    ''' Closing does not undo edits, because the bindings have already pushed every change into
-    ''' My.Settings.
+    ''' Reload undoes the edits that the bindings have already pushed into My.Settings.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        My.Settings.Reload()
         Me.Close()
     End Sub
 

@@ -1,6 +1,7 @@
 Public Class AuditSettings
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        My.Settings.Reload()
         Me.Close()
     End Sub
 

@@ -1,5 +1,6 @@
 Public Class generalsettings
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        My.Settings.Reload()
         Me.Close()
     End Sub
 
