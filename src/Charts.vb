@@ -49,11 +49,11 @@ Public Class Charts
 
     Public Sub ChannelUtilization()
         Try
-            ' VB array bounds are upper indices, so each array holds one more element than
-            ' aps_namelist has entries, and DataBindXY binds every element.
-            Dim c24(MDIMain.CurrentConfigSet.aps_namelist.Count) As Double
-            Dim c5x(MDIMain.CurrentConfigSet.aps_namelist.Count) As Double
-            Dim n(MDIMain.CurrentConfigSet.aps_namelist.Count) As String
+            ' VB array bounds are upper indices, so each array is bounded at Count - 1 to hold one
+            ' element per aps_namelist entry, and DataBindXY binds every element.
+            Dim c24(MDIMain.CurrentConfigSet.aps_namelist.Count - 1) As Double
+            Dim c5x(MDIMain.CurrentConfigSet.aps_namelist.Count - 1) As Double
+            Dim n(MDIMain.CurrentConfigSet.aps_namelist.Count - 1) As String
             Dim x As Integer = 0
             Dim y As Object = MDIMain.CurrentConfigSet.aps_namelist.Count
             Dim z As Object = MDIMain.CurrentConfigSet.aps.Count
@@ -98,7 +98,7 @@ Public Class Charts
             Chart1.ChartAreas(0).AxisX.ScrollBar.ButtonStyle = ScrollBarButtonStyles.SmallScroll
             Chart1.ChartAreas(0).AxisX.ScrollBar.Size = 5
             'Data Tip'
-            For x = 0 To (MDIMain.CurrentConfigSet.aps.Count - 1)
+            For x = 0 To (MDIMain.CurrentConfigSet.aps_namelist.Count - 1)
                 Chart1.Series("5.x GHz Band").Points(x).ToolTip = n(x)
                 Chart1.Series("2.4 GHz Band").Points(x).ToolTip = n(x)
             Next
@@ -196,11 +196,11 @@ Public Class Charts
 
     Public Sub NearbyCount()
         Try
-            ' Same one-extra-element sizing as ChannelUtilization; each value is a count of
+            ' Same sizing as ChannelUtilization; each value is a count of
             ' nearChannel entries per slot.
-            Dim c24(MDIMain.CurrentConfigSet.aps_namelist.Count) As Double
-            Dim c5x(MDIMain.CurrentConfigSet.aps_namelist.Count) As Double
-            Dim n(MDIMain.CurrentConfigSet.aps_namelist.Count) As String
+            Dim c24(MDIMain.CurrentConfigSet.aps_namelist.Count - 1) As Double
+            Dim c5x(MDIMain.CurrentConfigSet.aps_namelist.Count - 1) As Double
+            Dim n(MDIMain.CurrentConfigSet.aps_namelist.Count - 1) As String
             Dim x As Integer = 0
             Dim y As Integer = 0
             Dim z As Integer = 0
@@ -238,7 +238,7 @@ Public Class Charts
             Chart1.ChartAreas(0).AxisX.ScrollBar.ButtonStyle = ScrollBarButtonStyles.SmallScroll
             Chart1.ChartAreas(0).AxisX.ScrollBar.Size = 5
             'Data Tip'
-            For x = 0 To (MDIMain.CurrentConfigSet.aps.Count - 1)
+            For x = 0 To (MDIMain.CurrentConfigSet.aps_namelist.Count - 1)
                 Chart1.Series("5.x GHz Band").Points(x).ToolTip = n(x)
                 Chart1.Series("2.4 GHz Band").Points(x).ToolTip = n(x)
             Next

@@ -19,9 +19,8 @@ Public Class ChartsTests
         parent.toolCharts.PerformClick()
         Dim form As Charts = MyProject.Forms.Charts
 
-        ' The window opens on the channel utilisation per AP (12 % on each radio), one point more
-        ' than the APs.
-        Assert.Equal({"AP-01 12", "AP-02 12", "AP-03 12", "AP-04 12", " 0"}, Points(form, "5.x GHz Band"))
+        ' The window opens on the channel utilisation per AP (12 % on each radio), one point per AP.
+        Assert.Equal({"AP-01 12", "AP-02 12", "AP-03 12", "AP-04 12"}, Points(form, "5.x GHz Band"))
         ' Current TX power levels: 2.4 GHz 3, 3, 2, 2; 5 GHz 2, 2, 1, 1.
         form.cmbType.SelectedIndex = 1
         Assert.Equal({" 1 0", " 2 2", " 3 2", " 4 0", " 5 0", " 6 0", " 7 0", " 8 0"}, Points(form, "2.4 GHz Band"))
@@ -33,7 +32,7 @@ Public Class ChartsTests
         Assert.Equal({" 36 1", " 44 1", " 149 1", " 157 1"}, Points(form, "5.x GHz Band"))
         ' Two nearby APs per radio.
         form.cmbType.SelectedIndex = 4
-        Assert.Equal({"AP-01 2", "AP-02 2", "AP-03 2", "AP-04 2", " 0"}, Points(form, "2.4 GHz Band"))
+        Assert.Equal({"AP-01 2", "AP-02 2", "AP-03 2", "AP-04 2"}, Points(form, "2.4 GHz Band"))
         ' AP-01 has 3 clients at 40 dB on 2.4 GHz and 3 at 35 dB on 5 GHz.
         form.cmbType.SelectedIndex = 7
         Assert.Equal({"40 dB 3"}, Points(form, "2.4 GHz Band").Where(Function(p) Not p.EndsWith(" 0")))
