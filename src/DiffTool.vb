@@ -52,6 +52,8 @@ Public Class DiffTool
             ErrorBox.notify("Error", "Different Config Sets", "You should different config sets to compare", "")
             Exit Sub
         End If
+        Initial = Nothing
+        Final = Nothing
         Dim i As Integer
         For i = 0 To MDIMain.MdiChildren.Length - 1
             If TypeOf MDIMain.MdiChildren(i) Is main Then
