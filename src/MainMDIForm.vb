@@ -10,9 +10,9 @@ Partial Public Class main
     ''' redraws that controller's findings for the category.
     ''' </summary>
     Private Sub main_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridInfo.DoubleClick
-        ' The empty Catch swallows every failure in this handler and shows no message. A missing
+        ' The Catch reports every failure in this handler in the error box. A missing
         ' tree selection, a node without a parent, a blank or non-numeric rule cell, or an ID
-        ' absent from the list all end the click silently. If the throw comes after the flag was
+        ' absent from the list all end the click with that message. If the throw comes after the flag was
         ' set, the in-memory flag stays changed even though the save and redraw did not run.
         Try
             ' SelectedNode is Nothing when no tree node is selected; reading Text then throws and
@@ -747,7 +747,7 @@ Partial Public Class main
             End Select
 
         Catch ex As Exception
-
+            ErrorBox.notify("Processing Error", "Error on main_DoubleClick", "Exception message:" & vbNewLine & ex.Message, ex.StackTrace)
         End Try
     End Sub
 End Class
