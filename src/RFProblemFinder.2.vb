@@ -137,6 +137,7 @@ Partial Public Class rfproblemfinder
     ''' </summary>
     Sub RFGroupsShow(Graphs As Boolean)
         CalculateIndex()
+        If IsNothing(MDIMain.CurrentConfigSet) Then Exit Sub
         Show()
         ShowValues()
     End Sub
