@@ -499,15 +499,15 @@ Public Structure radio
         Get
             ' Band 0 is never DFS, whatever the channel number.
             If Band = 0 Then Return False
-            ' For other bands: channels 52 to 64 and 100 to 140 return True. For example, 56 gives
-            ' True, while 144 and 149 give False. Any channel not listed, including 0, returns
+            ' For other bands: channels 52 to 64 and 100 to 144 return True. For example, 56 and
+            ' 144 give True, while 149 gives False. Any channel not listed, including 0, returns
             ' False.
             Select Case Channel
                 Case 36 To 48
                     Return False
                 Case 52 To 64
                     Return True
-                Case 100 To 140
+                Case 100 To 144
                     Return True
                 Case Is >= 149
                     Return False
