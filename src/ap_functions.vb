@@ -96,6 +96,7 @@ Module ap_functions
         If legacywlclist = True Then
             For Each item As APGroup In MDIMain.CurrentConfigSet.controllers(wlc).ApGroupsList
                 If item.Name = name Then Return i
+                i = i + 1
             Next
         Else
             ' Returns the group's own id from the keyed list, not a position. Gives -1 when the
