@@ -52,7 +52,7 @@ Partial Public Class main
                 ' The totalXEnabled value goes in the failed column, and passed is the total minus
                 ' it. For example, 10 checks with 3 failed shows 7 passed and 3 failed. The
                 ' "{0:##0}" format rounds to a whole percent, so 87.6 shows as "88%".
-                gridInfo.Rows.Add("", "General", String.Format("{0:##0}", ngcontrollers(index).BestPractices.APCompliance) & "%", Total, Total - ngcontrollers(index).BestPractices.totalAPEnabled, ngcontrollers(index).BestPractices.totalAPEnabled)
+                gridInfo.Rows.Add("", "AP", String.Format("{0:##0}", ngcontrollers(index).BestPractices.APCompliance) & "%", Total, Total - ngcontrollers(index).BestPractices.totalAPEnabled, ngcontrollers(index).BestPractices.totalAPEnabled)
             End If
         End If
         If MDIMain.NGBestPracticesLists.General.Count > 0 Then
@@ -168,7 +168,7 @@ Partial Public Class main
         Select Case category
             Case "AP"
                 ShowBPDetails(MDIMain.NGBestPracticesLists.AP, ngcontrollers(index).BestPractices.AP, index)
-                gridInfo.Rows.Add("Total:", String.Format("{0:##0.##}", ngcontrollers(index).BestPractices.APCompliance & "%"))
+                gridInfo.Rows.Add("Total:", String.Format("{0:##0.##}", ngcontrollers(index).BestPractices.APCompliance) & "%")
                 gridInfo.Rows(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Font("Arial", 15, FontStyle.Regular)
 
             Case "General"
@@ -291,7 +291,7 @@ Partial Public Class main
             ' The two loops together leave exactly five columns, whatever the previous view
             ' created.
             Do Until gridInfo.ColumnCount <= 5
-                gridInfo.Columns.Remove("colgridInfodata")
+                gridInfo.Columns.RemoveAt(gridInfo.ColumnCount - 1)
             Loop
             Do Until gridInfo.ColumnCount >= 5
                 gridInfo.Columns.Add("colgridInfodata", " ")
