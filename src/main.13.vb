@@ -118,9 +118,9 @@ Partial Public Class main
         Next
         gridInfo.Columns.Item(0).HeaderText = "Controller"
         gridInfo.Columns.Item(1).HeaderText = "Group Name"
-        gridInfo.Columns.Item(2).HeaderText = "SSID"
-        gridInfo.Columns.Item(3).HeaderText = "WLAN ID"
-        gridInfo.Columns.Item(4).HeaderText = "ACL"
+        gridInfo.Columns.Item(2).HeaderText = "WLAN ID"
+        gridInfo.Columns.Item(3).HeaderText = "ACL"
+        gridInfo.Columns.Item(4).HeaderText = "SSID"
 
         If index > 0 Then
             If controllers(index).Name <> "" Then
