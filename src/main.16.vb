@@ -111,6 +111,7 @@ Partial Public Class main
 
             gridInfo.Rows.Add("Clients Associated 5  Band: ", total)
             total = 0
+            gridInfo.Rows(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Drawing.Font("Arial", 8, FontStyle.Bold)
             gridInfo.Rows.Add("Power Level Distribution 5 Band: ")
             gridInfo.Rows(gridInfo.Rows.Count - 1).DefaultCellStyle.Font = New Drawing.Font("Arial", 8, FontStyle.Bold)
 
