@@ -164,6 +164,7 @@ Partial Public Class main
                         If controllers(i).RFGroup11a.Count > 1 Or controllers(i).RFGroup11b.Count > 1 Then
                             subsubnode = subnode.Nodes.Add("", "RF Group")
                             subsubnode.Tag = i
+                            HasRFGroup = True
                         End If
 
                         For Each wl As wlan In controllers(i).WLANs
@@ -429,11 +430,14 @@ Partial Public Class main
                         If ShowFlexPolicyAcl Then
                             subsubsubnode = subsubnode.Nodes.Add("", "Flex Groups Policy ACLs")
                         End If
+                    End If
 
                         If HasmDNS Then
                             subsubnode = subnode.Nodes.Add("", "mDNS")
                             tmpnode = subsubnode.Nodes.Add("", "All Services")
-                            tmpnode.Tag = i
+                            ' ShowAllmDNSServices reads controllers(index) in the site view too, so
+                            ' the Tag must be a valid controller position.
+                            tmpnode.Tag = 1
                             For i = 1 To controllers.Count
                                 If controllers(i).mDNS = True Then
 
@@ -452,9 +456,6 @@ Partial Public Class main
                         If HasNTP Then
                             subsubnode = subnode.Nodes.Add("", "NTP Servers")
                         End If
-                    End If
-
-                    subsubnode = subnode.Nodes.Add("", "Best Practices-All controllers")
                 End If
             End If
             'Add Access Points section
@@ -871,6 +872,7 @@ Partial Public Class main
             loadNGGrids()
 
         Catch ex As Exception
+            tvController.EndUpdate()
             ' A new StackTrace built here starts at the current method, so frame 0 names
             ' LoadControllerTree itself, not the method that threw. The throw site is only in
             ' ex.ToString(), passed as the last argument.
