@@ -26,6 +26,8 @@ Partial Public Class main
                         ShowRFHealthWLCs(wlcindex, slot)
                     Case "RF Stats"
                         ShowRFStatsController(wlcindex, slot)
+                    Case "Channel View"
+                        ShowRFStatsChannelViewController(wlcindex, slot)
                 End Select
             Case "Band 5 GHz"
                 Select Case tvController.SelectedNode.Parent.Text
