@@ -97,7 +97,7 @@ Partial Public Class main
                         If aps(i).slot(j).SNRLevels.Count >= 10 Then
                             ' -128 for highest RX, 128 for lowest RX and a neighbour count of 0
                             ' are shown as "NA".
-                            gridInfo.Rows.Add(aps(i).name, aps(i).radiomac, j, TempChannel, aps(i).slot(j).RFHealth.Health, aps(i).slot(j).rfindex, TempPower, aps(i).slot(j).nearMac.Count, aps(i).slot(0).seeme.Count,
+                            gridInfo.Rows.Add(aps(i).name, aps(i).radiomac, j, TempChannel, aps(i).slot(j).RFHealth.Health, aps(i).slot(j).rfindex, TempPower, aps(i).slot(j).nearMac.Count, aps(i).slot(j).seeme.Count,
                                               IIf(aps(i).slot(j).HighestRX = -128, "NA", CStr(aps(i).slot(j).HighestRX)), IIf(aps(i).slot(j).HighestRXonChannel = -128, "NA", CStr(aps(i).slot(j).HighestRXonChannel)), IIf(aps(i).slot(j).LowestRX = 128, "NA", CStr(aps(i).slot(j).LowestRX)),
                                               IIf(aps(i).slot(j).NeighOnChannelCount = 0, "NA", CStr(aps(i).slot(j).NeighOnChannelCount)), aps(i).slot(j).TotalUtilization, aps(i).slot(j).ChannelChangeCount,
                                               aps(i).slot(j).AttachedClients, aps(i).slot(j).LowSNRClientsCount, aps(i).slot(j).HighSNRClientsCount, aps(i).model)
