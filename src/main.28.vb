@@ -138,7 +138,7 @@ Partial Public Class main
                 ' The column is AveragePower divided by EnabledRadios, e.g. 42 over 3 radios shows
                 ' "14.00". FormatNumber fixes two decimals, and TriState.True keeps the leading
                 ' zero, so 0.5 shows as "0.50".
-                gridInfo.Rows.Add(New Object() {flx.name, flx.band(slotindex).TotalSNRClients, flx.band(slotindex).ClientHighSNRTotal, flx.band(slotindex).ClientLowSNRTotal, flx.APs.Count, flx.band(slotindex).EnabledRadios, flx.band(slotindex).TotalAPHighCochannel, flx.band(slotindex).TotalAPHighNoise, flx.band(slotindex).TotalAPHighUtilization, flx.band(slotindex).TotalAutoRFChannelCount, flx.band(slotindex).TotalManualChannelCount, flx.band(slotindex).TotalAutoRFPowerCount, flx.band(slotindex).TotalManualPowerCount, FormatNumber(flx.band(slotindex).AveragePower / flx.band(slotindex).EnabledRadios, 2, TriState.True)})
+                gridInfo.Rows.Add(New Object() {flx.name, flx.band(slotindex).TotalSNRClients, flx.band(slotindex).ClientHighSNRTotal, flx.band(slotindex).ClientLowSNRTotal, flx.APs.Count, flx.band(slotindex).EnabledRadios, flx.band(slotindex).TotalAPHighCochannel, flx.band(slotindex).TotalAPHighNoise, flx.band(slotindex).TotalAPHighUtilization, flx.band(slotindex).TotalAutoRFChannelCount, flx.band(slotindex).TotalManualChannelCount, flx.band(slotindex).TotalAutoRFPowerCount, flx.band(slotindex).TotalManualPowerCount, If(flx.band(slotindex).EnabledRadios > 0, FormatNumber(flx.band(slotindex).AveragePower / flx.band(slotindex).EnabledRadios, 2, TriState.True), "NA")})
             End If
 
         Next
@@ -397,8 +397,8 @@ Partial Public Class main
         gridInfo.Columns(1).HeaderText = "Average RX Neigh Count"
         gridInfo.Columns(2).HeaderText = "Average TX Neigh Count"
         gridInfo.Columns(3).HeaderText = "Average Neigh On Channel"
-        gridInfo.Columns(4).HeaderText = "Average Lowest Neighbours"
-        gridInfo.Columns(5).HeaderText = "Average Highest Neighbours"
+        gridInfo.Columns(4).HeaderText = "Average Low SNR Clients"
+        gridInfo.Columns(5).HeaderText = "Average High SNR Clients"
 
         For Each apgrp In WLC.ApGroupsList
 
@@ -419,11 +419,11 @@ Partial Public Class main
                     ' b is reused to hold the slot's band for the comparison below.
                     b = MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(slotindex).Band
                     If b = band Then
-                        totHigh = totHigh + MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(b).nearMac.Count
-                        totLow = totLow + MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(b).seeme.Count
-                        totNeighonch = totNeighonch + MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(b).NeighOnChannelCount
-                        total_highsnr += MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(b).HighSNRClientsCount
-                        total_lowsnr += MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(b).LowSNRClientsCount
+                        totHigh = totHigh + MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(slotindex).nearMac.Count
+                        totLow = totLow + MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(slotindex).seeme.Count
+                        totNeighonch = totNeighonch + MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(slotindex).NeighOnChannelCount
+                        total_highsnr += MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(slotindex).HighSNRClientsCount
+                        total_lowsnr += MDIMain.CurrentConfigSet.aps.Item(fltap.id).slot(slotindex).LowSNRClientsCount
                     End If
                 Next
 
@@ -481,8 +481,8 @@ Partial Public Class main
         gridInfo.Columns(1).HeaderText = "Average RX Neigh Count"
         gridInfo.Columns(2).HeaderText = "Average TX Neigh Count"
         gridInfo.Columns(3).HeaderText = "Average Max Neigh On Channel"
-        gridInfo.Columns(4).HeaderText = "Average Lowest Neighbours"
-        gridInfo.Columns(5).HeaderText = "Average Highest Neighbours"
+        gridInfo.Columns(4).HeaderText = "Average Low SNR Clients"
+        gridInfo.Columns(5).HeaderText = "Average High SNR Clients"
 
         For Each fltgrp In WLC.FlexGroups
 

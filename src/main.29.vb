@@ -58,8 +58,8 @@ Partial Public Class main
         gridInfo.Columns(1).HeaderText = "Average RX Neigh Count"
         gridInfo.Columns(2).HeaderText = "Average TX Neigh Count"
         gridInfo.Columns(3).HeaderText = "Average Max Neigh On Channel"
-        gridInfo.Columns(4).HeaderText = "Average Lowest Neighbours"
-        gridInfo.Columns(5).HeaderText = "Average Highest Neighbours"
+        gridInfo.Columns(4).HeaderText = "Average Low SNR Clients"
+        gridInfo.Columns(5).HeaderText = "Average High SNR Clients"
         ' The counters are reset per group, so each row covers only that group's APs.
         For Each olditem As APGroup In wlc.ApGroupsList
             seemerx = 0
