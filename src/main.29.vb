@@ -177,7 +177,7 @@ Partial Public Class main
                             MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.InterferenceSideChannel,
                             MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.LowSNRClients,
                             MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.PDA)
-                            RFHealthPutColor(MDIMain.CurrentConfigSet.aps(ap.id).slot(slotindex).RFHealth.Health, 2, 11, 1)
+                            RFHealthPutColor(MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.Health, 2, 11, 1)
                         Else
                             gridInfo.Rows.Add("No Radio Info: " & MDIMain.CurrentConfigSet.aps(ap.id).name)
                         End If
@@ -278,7 +278,7 @@ Partial Public Class main
                     MDIMain.CurrentConfigSet.aps(ap.id).slot(slotindex).RFHealth.LowSNRClients,
                     MDIMain.CurrentConfigSet.aps(ap.id).slot(slotindex).RFHealth.PDA)
 
-                    RFHealthPutColor(MDIMain.CurrentConfigSet.aps(ap.id).slot(slotindex).RFHealth.Health, 2, 1, 1)
+                    RFHealthPutColor(MDIMain.CurrentConfigSet.aps(ap.id).slot(slotindex).RFHealth.Health, 2, 11, 1)
                 Else
                     ' A joined AP whose radio is down still gets a row, marked by name.
                     gridInfo.Rows.Add("Not Enabled: " & MDIMain.CurrentConfigSet.aps(ap.id).name)
@@ -321,12 +321,12 @@ Partial Public Class main
                 If MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RadioUp And
                 MDIMain.CurrentConfigSet.aps(ap.id).slot(i).Band = slotindex Then
 
-                    gridInfo.Rows.Add(MDIMain.CurrentConfigSet.aps(ap.id).name, MDIMain.CurrentConfigSet.aps(ap.id).slot(slotindex).RFHealth.Health, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.NeighborChannelUtilzation,
+                    gridInfo.Rows.Add(MDIMain.CurrentConfigSet.aps(ap.id).name, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.Health, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.NeighborChannelUtilzation,
                     MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.NeighborCoChannel, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.SideChannel, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.RadioUtilization,
                     MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.NoiseSameChannel, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.NoiseSideChannel, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.InterferenceSameChannel,
                     MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.InterferenceSideChannel, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.LowSNRClients, MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.PDA)
 
-                    RFHealthPutColor(MDIMain.CurrentConfigSet.aps(ap.id).slot(slotindex).RFHealth.Health, 2, 11, 1)
+                    RFHealthPutColor(MDIMain.CurrentConfigSet.aps(ap.id).slot(i).RFHealth.Health, 2, 11, 1)
                 End If
                 i += 1
             Loop Until i > 1
