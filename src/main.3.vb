@@ -107,7 +107,7 @@ Partial Public Class main
             If (controllers(x).APs.Count > 0) Then
                 ' A lone controller gets no name node, and its views are added to the band node
                 ' itself.
-                If controllers.Count > 1 Then
+                If controllers.Count > 1 Or ngcontrollers.Count > 1 Then
                     currap = child_individual.Nodes.Add("", controllers(x).Name)
                     currap.Tag = x
                 Else
