@@ -88,7 +88,7 @@ Partial Public Class main
                                 Else
                                     healthx = aps(Index2).slot(slot).RFHealth.Health
                                 End If
-                                If aps(index).slot(slot).nearChannelExt(i) = 0 Then
+                                If aps(index).slot(slot).nearChannelExt.Count = 0 OrElse aps(index).slot(slot).nearChannelExt(i) = 0 Then
                                     Me.gridNeighbors.Rows.Add(aps(Index2).name, aps(index).slot(slot).nearMac(i), slot,
                                                               aps(index).slot(slot).nearChannel(i), aps(index).slot(slot).nearPower(i),
                                                               ap_functions.CompensatedPower(aps(index), aps(Index2), i, slot), healthx, aps(index).slot(slot).nearSlot(i), aps(Index2).slot(slot).Channel & health5,
@@ -168,20 +168,20 @@ Partial Public Class main
                         ' equal to the threshold is left out.
                         If aps(Index2).slot(channel).nearPower(aps(index).slot(slot2).seeme(i).Position) > Me.numFilterPower.Value Then
 
-                            If IsNothing(aps(Index2).slot(channel).RFIndex) Then
+                            If IsNothing(aps(Index2).slot(channel).RFHealth) Then
                                 healthy = 0
                             Else : healthy = aps(Index2).slot(channel).RFHealth.Health
                             End If
                             If aps(Index2).slot(channel).nearChannelExt(aps(index).slot(slot2).seeme(i).Position) = 0 Then
                                 ' The compensated-power column is "NA" and the slot column is
                                 ' always 0 in this view.
-                                Me.gridNeighbors.Rows.Add(aps(Index2).name, aps(Index2).radiomac, 0, aps(Index2).slot(slot2).nearChannel(aps(index).slot(slot2).seeme(i).Position), _
-                                                       aps(Index2).slot(slot2).nearPower(aps(index).slot(slot2).seeme(i).Position), "NA", healthy, _
-                                                       aps(Index2).slot(slot2).nearSlot(aps(index).slot(slot2).seeme(i).Position), aps(Index2).slot(slot2).Channel, aps(Index2).slot(slot2).Power, aps(Index2).mode)
+                                Me.gridNeighbors.Rows.Add(aps(Index2).name, aps(Index2).radiomac, 0, aps(Index2).slot(channel).nearChannel(aps(index).slot(slot2).seeme(i).Position), _
+                                                       aps(Index2).slot(channel).nearPower(aps(index).slot(slot2).seeme(i).Position), "NA", healthy, _
+                                                       aps(Index2).slot(channel).nearSlot(aps(index).slot(slot2).seeme(i).Position), aps(Index2).slot(slot2).Channel, aps(Index2).slot(slot2).Power, aps(Index2).mode)
                             Else
-                                Me.gridNeighbors.Rows.Add(aps(Index2).name, aps(Index2).radiomac, 0, aps(Index2).slot(slot2).nearChannel(aps(index).slot(slot2).seeme(i).Position) & "," & _
-                                                         aps(Index2).slot(slot2).nearChannelExt(aps(index).slot(slot2).seeme(i).Position), aps(Index2).slot(slot2).nearPower(aps(index).slot(slot2).seeme(i).Position), "NA", healthy, _
-                                                         aps(Index2).slot(slot2).nearSlot(aps(index).slot(slot2).seeme(i).Position), aps(Index2).slot(slot2).Channel, aps(Index2).slot(slot2).Power, aps(Index2).mode)
+                                Me.gridNeighbors.Rows.Add(aps(Index2).name, aps(Index2).radiomac, 0, aps(Index2).slot(channel).nearChannel(aps(index).slot(slot2).seeme(i).Position) & "," & _
+                                                         aps(Index2).slot(channel).nearChannelExt(aps(index).slot(slot2).seeme(i).Position), aps(Index2).slot(channel).nearPower(aps(index).slot(slot2).seeme(i).Position), "NA", healthy, _
+                                                         aps(Index2).slot(channel).nearSlot(aps(index).slot(slot2).seeme(i).Position), aps(Index2).slot(slot2).Channel, aps(Index2).slot(slot2).Power, aps(Index2).mode)
                             End If
 
                             If aps(Index2).mode = "Monitor" Then
@@ -299,7 +299,7 @@ Partial Public Class main
                                     ' Here slot holds the AP index read from the parent node,
                                     ' and index is the position in that AP's near lists.
                                     slot = Me.tvNearby.SelectedNode.Parent.Tag ' When expansion, parent is slot, Parent.tag is Ap index
-                                    If index > 0 Then
+                                    If index >= 0 Then
                                         If Me.tvNearby.SelectedNode.Parent.Text = "Band 5 GHz" Then
                                             band = 1
                                         Else : band = 0
@@ -367,7 +367,7 @@ Partial Public Class main
                                     index = Me.tvNearby.SelectedNode.Tag
 
                                     slot = Me.tvNearby.SelectedNode.Parent.Tag
-                                    If index > 0 Then
+                                    If index >= 0 Then
                                         ' The radio is chosen by the parent's text. "Radio
                                         ' 802.11a" reads slot 1, and any other text reads slot
                                         ' 0.
