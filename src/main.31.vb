@@ -37,7 +37,7 @@ Partial Public Class main
                 e.SuppressKeyPress = True
                 Dim i As Integer
                 For i = 0 To DataGridView1.ColumnCount() - 1
-                    s = s & DataGridView1.CurrentRow.Cells(i).Value.ToString & vbTab
+                    s = s & Convert.ToString(DataGridView1.CurrentRow.Cells(i).Value) & vbTab
                 Next
                 My.Computer.Clipboard.SetText(s)
             End If
