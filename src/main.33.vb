@@ -84,7 +84,7 @@ Partial Public Class main
                                     MsgBox("No information on this AP mac address, probably not in config file", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "WLC Config Analyzer")
                                     Return
                                 End If
-                                apinfo.ShowAP(aps(tvNearby.SelectedNode.Tag).name)
+                                apinfo.ShowAP(aps(radio).name)
                             Case "A"
                                 apinfo.ShowAP(aps(tvNearby.SelectedNode.Tag).name)
                         End Select
@@ -300,8 +300,8 @@ Partial Public Class main
         Next
 
         For i = 0 To gridAPRF.RowCount - 1
-            If aps(gridAPRF.Tag).mode <> cmbAPType.SelectedItem Then
-                gridAPRF.Rows(i).Visible = chk50Band.Checked
+            If gridAPRF.Rows(i).Cells(1).Value <> cmbAPType.SelectedItem Then
+                gridAPRF.Rows(i).Visible = False
             End If
         Next
         gridAPRF.ResumeLayout()
