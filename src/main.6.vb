@@ -263,6 +263,8 @@ Partial Public Class main
             For Each q As APGroup In controllers(index).ApGroupsList
                 If q.Wlans Is Nothing = False Then
                     For Each p As APGroupLANPort In q.LANPorts
+                        flexls = False
+                        vlan_id = 0
                         ' WLANsProfileNames maps an RLAN profile name to the WLAN id, which is
                         ' then used as the key into wlans.
                         If controllers(index).WLANsProfileNames.containskey(p.RLAN) Then
