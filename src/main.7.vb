@@ -38,6 +38,9 @@ Partial Public Class main
             For Each apg As APGroup In ngcontrollers(index).ApGroupsList
                 If apg.Wlans IsNot Nothing Then
                     For Each apWlan As APGroupWlan In apg.Wlans
+                        wlan_profile = Nothing
+                        ssid = Nothing
+                        RadioPolicy = Nothing
                         For Each profile As ngwc_mem_struct.ngWlan In ngcontrollers(index).WLANs
                             If (apWlan.ID = profile.id) Then
                                 wlan_profile = profile.profile
@@ -68,6 +71,9 @@ Partial Public Class main
                 For Each apg As APGroup In controllers(index).ApGroupsList
                     If apg.Wlans IsNot Nothing Then
                         For Each apWlan As APGroupWlan In apg.Wlans
+                            wlan_profile = Nothing
+                            ssid = Nothing
+                            RadioPolicy = Nothing
                             For Each profile As wlan In controllers(index).WLANs
                                 If (apWlan.ID = profile.id) Then
                                     wlan_profile = profile.profile
@@ -153,6 +159,9 @@ Partial Public Class main
                 If (apg.Name = apgroupname) Then
                     If apg.Wlans IsNot Nothing Then
                         For Each apWlan As APGroupWlan In apg.Wlans
+                            wlan_profile = Nothing
+                            ssid = Nothing
+                            RadioPolicy = Nothing
                             For Each profile As ngwc_mem_struct.ngWlan In ngcontrollers(index).WLANs
                                 If (apWlan.ID = profile.id) Then
                                     wlan_profile = profile.profile
@@ -177,6 +186,9 @@ Partial Public Class main
                     If (apg.Name = apgroupname) Then
                         If apg.Wlans IsNot Nothing Then
                             For Each apWlan As APGroupWlan In apg.Wlans
+                                wlan_profile = Nothing
+                                ssid = Nothing
+                                RadioPolicy = Nothing
                                 For Each profile As wlan In controllers(index).WLANs
                                     If (apWlan.ID = profile.id) Then
                                         wlan_profile = profile.profile
@@ -252,7 +264,7 @@ Partial Public Class main
 
         ElseIf index = -2 Then
             For Each apg As APGroup In APGroups
-                gridInfo.Rows.Add(controllers(index).Name, apg.Name, apg.NASID, apg.CapwapMode, apg.RFProf24, apg.RFProf5,
+                gridInfo.Rows.Add("", apg.Name, apg.NASID, apg.CapwapMode, apg.RFProf24, apg.RFProf5,
                                   apg.ClientTrafficQinQ, apg.DHCPv4QinQ, apg.APOperatingClass)
             Next
         End If
