@@ -384,9 +384,9 @@ Partial Public Class main
             For Each item In controllers(index).DHCPServers
                 gridInfo.Rows.Add(controllers(index).Name, _
                                     item.IPAddress, _
-                                    item.DiscoveryRX, item.DiscoveryTX, item.ACKCount, _
+                                    item.DiscoveryRX, item.DiscoveryTX, _
                                     item.RQCount, item.InformCount, item.DeclineCount, _
-                                    item.ReleaseCount, item.OfferCount, item.NAKCount, _
+                                    item.ReleaseCount, item.ReplyCount, item.OfferCount, item.NAKCount, _
                                     item.TXFails, item.LastRX, item.LastTX)
             Next
 
@@ -395,9 +395,9 @@ Partial Public Class main
                 For Each item In controllers(i).DHCPServers
                     gridInfo.Rows.Add(controllers(i).Name, _
                                         item.IPAddress, _
-                                        item.DiscoveryRX, item.DiscoveryTX, item.ACKCount, _
+                                        item.DiscoveryRX, item.DiscoveryTX, _
                                         item.RQCount, item.InformCount, item.DeclineCount, _
-                                        item.ReleaseCount, item.OfferCount, item.NAKCount, _
+                                        item.ReleaseCount, item.ReplyCount, item.OfferCount, item.NAKCount, _
                                         item.TXFails, item.LastRX, item.LastTX)
                 Next
             Next
