@@ -26,7 +26,7 @@ Partial Public Class main
         Dim AKM As String
         Dim aav As String
 
-        Dim rslttlbr As Integer
+        Dim rslttlbr As Integer = -1
 
         If controllers(index).Name <> "" Then
 
@@ -230,9 +230,9 @@ Partial Public Class main
                     End If
                     If myWLAN.ProfilingClient Then
                         WirelessCAuth = "Enabled"
-                        If myWLAN.ProfilingHTTP Or myWLAN.ProfilingHTTP Then
+                        If myWLAN.ProfilingDHCP Or myWLAN.ProfilingHTTP Then
                             WirelessCAuth &= ", Methods: "
-                            If myWLAN.ProfilingHTTP Then WirelessCAuth &= "DHCP "
+                            If myWLAN.ProfilingDHCP Then WirelessCAuth &= "DHCP "
                             If myWLAN.ProfilingHTTP Then WirelessCAuth &= "HTTP "
                         End If
                     Else
@@ -430,6 +430,12 @@ Partial Public Class main
                 AddNewWLANRow(mycontroller.index)
             Next
         End If
+        For r As Integer = 0 To gridInfo.Rows.Count - 1
+            If CStr(gridInfo.Rows(r).Cells(0).Value) = name Then
+                rslttlbr = r
+                Exit For
+            End If
+        Next
         gridInfo.AutoResizeRows()
         If rslttlbr > -1 Then
             gridInfo.CurrentCell = gridInfo.Rows(rslttlbr).Cells(0)
