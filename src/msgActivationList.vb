@@ -57,7 +57,7 @@ Public Class msgActivationList
     ''' </summary>
     Private Sub myDataGrid_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdMessages.CellContentClick
         ' Column 1 is colActivateMsg, the second column in the AddRange order in the designer.
-        If e.ColumnIndex = 1 Then
+        If e.ColumnIndex = 1 AndAlso e.RowIndex >= 0 Then
             ' CBool of an empty cell gives False, so an unset cell counts as off and the click
             ' turns it on.
             If CBool(grdMessages.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
