@@ -346,7 +346,7 @@ Partial Module ngwc_parser
             Dim source As String = st.GetFrame(0).GetMethod.Name
             ErrorBox.notify("Parsing Error", "Error on " & source, "Please send config file to parser-feedback@support.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
             'Exception
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & source))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & source))
 
         End Try
 

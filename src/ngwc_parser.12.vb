@@ -300,7 +300,7 @@ Partial Module ngwc_parser
 
             ' The user sees the line that was being parsed and the full exception text.
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName, "Please send config file to parser-support@mail.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 

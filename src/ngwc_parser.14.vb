@@ -1063,7 +1063,7 @@ Partial Module ngwc_parser
             ' The dialog shows the line being parsed when the exception occurred, followed by
             ' the full exception text, so the input that caused it can be found.
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName, "Please send config file to parser-support@tools.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
 
         End Try
     End Sub

@@ -123,7 +123,7 @@ Partial Module ngwc_parser
                 "Line causing the problem: " & vbCrLf &
                   text_line & vbCrLf & "---" & vbCrLf &
                   ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & crashedSubName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & crashedSubName))
         End Try
     End Sub
     Private Sub GetShowEnv()
@@ -197,7 +197,7 @@ Partial Module ngwc_parser
                 "Line causing the problem: " & vbCrLf &
                   text_line & vbCrLf & "---" & vbCrLf &
                   ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & crashedSubName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & crashedSubName))
         End Try
     End Sub
 
@@ -354,7 +354,7 @@ Partial Module ngwc_parser
                 "Line causing the problem: " & vbCrLf &
                   text_line & vbCrLf & "---" & vbCrLf &
                   ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & crashedSubName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & crashedSubName))
         End Try
     End Sub
 
@@ -391,7 +391,7 @@ Partial Module ngwc_parser
                 "Line causing the problem: " & vbCrLf &
                   text_line & vbCrLf & "---" & vbCrLf &
                   ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & crashedSubName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & crashedSubName))
         End Try
     End Sub
 

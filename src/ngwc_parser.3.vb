@@ -75,7 +75,7 @@ Partial Module ngwc_parser
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName,
                 "Please send config file to parser-team@tools.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message,
                 "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString())
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 
@@ -232,7 +232,7 @@ Partial Module ngwc_parser
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName,
                 "Please send config file to parser-team@tools.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message,
                 "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString())
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 
@@ -312,7 +312,7 @@ Partial Module ngwc_parser
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName,
                 "Please send config file to parser-team@tools.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message,
                 "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString())
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 

@@ -129,7 +129,7 @@ Partial Module ngwc_parser
             ' exception was raised.
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName, "Please send config file to parser-support@mailhost.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, "Line causing the problem: " & vbNewLine & parser.text_line & vbNewLine & "---" & vbNewLine & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 
@@ -236,7 +236,7 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName, "Please send config file to parser-support@mailhost.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, "Line causing the problem: " & vbNewLine & parser.text_line & vbNewLine & "---" & vbNewLine & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 
@@ -350,7 +350,7 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName, "Please send config file to parser-support@mailhost.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, "Line causing the problem: " & vbNewLine & parser.text_line & vbNewLine & "---" & vbNewLine & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 

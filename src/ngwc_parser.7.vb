@@ -505,7 +505,7 @@ Partial Module ngwc_parser
             ' section, and the remaining lines are not parsed by this method.
             Dim message As String = New System.Diagnostics.StackTrace().GetFrame(0).GetMethod().Name
             ErrorBox.notify("Parsing Error", "Error on " & message, "Please send config file to config-feedback@mail.example." & vbCrLf + vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf + "---" & vbCrLf + ex.ToString)
-            MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & message))
+            MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & message))
         End Try
     End Sub
 

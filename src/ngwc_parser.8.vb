@@ -69,7 +69,7 @@ Partial Module ngwc_parser
                             "Please send config file to support@configtool.example." &
                                  vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message,
                             "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
         End Try
     End Sub
 
@@ -240,7 +240,7 @@ Partial Module ngwc_parser
                                  vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message,
                             "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
         End Try
     End Sub
 

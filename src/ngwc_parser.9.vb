@@ -141,7 +141,7 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & trace.GetFrame(0).GetMethod.Name, "Please send config file to parser-support@mail.example." & vbNewLine & vbNewLine & _
              "Exception message:" & vbNewLine & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & trace.GetFrame(0).GetMethod.Name))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & trace.GetFrame(0).GetMethod.Name))
         End Try
 
     End Sub

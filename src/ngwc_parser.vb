@@ -84,7 +84,7 @@ Partial Module ngwc_parser
             Dim MI As String = st.GetFrame(0).GetMethod.Name
             ErrorBox.notify("Parsing Error", "Error on " & MI, "Please send config file to dev-team@vendor.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MI))
+            MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MI))
         End Try
     End Sub
 
@@ -234,7 +234,7 @@ Partial Module ngwc_parser
             Dim MI As String = st.GetFrame(0).GetMethod.Name
             ErrorBox.notify("Parsing Error", "Error on " & MI, "Please send config file to dev-team@vendor.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MI))
+            MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MI))
         End Try
     End Sub
     Public Sub GetNGParameterMap()
@@ -286,7 +286,7 @@ Partial Module ngwc_parser
             Dim MI As String = st.GetFrame(0).GetMethod.Name
             ErrorBox.notify("Parsing Error", "Error on " & MI, "Please send config file to dev-team@vendor.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MI))
+            MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MI))
         End Try
     End Sub
 
@@ -318,7 +318,7 @@ Partial Module ngwc_parser
             Dim MI As String = st.GetFrame(0).GetMethod.Name
             ErrorBox.notify("Parsing Error", "Error on " & MI, "Please send config file to dev-team@vendor.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MI))
+            MDIMain.CurrentConfigSet.ngcontrollers.Item(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MI))
         End Try
 
     End Sub
