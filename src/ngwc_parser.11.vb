@@ -333,7 +333,7 @@ checkpoint2:
                             radio.APUsername = Mid(text_line, Start, last - Start)
                         End If
                     Case = "ip"
-                        Start = InStr(text_line, " <I") + 2
+                        Start = InStr(text_line, " <a") + 1
                         last = InStr(text_line, "/>")
                         tempstr = Mid(text_line, Start, 2)
                         If tempstr = "<a" Then
@@ -408,7 +408,7 @@ Exception message:
 " & text_line & "
 ---
 " & ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethod))
         End Try
     End Sub
 End Module
