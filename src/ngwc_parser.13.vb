@@ -61,9 +61,9 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & ExceptionSourceMethod, "Please send config file to parser-support@mail.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            ' This exception note goes to the last entry of controllers, not to ngcontrollers like
-            ' the section's other messages.
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
+            ' This exception note goes to the current ngcontrollers entry, like the section's other
+            ' messages.
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
             Exit Sub
         End Try
     End Sub
@@ -197,7 +197,7 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & ExceptionSourceMethod, "Please send config file to parser-support@mail.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
             Exit Sub
         End Try
     End Sub
@@ -223,9 +223,10 @@ Partial Module ngwc_parser
 
                     Case "Fast SSID"
                         cPos = InStr(text_line, ":")
+                        If cPos = 0 Then cPos = InStrRev(RTrim(text_line), " ") - 1
                         If cPos > 0 Then
                             ' Any value other than exactly "Enabled" stores False. A line with no
-                            ' colon leaves FastSSID unchanged.
+                            ' colon is read from its last word.
                             If Trim(Mid(text_line, cPos + 2)).Equals("Enabled") Then
                                 MDIMain.CurrentConfigSet.ngcontrollers(MDIMain.CurrentConfigSet.ngcontrollers.Count - 1).FastSSID = True
                             Else
@@ -243,7 +244,7 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & ExceptionSourceMethod, "Please send config file to parser-support@mail.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
             Exit Sub
         End Try
     End Sub
@@ -352,6 +353,13 @@ Partial Module ngwc_parser
             Loop Until EndofFile = True
 
         Catch ex As Exception
+            Dim ExceptionSourceMethod As String
+            ExceptionSourceMethod = New StackTrace().GetFrame(0).GetMethod().Name
+
+            ErrorBox.notify("Parsing Error", "Error on " & ExceptionSourceMethod, "Please send config file to parser-support@mail.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
+
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
+            Exit Sub
         End Try
     End Sub
 
@@ -382,15 +390,15 @@ Partial Module ngwc_parser
 
                 Select Case Trim(Left(text_line, 21))
 
-                    Case "AP Capwap Multicast"
+                    Case "AP Capwap Multicast", "AP Capwap Multicast M"
                         cPos = InStr(text_line, ":")
-                        MDIMain.CurrentConfigSet.ngcontrollers(index - 1).MulticastMode = Trim(Mid(text_line, cPos + 2))
+                        If Left(text_line, 24) <> "AP Capwap Multicast MLD " Then MDIMain.CurrentConfigSet.ngcontrollers(index - 1).MulticastMode = Trim(Mid(text_line, cPos + 2))
 
                     Case "AP Capwap Multicast G"
                         cPos = InStr(text_line, ":")
                         MDIMain.CurrentConfigSet.ngcontrollers(index - 1).MulticastAddress = Trim(Mid(text_line, cPos + 2))
 
-                    Case "Multicast"
+                    Case "Multicast", "Multicast Mode: Enabl", "Multicast Mode: Disab"
                         cPos = InStr(text_line, ":")
                         ' Any value other than exactly "Enabled", including an empty one, stores
                         ' False.
@@ -406,7 +414,7 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & ExceptionSourceMethod, "Please send config file to parser-support@mail.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & ExceptionSourceMethod))
             Exit Sub
         End Try
     End Sub
