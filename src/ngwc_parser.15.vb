@@ -66,6 +66,9 @@ Partial Module ngwc_parser
                     Case "Controllers config"
                         ' Control passes to the peer table until its own end marker.
                         parsePeerController()
+                        If InStr(text_line, "*** show ") > 0 Or InStr(text_line, "------------------ s") > 0 Then
+                            Exit Sub
+                        End If
 
                 End Select
             Loop Until EndofFile
@@ -80,7 +83,7 @@ Partial Module ngwc_parser
             ErrorBox.notify("Parsing Error", "Error on " & MethodName, "Please send config file to support@mail.example." & vbCrLf & vbCrLf & _
                             "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MethodName))
         End Try
     End Sub
     Sub parsePeerController()
@@ -114,13 +117,13 @@ Partial Module ngwc_parser
                     MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).MobilityPeers.Add(TempMobilityMember)
 
                 End If
-            Loop
+            Loop Until EndofFile
         Catch ex As Exception
             Dim MethodName As String = (New StackTrace()).GetFrame(0).GetMethod.Name
             ErrorBox.notify("Parsing Error", "Error on " & MethodName, "Please send config file to support@mail.example." & vbCrLf & vbCrLf & _
                             "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
 
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & MethodName))
         End Try
     End Sub
 
