@@ -57,7 +57,7 @@ Partial Module ngwc_parser
                 If ngw.LoadBalancing = False Then ngc.messagesenh.Add(New MessageItem(230082, "General: Load Balance is recommended on WLAN for better client experience."))
                 If ngw.BandSelect = False Then ngc.messagesenh.Add(New MessageItem(230081, "General: Band Select is recommended on WLAN for better client experience."))
                 ParamMapFound = False
-                If ngw.WebAuth = True And (ngw.WebauthParameterMap <> "Disabled" Or ngw.WebauthParameterMap <> "") Then
+                If ngw.WebAuth = True And (ngw.WebauthParameterMap <> "Disabled" And ngw.WebauthParameterMap <> "") Then
                     For Each paramap As NGParamaterMap In ngc.paramaterMaps
                         ' Exact, case-sensitive name match against the controller's parameter
                         ' maps.
@@ -107,7 +107,7 @@ Partial Module ngwc_parser
             Dim startloc As Integer
 
             '------------------------------------------
-            If InStr("03.03.00.E 03.03.01.E 03.03.02.E", ngc.Version) > 0 Then ngc.messagesenh.Add(New MessageItem(230001, ("General: Controller with non recommended code version. Please go to http://software.cisco.com/download/navigator.html?i=!ch for latest version." & ngc.Version)))
+            If InStr(" 03.03.00.E 03.03.01.E 03.03.02.E ", " " & ngc.Version & " ") > 0 Then ngc.messagesenh.Add(New MessageItem(230001, ("General: Controller with non recommended code version. Please go to http://software.cisco.com/download/navigator.html?i=!ch for latest version." & ngc.Version)))
 
             '------------------------------------------
             If Not ngc.FastSSID Then
@@ -119,7 +119,7 @@ Partial Module ngwc_parser
             If ngc.MulticastMode = "Multicast" Then
                 If ngc.MulticastAddress = "224.0.0.251" Then ngc.messagesenh.Add(New MessageItem(230014, "General: Multicast address is same as mDNS (224.0.0.251), this may cause problems with Apple Bonjour, iTunes."))
                 If Left(ngc.MulticastAddress, 3) <> "239" Then ngc.messagesenh.Add(New MessageItem(230015, "General: Current address is " & ngc.MulticastAddress & ". It is recommended for best practices to use a multicast address on the rage of 239.0.0.0-239.255.255.255, not including for 239.0.0. and 239.128.0.x."))
-                If InStr(ngc.MulticastAddress, ".0.0.") > 0 Or InStr(ngc.MulticastAddress, ".0.128.") > 0 Then ngc.messagesenh.Add(New MessageItem(230016, "General: Current selected multicast address (" & ngc.MulticastAddress & "), can generate a flood, as it overlaps with local mac address. It is strongly recommended to use one on the rage of 239.0.0.0-239.255.255.255, not including for 239.0.0.x and 239.128.0.x"))
+                If InStr(ngc.MulticastAddress, ".0.0.") > 0 Or InStr(ngc.MulticastAddress, ".128.0.") > 0 Then ngc.messagesenh.Add(New MessageItem(230016, "General: Current selected multicast address (" & ngc.MulticastAddress & "), can generate a flood, as it overlaps with local mac address. It is strongly recommended to use one on the rage of 239.0.0.0-239.255.255.255, not including for 239.0.0.x and 239.128.0.x"))
 
             End If
 

@@ -93,7 +93,7 @@ Partial Module parsefile
                             .messagesEnh.Add(New MessageItem(30015, "General: " & "Current address is " & .MulticastAddress & ", it is recommended for best practices to use a multicast address on the rage of 239.0.0.0-239.255.255.255, not including for 239.0.0. and 239.128.0.x."))
                         End If
                         'Multicast Address Overlapping
-                        If .MulticastStatus And (InStr(.MulticastAddress, ".0.0.") Or InStr(.MulticastAddress, ".0.128.")) Then
+                        If .MulticastStatus And (InStr(.MulticastAddress, ".0.0.") Or InStr(.MulticastAddress, ".128.0.")) Then
                             .messagesEnh.Add(New MessageItem(30016, "General: " & "Current selected multicast address (" & .MulticastAddress & "), can generate a flood, as it overlaps with local mac address. It is strongly recommended to use one on the rage of 239.0.0.0-239.255.255.255, not including for 239.0.0.x and 239.128.0.x"))
                         End If
                         'Unicast Forwarding Mode
