@@ -18,7 +18,7 @@ Partial Module ngwc_parser
 #Region "Check BP of the configuration set"
     ''' <summary>
     ''' Collects each controller's category-1 findings into per-category ID lists, then turns them
-    ''' into per-controller compliance percentages and a summary averaged over all controllers. The
+    ''' into per-controller compliance percentages and a summary averaged over the named controllers. The
     ''' summary fields are only added to here, so they must be zero before this runs or earlier
     ''' totals carry over.
     ''' </summary>
@@ -87,10 +87,12 @@ Partial Module ngwc_parser
             Next
         Next
         'calculate compliance per wlc ng
+        Dim namedControllers As Integer = 0
         For Each ngcontroller In MDIMain.CurrentConfigSet.ngcontrollers
             ' Controllers with an empty Name get no compliance values and add nothing to the
             ' summary sums.
             If ngcontroller.Name <> "" Then
+                namedControllers += 1
                 ' Compliance is the share of listed best practices with no finding. For example, 3
                 ' findings against 12 listed gives 100 - 300 / 12 = 75. An empty reference list
                 ' leaves the value as it was, which also avoids dividing by zero.
@@ -145,20 +147,20 @@ Partial Module ngwc_parser
             End If
 
         Next
-        ' The divisor is every controller in the set, including any skipped above for an empty
-        ' Name. For example, sums of 150 over 2 named controllers and 1 unnamed one give 50, not
-        ' 75.
-        MDIMain.CurrentConfigSet.ngBPSummary.APCompliance = MDIMain.CurrentConfigSet.ngBPSummary.APCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.GeneralCompliance = MDIMain.CurrentConfigSet.ngBPSummary.GeneralCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.RFCompliance = MDIMain.CurrentConfigSet.ngBPSummary.RFCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.MobilityCompliance = MDIMain.CurrentConfigSet.ngBPSummary.MobilityCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.MeshCompliance = MDIMain.CurrentConfigSet.ngBPSummary.MeshCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.voiceCompliance = MDIMain.CurrentConfigSet.ngBPSummary.voiceCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.VoceraCompliance = MDIMain.CurrentConfigSet.ngBPSummary.VoceraCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.SpectralinkCompliance = MDIMain.CurrentConfigSet.ngBPSummary.SpectralinkCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.FlexCompliance = MDIMain.CurrentConfigSet.ngBPSummary.FlexCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.BYODCompliance = MDIMain.CurrentConfigSet.ngBPSummary.BYODCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.ngBPSummary.SecurityCompliance = MDIMain.CurrentConfigSet.ngBPSummary.SecurityCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
+        ' The divisor is the number of controllers summed above, so any skipped for an empty
+        ' Name do not lower the averages. If none were summed, the full controller count is used.
+        If namedControllers = 0 Then namedControllers = MDIMain.CurrentConfigSet.ngcontrollers.Count
+        MDIMain.CurrentConfigSet.ngBPSummary.APCompliance = MDIMain.CurrentConfigSet.ngBPSummary.APCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.GeneralCompliance = MDIMain.CurrentConfigSet.ngBPSummary.GeneralCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.RFCompliance = MDIMain.CurrentConfigSet.ngBPSummary.RFCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.MobilityCompliance = MDIMain.CurrentConfigSet.ngBPSummary.MobilityCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.MeshCompliance = MDIMain.CurrentConfigSet.ngBPSummary.MeshCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.voiceCompliance = MDIMain.CurrentConfigSet.ngBPSummary.voiceCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.VoceraCompliance = MDIMain.CurrentConfigSet.ngBPSummary.VoceraCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.SpectralinkCompliance = MDIMain.CurrentConfigSet.ngBPSummary.SpectralinkCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.FlexCompliance = MDIMain.CurrentConfigSet.ngBPSummary.FlexCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.BYODCompliance = MDIMain.CurrentConfigSet.ngBPSummary.BYODCompliance / namedControllers
+        MDIMain.CurrentConfigSet.ngBPSummary.SecurityCompliance = MDIMain.CurrentConfigSet.ngBPSummary.SecurityCompliance / namedControllers
         ' compliance is not added to in this method. It is divided by the controller count as it
         ' stands.
         MDIMain.CurrentConfigSet.ngBPSummary.compliance = MDIMain.CurrentConfigSet.ngBPSummary.compliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
