@@ -29,10 +29,11 @@ Partial Module ngwc_parser
                 ' as long as only spaces surround it within those columns.
                 section = Trim(Microsoft.VisualBasic.Left(text_line, 9))
 
-                ' The server is stored only when a terminator line is seen. If the file ends
-                ' first, it is dropped.
-                If section = "!" Or section = "Tacacs Ser" Then
+                ' The server is stored when a terminator line or the next server's line is seen;
+                ' that next server is then parsed in turn. If the file ends first, it is dropped.
+                If section = "!" Or section = "tacacs se" Then
                     .TacacsServers.Add(TacacsServerNGWC)
+                    If section = "tacacs se" Then parseNGTacacsServer()
                     Return
                 End If
 
@@ -240,12 +241,12 @@ Partial Module ngwc_parser
                     temp = InStr(text_line, " is ")
                     'Status text is already "normalized", no need to reduce complexity.
                     If temp > 0 Then
-                        ' The state runs from the space after the first " is " up to two
+                        ' The state runs from the character after the first " is " up to two
                         ' characters before "line protocol is", which drops the ", " separator.
                         ' For "Gi1/0/1 is up, line protocol is up", temp is 8 and temp2 is 16, so
-                        ' Mid takes 3 characters starting at column 11.
-                        intface.InterfaceState = Mid(text_line, temp + 3, temp2 - temp - 5)
-                        intface.LineProtocol = Mid(text_line, temp2 + 16)
+                        ' Mid takes 2 characters starting at column 12.
+                        intface.InterfaceState = Mid(text_line, temp + 4, temp2 - temp - 6)
+                        intface.LineProtocol = Mid(text_line, temp2 + 17)
                         intface.name = Mid(text_line, 1, temp - 1)
                     Else
                         'something went wrong
@@ -336,7 +337,10 @@ Partial Module ngwc_parser
                 End Select
 
             Loop While Not EndofFile
-            'last interface is missing until now
+            'the pending last interface is stored here when no section header followed
+            If bStartup = True Then
+                MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).Interfaces.Add(intface)
+            End If
 
             MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(10006, "Error: Section delimiter not found. Reached end of file in Show Interfaces"))
 
