@@ -115,10 +115,10 @@ Partial Module ngwc_parser
                         Else
                             MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & text_line))
                         End If
-                    Case "Radio Type "
+                    Case "Radio Type"
                         FoundColumn = InStr(text_line, "  :")
                         If FoundColumn > 0 Then
-                            CurrentAP.slot(1).RadioType = Right(text_line, FoundColumn + 4)
+                            CurrentAP.slot(1).RadioType = Mid(text_line, FoundColumn + 4)
                         Else
                             MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & text_line))
                         End If
