@@ -114,7 +114,7 @@ Partial Module ngwc_parser
 
                         POSStart = InStr(text_line, " :")
                         If POSStart > 0 Then
-                            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).Band24ShortPreamble = Mid(text_line, POSStart + 4)
+                            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).Band24ShortPreamble = Mid(text_line, POSStart + 3)
                         Else
                             MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(MessageItem.MessageType.messageparsing, "Line parsing error,  value not found (check config file). Text causing the problem: " & text_line))
                         End If
@@ -280,9 +280,8 @@ Partial Module ngwc_parser
             ' Frame 0 is this method, so the message names GetNG24Network.
             Dim strMethodName As String = New StackTrace().GetFrame(0).GetMethod.Name
             ErrorBox.notify("Parsing Error", "Error on " & strMethodName, "Please send config file to parser-feedback@vendor.example." & vbNewLine & vbNewLine & "Exception message:" & vbNewLine & ex.Message, "Line causing the problem: " & vbNewLine & text_line & vbNewLine & "---" & vbNewLine & ex.ToString)
-            ' The exception note goes to the controllers collection at index Count, not to the
-            ' ngcontrollers entry used above.
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(MessageItem.MessageType.messageexception, "Exception catch parsing file " & strMethodName))
+            ' The exception note goes to the ngcontrollers entry used above.
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(MessageItem.MessageType.messageexception, "Exception catch parsing file " & strMethodName))
         End Try
     End Sub
 End Module
