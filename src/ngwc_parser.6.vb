@@ -71,7 +71,7 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName, "Please send config file to parser-support@mail.example." & vbCrLf & vbCrLf & _
                       "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
-            MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
 
 
@@ -353,7 +353,7 @@ Partial Module ngwc_parser
 
             ErrorBox.notify("Parsing Error", "Error on " & currentMethodName, "Please send config file to parser-support@mail.example." & vbCrLf & vbCrLf & _
                       "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
-            MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 
