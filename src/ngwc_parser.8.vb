@@ -110,6 +110,7 @@ Partial Module ngwc_parser
                             MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesEnh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & parser.text_line))
                             Return
                         End If
+                        run = False
                     End If
 
                     Dim temp = MDIMain.CurrentConfigSet.aps
@@ -202,7 +203,7 @@ Partial Module ngwc_parser
                         Case "Phy OFDM Parameters"
                             ' "Configuration" appears under several headings. It is read as the
                             ' channel assignment only once this heading has been seen. run is
-                            ' never reset, so every later Configuration line also counts.
+                            ' reset at each AP Name line, so each AP needs its own heading.
                             run = True
                         Case "Configuration"
                             If run Then

@@ -34,6 +34,7 @@ Partial Module ngwc_parser
                             CurrentConfig.messagesEnh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " + text_line))
                             Exit Sub
                         End If
+                        Is80211ac = False
                     End If
                     ThisAP = MDIMain.CurrentConfigSet.aps(CurrentAPSet)
                     ThisAP.slot(radiotype).Band = 1
@@ -119,8 +120,8 @@ Partial Module ngwc_parser
                                 ThisAP.slot(radiotype).OpState = Trim(Mid(text_line, p + 1))
                             End If
                         Case "Phy OFDM Parameters"
-                            ' Is80211ac is never reset. Once the heading is seen, every later
-                            ' "Configuration" line in this section counts as a channel setting.
+                            ' Is80211ac is reset at each AP Name line, so each AP needs its own
+                            ' heading before its "Configuration" line counts as a channel setting.
                             Is80211ac = True
                         Case "Configuration"
                             If Is80211ac Then
