@@ -51,7 +51,7 @@ Partial Module ngwc_parser
                             ' Only levels 1 to 8 go into PowerCount. Sniffer and Monitor APs are
                             ' skipped, which relies on the "AP Mode" line having been read first.
                             If p1 >= 1 And p1 <= 8 Then
-                                If ThisAP.slot(0).RadioUp = True And ThisAP.mode <> "Sniffer" And ThisAP.mode <> "Monitor" Then
+                                If ThisAP.slot(radiotype).RadioUp = True And ThisAP.mode <> "Sniffer" And ThisAP.mode <> "Monitor" Then
                                     CurrentConfig.PowerCount(radiotype, ThisAP.slot(radiotype).Power) += 1
                                 End If
                             End If
