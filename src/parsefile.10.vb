@@ -126,6 +126,7 @@ Partial Module parsefile
                 ' Every field label is padded with dots to 24 characters, and its value starts at
                 ' column 51.
                 CurrentChar = Left(parser.text_line, 24)
+                If Left(CurrentChar, 18) = "Advanced Configura" Then CurrentChar = "Advanced Configura"
                 Select Case CurrentChar
 
                     Case "Interface Name.........."
