@@ -163,9 +163,9 @@ Partial Module parsefile
     End Function
     Public Sub CheckLB()
         For fordr = 1 To MDIMain.CurrentConfigSet.controllers.Count
-            ' Only the first character of Version is used, e.g. "5.2" gives 5, which triggers the
+            ' The leading number of Version is used, e.g. "5.2" gives 5.2, which triggers the
             ' voice warning.
-            If (MDIMain.CurrentConfigSet.controllers(fordr).LoadBalancing And Val(Left(MDIMain.CurrentConfigSet.controllers(fordr).Version, 1)) < 6) Then
+            If (MDIMain.CurrentConfigSet.controllers(fordr).LoadBalancing And Val(MDIMain.CurrentConfigSet.controllers(fordr).Version) < 6) Then
                 MDIMain.CurrentConfigSet.controllers(fordr).messagesEnh.Add(New MessageItem(40007, "Voice: Aggressive load balancing is enabled. Check if providing Voice services or low density of APs to disable it"))
             End If
         Next

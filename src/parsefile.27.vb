@@ -43,7 +43,7 @@ Partial Module parsefile
 
                 If MDIMain.CurrentConfigSet.controllers(i).DTMI80211b > 0 And _
                     MDIMain.CurrentConfigSet.controllers(i).DTMI80211b <> 1 And _
-                    Val(Left(MDIMain.CurrentConfigSet.controllers(i).Version, 1)) >= 6 Then
+                    Val(MDIMain.CurrentConfigSet.controllers(i).Version) >= 6 Then
                     MDIMain.CurrentConfigSet.controllers(i).messagesEnh.Add(New MessageItem(90003, "Vocera: DTIM value should be 1, currently it is " & MDIMain.CurrentConfigSet.controllers(i).DTMI80211b & ", check in 802.11b Configuration"))
                 End If
 

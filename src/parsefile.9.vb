@@ -185,7 +185,7 @@ Partial Module parsefile
                         End If
                     End If
                     'Load Balancing Window
-                    If .LoadBalancing And Val(Left(.Version, 1)) < 6 Then
+                    If .LoadBalancing And Val(.Version) < 6 Then
                         If .LoadBalancingWindow = 0 Then
                             .messagesEnh.Add(New MessageItem(30041, "General: Load Balancing window is zero, it is strongly suggested to use higher value"))
                         ElseIf .LoadBalancingWindow < 5 Then
