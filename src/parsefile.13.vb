@@ -44,6 +44,7 @@ Partial Module parsefile
         For i As Integer = 0 To MDIMain.CurrentConfigSet.aps.Count - 1
             MDIMain.CurrentConfigSet.aps(i).slot(0).seeme.Clear()
             MDIMain.CurrentConfigSet.aps(i).slot(1).seeme.Clear()
+            MDIMain.CurrentConfigSet.aps(i).slot(2).seeme.Clear()
             MDIMain.CurrentConfigSet.aps(i).messagesEnh.messages.Clear()
         Next
         ' Unlike aps, controllers start at index 1.
@@ -78,7 +79,7 @@ Partial Module parsefile
                         MDIMain.CurrentConfigSet.aps(i).slot(currentAp.slot(n).nearSlot(j)).seeme.Add(seemeap)
                         'if the neighbors received signal by the ap (ap is around -60), then add seme hot
                         If (currentAp.slot(n).nearPower(j) >= -60) And (currentAp.slot(n).nearPower(j) <> 0) Then
-                            MDIMain.CurrentConfigSet.aps(i).slot(n).SeemeHot += 1
+                            MDIMain.CurrentConfigSet.aps(i).slot(currentAp.slot(n).nearSlot(j)).SeemeHot += 1
                         End If
                     End If
                 Next
