@@ -54,6 +54,7 @@ Partial Module parsefile
                                 text_line = Mid$(templine, 1, 36) & text_line 'appends the second line
                                 start = InStr(text_line, "..... ")
                                 start = start + 6
+                                position = Len(text_line) - start + 1
                             Else
                                 MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10012, "Line parsing error, too short (check config file). Text causing the problem: " & text_line))
                                 position = 1
@@ -75,7 +76,9 @@ Partial Module parsefile
                             position = 35 'If cannot know then standard guess of uptime length
                         End If
 
-                        MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).UPtime = Mid$(text_line, start, position)
+                        If start > 0 Then
+                            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).UPtime = Mid$(text_line, start, position)
+                        End If
 
                     Case "IP Address....."
 
@@ -273,8 +276,8 @@ Partial Module parsefile
                                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10012, "Line parsing error, too short (check config file). Text causing the problem: " & text_line))
                                     End If
 
+                                    MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).NTP.Add(NTPValue)
                                 End If
-                                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).NTP.Add(NTPValue)
                             End If
 
                             ' The line containing "Redundancy" ends the table and is not passed
