@@ -535,7 +535,7 @@ Partial Module parsefile
                         Else
                             MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10012, "Line parsing error, too short (check config file). Text causing the problem: " + text_line))
                         End If
-                    Case "Network Profile.."
+                    Case "Network Profile..."
                         Dim q As Integer
                         q = InStr(text_line, "... ")
                         If q = 0 Then
@@ -554,7 +554,7 @@ Partial Module parsefile
                                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Error parsing Controller network section"))
                                 End If
                         End Select
-                    Case "Mesh BH RRM......"
+                    Case "Mesh BH RRM......."
                         Dim q As Integer
                         q = InStr(text_line, "... ")
                         If q = 0 Then
@@ -573,7 +573,7 @@ Partial Module parsefile
                                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Error parsing Controller network section"))
                                 End If
                         End Select
-                    Case "Mesh Aggressive D"
+                    Case "Mesh Aggressive DC"
                         Dim q As Integer
                         q = InStr(text_line, "... ")
                         If q = 0 Then
@@ -592,7 +592,7 @@ Partial Module parsefile
                                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Error parsing Controller network section"))
                                 End If
                         End Select
-                    Case "Mesh Auto RF....."
+                    Case "Mesh Auto RF......"
                         Dim q As Integer
                         q = InStr(text_line, "... ")
                         If q = 0 Then
