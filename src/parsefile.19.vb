@@ -54,7 +54,7 @@ Partial Module parsefile
                             Channellist = Split(MDIMain.CurrentConfigSet.controllers.Item(AP.controllerID).DCA11bAllowedChannels, ",")
                             'Validate on allowed channel list, to be sure that it is legal.  Anyways it will never be accepted in config page.
                             For Each allowedchannel In Channellist
-                                If allowedchannel <> "" Then
+                                If allowedchannel <> "" And IsNumeric(allowedchannel) Then
                                     If CInt(allowedchannel) = AP.slot(j).Channel Then
                                         channelFound = True
                                         Exit For
@@ -92,11 +92,11 @@ Partial Module parsefile
 
                     Dim SecurityOK As Boolean
                     SecurityOK = False
-                    ' Scans the WLANs of slot 1 for both slots. Any WLAN with WPA2AES, or with
+                    ' Scans the WLANs of the current slot. Any WLAN with WPA2AES, or with
                     ' none of the legacy flags, ends the scan with SecurityOK False and no
                     ' message. The message is raised only when every WLAN uses a legacy method. An
                     ' empty list leaves SecurityOK False, so nothing is raised.
-                    For Each wlanSSID In AP.slot(1).WLANList
+                    For Each wlanSSID In AP.slot(j).WLANList
                         Dim MyWLAN As wlan
                         MyWLAN = MDIMain.CurrentConfigSet.controllers.Item(AP.controllerID).WLANs(wlanSSID)
                         Select Case MyWLAN.WPA2AES
@@ -259,10 +259,10 @@ Partial Module parsefile
                     ' "Invalid SN" marks a certificate date that cannot be read, so the 60-day
                     ' check is skipped.
                     If AP.CertExpirationDate <> "Invalid SN" Then
-                        ' Reads CheckExpirationMIC from controllers.Item(Count), not from the AP's
-                        ' own controller. A date CDate cannot parse throws into the Catch, which
+                        ' Reads CheckExpirationMIC from the AP's own controller.
+                        ' A date CDate cannot parse throws into the Catch, which
                         ' logs 10011 instead of aborting the AP loop.
-                        If DateDiff(DateInterval.Day, Now, CDate(AP.CertExpirationDate)) < 60 And Not MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).CheckExpirationMIC Then
+                        If DateDiff(DateInterval.Day, Now, CDate(AP.CertExpirationDate)) < 60 And Not MDIMain.CurrentConfigSet.controllers.Item(AP.controllerID).CheckExpirationMIC Then
                             AP.messagesEnh.Add(New MessageItem(20025, String.Format("AP: Certificate with less than {0} calculated days left and Ignore MIC certs expiration is not enabled. Please validate cert date on directly on AP for confirmation, and enable the expiration date ignore feature on WLC", 60) & ". AP:" & AP.name))
                         End If
                     End If
