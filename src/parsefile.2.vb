@@ -31,7 +31,9 @@ Partial Module parsefile
                     'if start of new rf profile
                     If parser.text_line = "AP Config" Or parser.text_line = "802.11a Configuration" Then
                         'add last profile
-                        MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).RFProfiles.Add(currentRFProfile)
+                        If currentRFProfile IsNot Nothing Then
+                            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).RFProfiles.Add(currentRFProfile)
+                        End If
 
                         ' Leaves the header line as CurrentSection so the caller can dispatch the
                         ' next section without reading it again.
