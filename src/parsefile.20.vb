@@ -52,9 +52,9 @@ Partial Module parsefile
                 For i = 1 To MDIMain.CurrentConfigSet.controllers(c).interfaces.Count - 1
                     For k = i + 1 To MDIMain.CurrentConfigSet.controllers(c).interfaces.Count
                         ' Each pair is tested with the mask of interface i, and a result of 1
-                        ' counts as overlap. Pairs whose first interface is an AP manager are
+                        ' counts as overlap. Pairs where either interface is an AP manager are
                         ' skipped.
-                        If Not MDIMain.CurrentConfigSet.controllers(c).interfaces(i).apmanager And IPFunctions.IsAddressOnSameSubnet(MDIMain.CurrentConfigSet.controllers(c).interfaces(i).ipaddress, MDIMain.CurrentConfigSet.controllers(c).interfaces(k).ipaddress, MDIMain.CurrentConfigSet.controllers(c).interfaces(i).mask) = 1 Then
+                        If Not MDIMain.CurrentConfigSet.controllers(c).interfaces(i).apmanager And Not MDIMain.CurrentConfigSet.controllers(c).interfaces(k).apmanager And IPFunctions.IsAddressOnSameSubnet(MDIMain.CurrentConfigSet.controllers(c).interfaces(i).ipaddress, MDIMain.CurrentConfigSet.controllers(c).interfaces(k).ipaddress, MDIMain.CurrentConfigSet.controllers(c).interfaces(i).mask) = 1 Then
                             MDIMain.CurrentConfigSet.controllers(c).messagesEnh.Add(New MessageItem(30047, "General: Interfaces with overlapping address: " & MDIMain.CurrentConfigSet.controllers(c).interfaces(i).name & " with " & MDIMain.CurrentConfigSet.controllers(c).interfaces(k).name & ". This must be fixed. Only supported on AP managers intf. case"))
                         End If
                     Next k
