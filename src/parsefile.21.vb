@@ -470,7 +470,7 @@ Partial Module parsefile
 
                                 Case "  802.11b AP Neighbor Timeout "
 
-                                    If (SPos > 0 And testPos > 0) Then
+                                    If SPos > 0 Then
                                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).NeighborTimeoutFactor11b = Val(Mid(text_line, SPos + 3))
                                     Else
                                         If MDIMain.CurrentConfigSet.controllers.Count > 0 Then MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Error parsing RRM timers in 802.11b Section, possible error in file. Line: " & text_line))
