@@ -518,12 +518,12 @@ Partial Module parsefile
                                         If (SPos > 0 And testPos > 0 And tempPos > 0) Then
                                             tempLeader = New RFGroupMember
                                             ' Example: SPos 48 and " (" at 60 give Mid(text_line,
-                                            ' 51, 10), columns 51–60, so the name includes the
+                                            ' 51, 9), columns 51–59, so the name stops before the
                                             ' space before "(". For a 75-character line the ip
                                             ' starts at 62, after "(", and runs 13 characters to
                                             ' column 74. This leaves out the last character, which
                                             ' is the ")" when it ends the line.
-                                            tempLeader.name = Mid(text_line, SPos + 3, testPos - SPos - 2)
+                                            tempLeader.name = Mid(text_line, SPos + 3, testPos - SPos - 3)
                                             tempLeader.ip = Mid(text_line, testPos + 2, Len(text_line) - testPos - 2)
                                             tempLeader.role = "Leader"
                                             tempLeader.band = "11b"
@@ -554,7 +554,7 @@ Partial Module parsefile
 
                                         If (SPos > 0 And testPos > 0 And tempPos > 0) Then
                                             tempMember = New RFGroupMember
-                                            tempMember.name = Mid(text_line, SPos + 3, testPos - SPos - 2)
+                                            tempMember.name = Mid(text_line, SPos + 3, testPos - SPos - 3)
                                             tempMember.ip = Mid(text_line, testPos + 2, Len(text_line) - testPos - 2)
                                             tempMember.role = "Member"
                                             tempMember.band = "11b"

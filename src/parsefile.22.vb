@@ -155,9 +155,9 @@ Partial Module parsefile
                         Dim tmpStr11 As String = Mid(text_line, 51, 2)
                         Select Case tmpStr11
                             Case "En"
-                                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).ExpeditedBandwidth11b = True
+                                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).ExpeditedBandwidth11a = True
                             Case Else
-                                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).ExpeditedBandwidth11b = False
+                                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).ExpeditedBandwidth11a = False
                         End Select
                     ' Two header spellings, indented and not, lead to the same field. Only "En" at
                     ' column 51 counts as enabled.
@@ -529,7 +529,7 @@ Partial Module parsefile
                                         End If
                                     End If
                                 Case "  802.11a AP Neighbor Timeout "
-                                    If found_dot > 0 And secondpos > 0 Then
+                                    If found_dot > 0 Then
                                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).NeighborTimeoutFactor11a = Val(Mid(text_line, found_dot + 3))
                                     Else
                                         If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
@@ -579,7 +579,7 @@ Partial Module parsefile
                                         ' comes from the line length, not from where ")" sits.
                                         If found_dot > 0 And secondpos > 0 And thirdpos > 0 Then
                                             RFGroupMember1 = New RFGroupMember
-                                            RFGroupMember1.name = Mid(text_line, found_dot + 3, secondpos - found_dot - 2)
+                                            RFGroupMember1.name = Mid(text_line, found_dot + 3, secondpos - found_dot - 3)
                                             ' The ip runs from just after "(" up to, but not
                                             ' including, the last character of the line. Example:
                                             ' a 60-character line with " (" at 45 reads 13
@@ -615,7 +615,7 @@ Partial Module parsefile
                                         thirdpos = InStr(text_line, ")")
                                         If found_dot > 0 And secondpos > 0 And thirdpos > 0 Then
                                             RFGroupMember3 = New RFGroupMember
-                                            RFGroupMember3.name = Mid(text_line, found_dot + 3, secondpos - found_dot - 2)
+                                            RFGroupMember3.name = Mid(text_line, found_dot + 3, secondpos - found_dot - 3)
                                             RFGroupMember3.ip = Mid(text_line, secondpos + 2, Len(text_line) - secondpos - 2)
                                             RFGroupMember3.role = "Member"
                                             RFGroupMember3.band = "11a"
