@@ -128,8 +128,8 @@ Partial Module parsefile
                         snmplock = False
                     Case "SNMPv3 User "
                         mgmtlock = False
-                        snmplock = False
-                    Case "   Password Lockout"
+                        snmplock = True
+                    Case "   Password Lockou"
                         If n > 1 Then
                             Select Case Mid(text_line, n + 3, 1)
                                 Case "E"
