@@ -53,7 +53,7 @@ Partial Module parsefile
                         If Left(MDIMain.CurrentConfigSet.controllers(c).MobilityMulticastAddress, 3) <> "239" Then
                             MDIMain.CurrentConfigSet.controllers(c).messagesEnh.Add(New MessageItem(50015, "Mobility: Current address is " & MDIMain.CurrentConfigSet.controllers(c).MobilityMulticastAddress & ", it is recommended for best practices to use a multicast address on the rage of 239.0.0.0-239.255.255.255, not including for 239.0.0. and 239.128.0.x."))
                         End If
-                        If (InStr(MDIMain.CurrentConfigSet.controllers(c).MobilityMulticastAddress, ".0.0.") Or (InStr(MDIMain.CurrentConfigSet.controllers(c).MobilityMulticastAddress, ".0.128."))) Then
+                        If (InStr(MDIMain.CurrentConfigSet.controllers(c).MobilityMulticastAddress, ".0.0.") Or (InStr(MDIMain.CurrentConfigSet.controllers(c).MobilityMulticastAddress, ".128.0."))) Then
                             MDIMain.CurrentConfigSet.controllers(c).messagesEnh.Add(New MessageItem(50016, "Mobility: Current selected multicast address (" & MDIMain.CurrentConfigSet.controllers(c).MobilityMulticastAddress & "), can generate a flood, as it overlaps with local mac address. It is strongly recommended to use one on the rage of 239.0.0.0-239.255.255.255, not including for 239.0.0.x and 239.128.0.x"))
                         End If
                     End If
@@ -114,7 +114,7 @@ Partial Module parsefile
                             ''For every controller except the controller itself
                             If MDIMain.CurrentConfigSet.controllers(b).MobilityMulticastAddress = "" Then
                                 'Mobility multicast is not configured on some of the controllers
-                                MDIMain.CurrentConfigSet.controllers(c).messagesEnh.Add(New MessageItem(50012, "Mobility: This controller does not have Multicast Address assigned, but others peers have. Validate that this is intentional, that this is not a mix of different controllers versions, or error in parsing config file" & MDIMain.CurrentConfigSet.controllers(b).Name))
+                                MDIMain.CurrentConfigSet.controllers(b).messagesEnh.Add(New MessageItem(50012, "Mobility: This controller does not have Multicast Address assigned, but others peers have. Validate that this is intentional, that this is not a mix of different controllers versions, or error in parsing config file" & MDIMain.CurrentConfigSet.controllers(b).Name))
                             ElseIf MDIMain.CurrentConfigSet.controllers(c).MobilityMulticastAddress <> MDIMain.CurrentConfigSet.controllers(b).MobilityMulticastAddress Then
                                 'Mobility multicast is not the same on some of the controllers
                                 MDIMain.CurrentConfigSet.controllers(c).messagesEnh.Add(New MessageItem(50013, "Mobility: Controllers have different Mobility Multicast Address. Validate configuration" & MDIMain.CurrentConfigSet.controllers(b).Name & " and " & MDIMain.CurrentConfigSet.controllers(c).Name))
@@ -149,18 +149,18 @@ Partial Module parsefile
             aapgroup = False
             For c = 1 To MDIMain.CurrentConfigSet.controllers.Count
                 If MDIMain.CurrentConfigSet.controllers(c).name <> "" Then
-                    ' Only the first character of the version is read, and Exit For leaves the
-                    ' controller loop, so no controller after this one is evaluated for 50017.
-                    If Val(Mid(MDIMain.CurrentConfigSet.controllers(c).Version, 1, 1)) >= 5 Then
+                    aapgroup = False
+                    ' The major version is read, and Continue For moves on to the next
+                    ' controller, so this controller is not evaluated for 50017.
+                    If Val(MDIMain.CurrentConfigSet.controllers(c).Version) >= 5 Then
                         aapgroup = False
-                        Exit For
+                        Continue For
                     End If
-                    ' Exit For leaves the controller loop here as well, so a single controller
-                    ' with symmetric mobility enabled stops this evaluation for every controller
-                    ' after it.
+                    ' Continue For moves on to the next controller here as well, so a controller
+                    ' with symmetric mobility enabled is not evaluated for 50017.
                     If MDIMain.CurrentConfigSet.controllers(c).MobilitySymmetricMode = "Enabled" Then
                         aapgroup = False
-                        Exit For
+                        Continue For
                     End If
                     If MDIMain.CurrentConfigSet.controllers(c).apgroups Then
                         aapgroup = True
