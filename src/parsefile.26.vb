@@ -40,7 +40,7 @@ Partial Module parsefile
                             If ap1.ApGroupID > 0 And ap1.ApGroupID <= c.ApGroupsList.Count Then
                                 MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.aps(t).controllerID).ApGroupsList(MDIMain.CurrentConfigSet.aps(t).ApGroupID).band(MDIMain.CurrentConfigSet.aps(t).slot(z).Band).TotalAPHighCochannel += 1
                             End If
-                            If MDIMain.CurrentConfigSet.aps(t).FlexGroupID > 0 Then
+                            If ap1.FlexGroupID > 0 And ap1.FlexGroupID <= c.FlexGroups.Count Then
                                 MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.aps(t).controllerID).FlexGroups(MDIMain.CurrentConfigSet.aps(t).FlexGroupID).band(MDIMain.CurrentConfigSet.aps(t).slot(z).Band).TotalAPHighCochannel += 1
                             End If
                             ' The configuration-wide band total is counted whether or not the AP
@@ -52,9 +52,9 @@ Partial Module parsefile
                             ' the neighbour is found.
                             FoundNeighbor = FindAPbyRadioMac(MDIMain.CurrentConfigSet.aps(t).slot(z).nearMac(t2))
                             If FoundNeighbor <> -1 Then
-                                MDIMain.CurrentConfigSet.aps(t).messagesEnh.Add(New MessageItem(60011, "RF: AP has a neighbor  on same channel for 2.4 Ghz radio, with power " & MDIMain.CurrentConfigSet.aps(t).slot(z).nearPower(t2) & " , compensated power:" & CompensatedPower(MDIMain.CurrentConfigSet.aps(t), MDIMain.CurrentConfigSet.aps(FoundNeighbor), t2, z) & ", Mac: " & MDIMain.CurrentConfigSet.aps(t).slot(z).nearMac(t2) & ". Effect depends on RF conditions"))
+                                MDIMain.CurrentConfigSet.aps(t).messagesEnh.Add(New MessageItem(60011, "RF: AP has a neighbor  on same channel for " & If(ap1.slot(z).Band = 0, "2.4", "5") & " Ghz radio, with power " & MDIMain.CurrentConfigSet.aps(t).slot(z).nearPower(t2) & " , compensated power:" & CompensatedPower(MDIMain.CurrentConfigSet.aps(t), MDIMain.CurrentConfigSet.aps(FoundNeighbor), t2, z) & ", Mac: " & MDIMain.CurrentConfigSet.aps(t).slot(z).nearMac(t2) & ". Effect depends on RF conditions"))
                             Else
-                                MDIMain.CurrentConfigSet.aps(t).messagesEnh.Add(New MessageItem(60011, "RF: AP has a neighbor  on same channel for 2.4 Ghz radio, with power " & MDIMain.CurrentConfigSet.aps(t).slot(z).nearPower(t2) & ", Mac: " & MDIMain.CurrentConfigSet.aps(t).slot(z).nearMac(t2) & ". Effect depends on RF conditions"))
+                                MDIMain.CurrentConfigSet.aps(t).messagesEnh.Add(New MessageItem(60011, "RF: AP has a neighbor  on same channel for " & If(ap1.slot(z).Band = 0, "2.4", "5") & " Ghz radio, with power " & MDIMain.CurrentConfigSet.aps(t).slot(z).nearPower(t2) & ", Mac: " & MDIMain.CurrentConfigSet.aps(t).slot(z).nearMac(t2) & ". Effect depends on RF conditions"))
                             End If
 
                         End If
@@ -73,11 +73,11 @@ Partial Module parsefile
                     If ap1.ApGroupID > 0 And ap1.ApGroupID <= c.ApGroupsList.Count Then
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.aps(t).controllerID).ApGroupsList(MDIMain.CurrentConfigSet.aps(t).ApGroupID).band(MDIMain.CurrentConfigSet.aps(t).slot(z).Band).TotalAPHighUtilization += 1
                     End If
-                    If MDIMain.CurrentConfigSet.aps(t).FlexGroupID > 0 Then
+                    If ap1.FlexGroupID > 0 And ap1.FlexGroupID <= c.FlexGroups.Count Then
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.aps(t).controllerID).FlexGroups(MDIMain.CurrentConfigSet.aps(t).FlexGroupID).band(MDIMain.CurrentConfigSet.aps(t).slot(z).Band).TotalAPHighUtilization += 1
                     End If
                     MDIMain.CurrentConfigSet.band(MDIMain.CurrentConfigSet.aps(t).slot(z).Band).TotalAPHighUtilization += 1
-                    MDIMain.CurrentConfigSet.aps(t).messagesEnh.Add(New MessageItem(60014, "RF: AP has  channel utilization for 2.4 GHz radio higher than a threshold of " & UtilizationThreshold & "%. Effect depends on RF conditions"))
+                    MDIMain.CurrentConfigSet.aps(t).messagesEnh.Add(New MessageItem(60014, "RF: AP has  channel utilization for " & If(ap1.slot(z).Band = 0, "2.4", "5") & " GHz radio higher than a threshold of " & UtilizationThreshold & "%. Effect depends on RF conditions"))
 
                 End If
 
@@ -87,7 +87,7 @@ Partial Module parsefile
                     For z2 = 1 To MDIMain.CurrentConfigSet.aps(t).slot(z).PersistentDevices.Count
                         ' The duty cycle must be strictly above 29: 30 is reported, 29 is not.
                         If MDIMain.CurrentConfigSet.aps(t).slot(z).PersistentDevices(z2).dc > 29 Then
-                            MDIMain.CurrentConfigSet.aps(t).messagesEnh.Add(New MessageItem(60015, String.Format("RF: AP detected a persistent device with duty cycle higher of {0}, type {1} on band {2}", MDIMain.CurrentConfigSet.aps(t).slot(z).PersistentDevices(z2).dc, MDIMain.CurrentConfigSet.aps(t).slot(z).PersistentDevices(z2).classtype, "2.4")))
+                            MDIMain.CurrentConfigSet.aps(t).messagesEnh.Add(New MessageItem(60015, String.Format("RF: AP detected a persistent device with duty cycle higher of {0}, type {1} on band {2}", MDIMain.CurrentConfigSet.aps(t).slot(z).PersistentDevices(z2).dc, MDIMain.CurrentConfigSet.aps(t).slot(z).PersistentDevices(z2).classtype, If(ap1.slot(z).Band = 0, "2.4", "5"))))
                         End If
                     Next
                 End If
