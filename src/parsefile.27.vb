@@ -91,9 +91,9 @@ Partial Module parsefile
                 ' at -65.
                 MDIMain.CurrentConfigSet.controllers(i).messagesEnh.Add(New MessageItem(90013, "Vocera: Recommended TPC threshold is " & CStr(-65) & ", currently it is " & MDIMain.CurrentConfigSet.controllers(i).PowerThreshold80211b & ". This setting depends on site RF characteristics, adjust only if needed to insure device coverage"))
 
-                ' Fires when low-SNR clients are at least 10% of high plus low. Example: high 90
-                ' and low 10 gives (100 * 10) / 100 = 10, and 10 >= 10 adds the message.
-                If MDIMain.CurrentConfigSet.controllers(i).ClientLowSNRControllerB >= ((MDIMain.CurrentConfigSet.controllers(i).ClientHighSNRControllerB + MDIMain.CurrentConfigSet.controllers(i).ClientLowSNRControllerB) * 10) / 100 Then
+                ' Fires when low-SNR clients are present and at least 10% of high plus low. Example:
+                ' high 90 and low 10 gives (100 * 10) / 100 = 10, and 10 >= 10 adds the message.
+                If MDIMain.CurrentConfigSet.controllers(i).ClientLowSNRControllerB > 0 And MDIMain.CurrentConfigSet.controllers(i).ClientLowSNRControllerB >= ((MDIMain.CurrentConfigSet.controllers(i).ClientHighSNRControllerB + MDIMain.CurrentConfigSet.controllers(i).ClientLowSNRControllerB) * 10) / 100 Then
                     MDIMain.CurrentConfigSet.controllers(i).messagesEnh.Add(New MessageItem(90026, "Vocera: Percentage of clients with low SNR detected, it may be indication of poor RF coverage or bad roaming in clients. Low SNR Count in 2.4:" & MDIMain.CurrentConfigSet.controllers(i).ClientLowSNRControllerB & "  Total Clients: " & MDIMain.CurrentConfigSet.controllers(i).ClientHighSNRControllerB))
                 End If
 
@@ -141,12 +141,12 @@ Partial Module parsefile
                 'Wlans testing
                 If MDIMain.CurrentConfigSet.controllers(i).WLANs.Count > 0 Then
                     ' Counters are reset for each controller. j counts Platinum WLANs and hh
-                    ' counts the enabled ones among them.
+                    ' counts all enabled WLANs.
                     j = 0
                     hh = 0
                     For Each elem As wlan In MDIMain.CurrentConfigSet.controllers(i).WLANs
                         ' Only WLANs whose QoS matches one of these two exact strings are checked.
-                        ' All others are skipped entirely.
+                        ' All others are skipped except for the enabled count.
                         If elem.QoS = "Platinum (voice)" Or elem.QoS = "Platinum" Then
                             If Not elem.Beacon Then
                                 MDIMain.CurrentConfigSet.controllers(i).messagesEnh.Add(New MessageItem(90011, "Vocera: WLAN should be marked as Broadcast SSID. Detected platinum SSID: " + elem.ssid))
@@ -191,12 +191,12 @@ Partial Module parsefile
                                 MDIMain.CurrentConfigSet.controllers(i).messagesEnh.Add(New MessageItem(90003, "Vocera: DTIM value should be 1, currently it is " & elem.DTIM80211b & ", check in WLAN " & elem.profile & " Configuration"))
                             End If
                             j += 1
-                            If elem.status Then
-                                hh += 1
-                            End If
+                        End If
+                        If elem.status Then
+                            hh += 1
                         End If
                     Next
-                    ' hh counts only enabled Platinum WLANs, so 6 or more fire this message.
+                    ' hh counts all enabled WLANs, so 6 or more fire this message.
                     If hh > 5 Then MDIMain.CurrentConfigSet.controllers(i).messagesEnh.Add(New MessageItem(90028, "Vocera: More than 5 WLANs are enabled, depending on AP Group settings, this may generate a high RF utilization"))
                     ' Only reached when the controller has WLANs. A controller with none gets no
                     ' 90012.
