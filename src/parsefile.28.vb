@@ -112,7 +112,7 @@ Partial Module parsefile
                 If wlanItem.QoS = "Platinum (voice)" Or wlanItem.QoS = "Platinum" Then
                     HasPlatinumSSID = True
 
-                    If wlanItem.WMM <> "Disabled" Then
+                    If wlanItem.WMM <> "Disabled" And wlanItem.WMM <> "Allowed" Then
                         '80012 	SL-SPEC-WMM-ENABLED 	Spectralink: SSID <SSID> has WMM enabled. It should be disabled or optional for Spectralink services.
                         MDIMain.CurrentConfigSet.controllers(Con).messagesEnh.Add(New MessageItem(80012, "Spectralink: SSID " & wlanItem.ssid & " has WMM enabled. It should be disabled or optional for Spectralink services"))
                     End If
