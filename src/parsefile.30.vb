@@ -17,6 +17,7 @@ Partial Module parsefile
                     'consider it's not affected!?
                     Return False
                 End If
+                Return True
             ElseIf Val(digits(1)) = 1 Then
                 'ex:  8.1.120.12
                 Return True
