@@ -66,9 +66,9 @@ Partial Public Class main
             ' a band with fewer busy APs lists fewer rows.
             For p As Integer = 0 To 4
                 If controllers(index).band(0).BusiestAPClients(p) > -1 Then
-                    ' The client count is read from slot(0), the 2.4 radio of that AP, not from
+                    ' The client count is read from the 2.4 radio of that AP, not from
                     ' the AP as a whole.
-                    gridInfo.Rows.Add("", "AP Name:" & aps(controllers(index).band(0).BusiestAPClients(p)).name, "Clients:" & aps(controllers(index).band(0).BusiestAPClients(p)).slot(0).AttachedClients)
+                    gridInfo.Rows.Add("", "AP Name:" & aps(controllers(index).band(0).BusiestAPClients(p)).name, "Clients:" & SlotClientsForBand(aps(controllers(index).band(0).BusiestAPClients(p)), 0))
                 End If
             Next
 
@@ -130,8 +130,8 @@ Partial Public Class main
 
             For p As Integer = 0 To 4
                 If controllers(index).band(1).BusiestAPClients(p) > -1 Then
-                    ' AttachedClients is read from slot(1), the 5 GHz radio, to match band(1).
-                    gridInfo.Rows.Add("", "AP Name:" & aps(controllers(index).band(1).BusiestAPClients(p)).name, "Clients:" & aps(controllers(index).band(1).BusiestAPClients(p)).slot(1).AttachedClients)
+                    ' AttachedClients is read from the 5 GHz radio, to match band(1).
+                    gridInfo.Rows.Add("", "AP Name:" & aps(controllers(index).band(1).BusiestAPClients(p)).name, "Clients:" & SlotClientsForBand(aps(controllers(index).band(1).BusiestAPClients(p)), 1))
                 End If
             Next
 

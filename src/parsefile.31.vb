@@ -169,7 +169,7 @@ Partial Module parsefile
                         If cur_controller.band(bnd).BusiestAPClients(apCount) <> -1 Then
                             ' if the client count is bigger than slot 0 but less than slot 1 then we need to shift all of the records between
                             ' the lower band slot and the higher band slot then put in the new controller, ap count and ap id
-                            Dim br As Integer = MDIMain.CurrentConfigSet.aps(MDIMain.CurrentConfigSet.controllers(at.controllerID).band(bnd).BusiestAPClients(apCount)).slot(bnd).AttachedClients
+                            Dim br As Integer = SlotClientsForBand(MDIMain.CurrentConfigSet.aps(MDIMain.CurrentConfigSet.controllers(at.controllerID).band(bnd).BusiestAPClients(apCount)), bnd)
                             If at.slot(s).AttachedClients > br Then
                                 ' The shift runs from the end downward so that no entry is
                                 ' overwritten before it has moved. The entry at index 4 is
@@ -263,4 +263,11 @@ Partial Module parsefile
             MDIMain.CurrentConfigSet.band(1).TotalManualPowerCount += MDIMain.CurrentConfigSet.controllers(cont).ManualPowerCount5
         Next
     End Sub
+
+    Friend Function SlotClientsForBand(ByVal a As ap, ByVal bnd As Integer) As Integer
+        For sl = 0 To 1
+            If a.slot(sl).Band = bnd Then Return a.slot(sl).AttachedClients
+        Next
+        Return 0
+    End Function
 End Module
