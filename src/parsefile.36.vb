@@ -171,9 +171,11 @@ Partial Module parsefile
         ' With no controllers they stay 0, and the overall summary below also works out to 0 / 4 =
         ' 0.
         If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
+            Dim namedCount As Integer = 0
             For Each thiscontroller As controller In MDIMain.CurrentConfigSet.controllers
                 ' Controllers with an empty Name add nothing to the sums.
                 If thiscontroller.Name <> "" Then
+                    namedCount = namedCount + 1
                     MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance + thiscontroller.BestPractices.APCompliance
                     MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance + thiscontroller.BestPractices.GeneralCompliance
                     MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance + thiscontroller.BestPractices.RFCompliance
@@ -187,20 +189,22 @@ Partial Module parsefile
                     MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance + thiscontroller.BestPractices.SecurityCompliance
                 End If
             Next
-            ' Each category average divides by controllers.Count, and the Count > 0 test above
-            ' keeps this from dividing by zero. Example: AP scores 75, 90 and 100 give 265 / 3 =
+            ' Each category average divides by the number of named controllers, and the
+            ' namedCount > 0 test keeps this from dividing by zero. Example: AP scores 75, 90 and 100 give 265 / 3 =
             ' 88.33, stored as 88.
-            MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.MobilityCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.MobilityCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.MeshCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.MeshCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.voiceCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.voiceCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.VoceraCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.VoceraCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.SpectralinkCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.SpectralinkCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.FlexCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.FlexCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.BYODCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.BYODCompliance / MDIMain.CurrentConfigSet.controllers.Count)
-            MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance / MDIMain.CurrentConfigSet.controllers.Count)
+            If namedCount > 0 Then
+            MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.MobilityCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.MobilityCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.MeshCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.MeshCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.voiceCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.voiceCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.VoceraCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.VoceraCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.SpectralinkCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.SpectralinkCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.FlexCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.FlexCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.BYODCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.BYODCompliance / namedCount)
+            MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance = CInt(MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance / namedCount)
+            End If
         End If
 
         Dim best2 As Integer = 0
