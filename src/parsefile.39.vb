@@ -214,11 +214,12 @@ Partial Module parsefile
                 If buf = "    Name ............" Then
                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).FeatureLocalEAP = True
                 ElseIf buf = "      Enabled methods" Then
-                    ' Binary comparison is case-sensitive. Because of the ElseIf, a line naming
-                    ' both methods sets only FeatureLocalPeap.
+                    ' Binary comparison is case-sensitive. A line naming both methods sets both
+                    ' flags.
                     If InStr(parser.text_line, "peap", CompareMethod.Binary) > 0 Then
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).FeatureLocalPeap = True
-                    ElseIf InStr(parser.text_line, "leap", CompareMethod.Binary) > 0 Then
+                    End If
+                    If InStr(parser.text_line, "leap", CompareMethod.Binary) > 0 Then
                         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).FeatureLocalLeap = True
                     End If
                 Else
