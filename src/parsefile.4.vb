@@ -254,7 +254,7 @@ Partial Module parsefile
                                                     ' controller's list, which is the current group
                                                     ' because a duplicated group never enters state 1.
                                                     MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).ApGroupsList(MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).ApGroupsList.Count).WLANs.add(tmpwlan)
-                                                    If narr.Length = 5 Then tmpwlan.OpenDNS = narr(1)
+                                                    If narr.Length = 5 Then tmpwlan.OpenDNS = narr(4)
                                                 End If
                                             ElseIf IsNumeric(narr(0)) And narr.Length = 3 Then
                                                 pos = CInt(narr(0))
@@ -291,7 +291,7 @@ Partial Module parsefile
                                                     Case " Lan Po"
                                                         aplocValue = 3
                                                     Case Else
-                                                        If text_line <> "" And Left$(text_line, 7) <> "-------" And Left$(text_line, 28) <> "*AP3600 With 802.11ac Module" And InStr(text_line, "More Or quit") > 0 Then
+                                                        If text_line <> "" And Left$(text_line, 7) <> "-------" And Left$(text_line, 7) <> "*AP3600" And InStr(text_line, "or (q)uit") = 0 Then
                                                             If MDIMain.CurrentConfigSet.controllers.Count > 0 Then
                                                                 MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, ("Error parsing AP Groups, unknown Structure, Line " & text_line)))
                                                             End If
