@@ -12,7 +12,7 @@ Partial Module parsefile
         Dim StartofSection As Boolean = False
         Dim FoundWLAN As Boolean = False
         Dim WLANIndex As Integer
-        Dim webauthWLANIndex As Integer
+        Dim webauthWLANIndex As Integer = -1
         Dim temp As String
         Dim WLANID As Integer
         Dim index As Integer
@@ -112,6 +112,7 @@ Partial Module parsefile
                         ' that is not a number gives 0, which is logged as an error.
                         WLANID = Val(Mid(parser.text_line, index + 1))
                         FoundWLAN = False
+                        webauthWLANIndex = -1
                         If WLANID = 0 Then
                             MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10012, "Line parsing error, too short (check config file). Text causing the problem: " & parser.text_line))
 
@@ -139,15 +140,15 @@ Partial Module parsefile
 
                     End If
 
-                    ' Page settings go to the WLAN that the last matching WLAN ID line selected.
-                    If webauthWLANIndex > 0 Then
+                    ' Page settings go to the WLAN that the last WLAN ID line selected, if it matched.
+                    If webauthWLANIndex >= 0 Then
                         Select Case Left(Trim(parser.text_line), 11)
                             Case "WebAuth Typ"
                                 index = InStr(parser.text_line, ".. ")
                                 If index > 0 Then
-                                    ' These per-WLAN values are cut at index + 2, one character
-                                    ' earlier than the controller-wide values above.
-                                    MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).WLANs(webauthWLANIndex).webauthtype = Mid(parser.text_line, index + 2)
+                                    ' These per-WLAN values are cut at index + 3, the same as
+                                    ' the controller-wide values above.
+                                    MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).WLANs(webauthWLANIndex).webauthtype = Mid(parser.text_line, index + 3)
                                 Else
                                     MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10012, "Line parsing error, too short (check config file). Text causing the problem: " & parser.text_line))
 
@@ -156,7 +157,7 @@ Partial Module parsefile
                             Case "Login Page."
                                 index = InStr(parser.text_line, ".. ")
                                 If index > 0 Then
-                                    MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).WLANs(webauthWLANIndex).webauthLogingPage = Mid(parser.text_line, index + 2)
+                                    MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).WLANs(webauthWLANIndex).webauthLogingPage = Mid(parser.text_line, index + 3)
                                 Else
                                     MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10012, "Line parsing error, too short (check config file). Text causing the problem: " & parser.text_line))
 
@@ -165,7 +166,7 @@ Partial Module parsefile
                             Case "Loginfailur"
                                 index = InStr(parser.text_line, ".. ")
                                 If index > 0 Then
-                                    MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).WLANs(webauthWLANIndex).webauthLoginFailurePage = Mid(parser.text_line, index + 2)
+                                    MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).WLANs(webauthWLANIndex).webauthLoginFailurePage = Mid(parser.text_line, index + 3)
                                 Else
                                     MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10012, "Line parsing error, too short (check config file). Text causing the problem: " & parser.text_line))
 
@@ -174,7 +175,7 @@ Partial Module parsefile
                             Case "Logout Page"
                                 index = InStr(parser.text_line, ".. ")
                                 If index > 0 Then
-                                    MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).WLANs(webauthWLANIndex).webauthLogoutPage = Mid(parser.text_line, index + 2)
+                                    MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).WLANs(webauthWLANIndex).webauthLogoutPage = Mid(parser.text_line, index + 3)
                                 Else
                                     MDIMain.CurrentConfigSet.controllers.Item(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10012, "Line parsing error, too short (check config file). Text causing the problem: " & parser.text_line))
 
