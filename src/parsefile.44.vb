@@ -62,17 +62,14 @@ Partial Module parsefile
                         xProfile.noServices = Val(Mid(text_line, iPosition + 3))
                     Case "Services.............."
                         xProfile.Services.Add(Mid(text_line, iPosition + 3))
-                        Readline()
                         Dim k As Integer = 1
                         ' The first service sits on the label line, so counting starts at 1.
                         ' Continuation lines are read at the label line's column, and blank lines
                         ' are skipped without counting.
                         Do While k < xProfile.noServices And Not EndofFile  ' count of lines to parse until next section
-                            If text_line = "" Then
-                                Readline()
-                            Else
+                            Readline()
+                            If text_line <> "" Then
                                 xProfile.Services.Add(Mid(text_line, iPosition + 3))
-                                Readline()
                                 k += 1
                             End If
                         Loop
@@ -80,19 +77,17 @@ Partial Module parsefile
                         xProfile.InterfacesAttached = Mid(text_line, iPosition + 3)
                     Case "Interfaces............"
                         xProfile.Interfaces.Add(Mid(text_line, iPosition + 3))
-                        Readline()
                         Dim k As Integer = 1
                         ' A short list ends early at the next label, so that label is not
                         ' swallowed as an interface.
                         Do While k < xProfile.InterfacesAttached And Not EndofFile
+                            Readline()
                             If InStr(text_line, "No. Interface Groups ") > 0 Then
+                                xProfile.InterfaceGroupAttached = Mid(text_line, InStr(text_line, ".. ") + 3)
                                 Exit Do
                             End If
-                            If text_line = "" Then
-                                Readline()
-                            Else
+                            If text_line <> "" Then
                                 xProfile.Interfaces.Add(Mid(text_line, iPosition + 3))
-                                Readline()
                                 k += 1
                             End If
                         Loop
