@@ -35,7 +35,7 @@ Partial Module parsefile
                             pos1 = InStr(text_line, "MB (")
                             pos2 = InStr(text_line, "%)")
                             If pos1 > 0 And pos2 > 0 Then
-                                MDIMain.CurrentConfigSet.controllers(currentcontrollerindex).MemoryFreePercent = Val(Mid(text_line, pos1 + 4, Len(text_line) - pos2 + 1))
+                                MDIMain.CurrentConfigSet.controllers(currentcontrollerindex).MemoryFreePercent = Val(Mid(text_line, pos1 + 4, pos2 - pos1 - 4))
                             Else
                                 MDIMain.CurrentConfigSet.controllers(currentcontrollerindex).messagesEnh.Add(New MessageItem(MessageList.MessageCode.ParseLineShort, "Line parsing error, too short (check config file). Text causing the problem: " & text_line))
                             End If
@@ -46,7 +46,7 @@ Partial Module parsefile
                         pos1 = InStr(text_line, "KB) ")
                         pos2 = InStr(text_line, "MB")
                         If pos1 > 0 And pos2 > 0 Then
-                            MDIMain.CurrentConfigSet.controllers(currentcontrollerindex).MemoryCache = Val(Mid(text_line, pos1 + 4, Len(text_line) - pos2))
+                            MDIMain.CurrentConfigSet.controllers(currentcontrollerindex).MemoryCache = Val(Mid(text_line, pos1 + 4, pos2 - pos1 + 3))
                         Else
                             MDIMain.CurrentConfigSet.controllers(currentcontrollerindex).messagesEnh.Add(New MessageItem(MessageList.MessageCode.ParseLineShort, "Line parsing error, too short (check config file). Text causing the problem: " & text_line))
                         End If
