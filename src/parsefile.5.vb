@@ -51,11 +51,16 @@ Partial Module parsefile
                 ' the same value Count - 1 gives below.
                 new_ap.ID = MDIMain.CurrentConfigSet.aps.Count
                 MDIMain.CurrentConfigSet.aps.Add(new_ap)
-                ' Add fails on a key already present. That is reported as a duplicate name, but
+                ' Add fails on a key already present. A repeated MAC is reported as such and the name
+                ' is still indexed; a repeated name is reported as a duplicate name. Either way
                 ' the entry stays in aps and in the controller's list.
                 Try
                     If new_ap.ethmac <> "" Then
-                        MDIMain.CurrentConfigSet.aps_ethmaclist.Add(new_ap.ethmac, new_ap.ID)
+                        Try
+                            MDIMain.CurrentConfigSet.aps_ethmaclist.Add(new_ap.ethmac, new_ap.ID)
+                        Catch exMac As Exception
+                            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10019 & Delimiter, "General: Error while parsing, Duplicated AP MAC address:" & new_ap.ethmac))
+                        End Try
                     End If
                     If new_ap.name <> "" Then
                         MDIMain.CurrentConfigSet.aps_namelist.Add(new_ap.name, new_ap.ID)
