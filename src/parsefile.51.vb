@@ -50,7 +50,7 @@ Partial Module parsefile
 
                     ' Mid without a length keeps the rest of the line, so the type is not cut
                     ' to 10 characters like the other text settings.
-                    Case "Call Station Id Type", "Acct Call Station Id", "Accounting Call Station Id Type"
+                    Case "Call Station Id Type", "Acct Call Station Id", "Accounting Call Stat"
                         foundpos = InStr(text_line, ".. ")
                         If foundpos > 0 Then
                             MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).RadiusCallStationIDType = Mid(text_line, foundpos + 3)
@@ -169,7 +169,10 @@ Partial Module parsefile
                         Return 0
 
                     Case Else
-                        If radiusauth = True Or radiusacct = True Then
+                        If Left(text_line, 6) = "TACACS" Or Left(text_line, 6) = "LDAP C" Or Left(text_line, 6) = "Route " Then
+                            CurrentSection = text_line
+                            Return 0
+                        ElseIf radiusauth = True Or radiusacct = True Then
 
                             ' Inside a server listing, section headings are recognised by
                             ' their first five characters as well as by the Select labels.
