@@ -37,9 +37,9 @@ Partial Module parsefile
                             ' "IP address for each server (1 ... 3):" identifies the beginning of DHCP server configuration
                             If control_array.Length = 8 Then
                                 If reading_dhcp_server Then
-                                    ' A server is stored only when the next server header or
-                                    ' the List line arrives. The one still being read when the
-                                    ' loop leaves any other way is not added.
+                                    ' A server is stored when the next server header arrives.
+                                    ' The one still being read is stored when the loop leaves
+                                    ' at a section boundary or at end of file.
                                     Call MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).DHCPServers.add(DHCPServer_i)
                                 End If
                                 DHCPServer_i = New DHCPServer
@@ -47,7 +47,7 @@ Partial Module parsefile
                                 ' "... ". If "... " starts at position 40, the address is
                                 ' taken from position 44 to the end of the line.
                                 startingpos = InStr(parser.text_line, "... ") + 4
-                                If startingpos > 1 Then
+                                If startingpos > 4 Then
                                     DHCPServer_i.IPAddress = Mid(parser.text_line, startingpos)
                                     reading_dhcp_server = True
                                 Else
@@ -156,6 +156,9 @@ Partial Module parsefile
                     ' header; everything else in them is skipped.
                     If control_array.Length > 0 Then
                         If control_array(0) = ("Exclusion") Then
+                            If reading_dhcp_server Then
+                                Call MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).DHCPServers.add(DHCPServer_i)
+                            End If
                             CurrentSection = parser.text_line
                             Return 0
                         End If
@@ -173,6 +176,9 @@ Partial Module parsefile
                 If Left(parser.text_line, 16) = "System Inventory" Then
                     CurrentSection = "System Inventory"
                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10001, "Error: Incomplete config or section delimiter not found in DHCP Section"))
+                    If reading_dhcp_server Then
+                        Call MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).DHCPServers.add(DHCPServer_i)
+                    End If
                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).incomplete = True
                     ' A fresh controller is added so later sections fill it, while the current
                     ' one stays flagged incomplete. Return 2 is kept apart from 0, which
@@ -182,6 +188,9 @@ Partial Module parsefile
                 End If
                 If parser.text_line = "---------------Show Interface ---------------" Then
                     CurrentSection = ""                     ' reset current section
+                    If reading_dhcp_server Then
+                        Call MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).DHCPServers.add(DHCPServer_i)
+                    End If
                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10010, "Warning: Sh tech detected in file while parsing sh run-config"))
                     ' Unlike System Inventory, no new controller is added here and
                     ' CurrentSection is left empty.
@@ -205,6 +214,9 @@ Partial Module parsefile
             Return -1
         End Try
         ' Reached only when the file ends before any section boundary was seen.
+        If reading_dhcp_server Then
+            Call MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).DHCPServers.add(DHCPServer_i)
+        End If
         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10006, "Error: Section delimiter not found. Reached end of file in DHCP"))
         Return -1
     End Function
