@@ -101,11 +101,16 @@ Partial Module parsefile
                             MDIMain.CurrentConfigSet.aps.Add(objAP)
 
                             Try
-                                ' The first Add that throws on an existing key stops the rest. A
-                                ' duplicate MAC therefore also leaves the name out of both name
-                                ' lists. The AP itself stays in aps either way, and the message
-                                ' always reports the name.
-                                If objAP.ethmac <> "" Then MDIMain.CurrentConfigSet.aps_ethmaclist.Add(objAP.ethmac, objAP.ID)
+                                ' A duplicate MAC is reported as such and the name is still
+                                ' indexed; a duplicate name is reported as a duplicate name. The AP
+                                ' itself stays in aps either way.
+                                If objAP.ethmac <> "" Then
+                                    Try
+                                        MDIMain.CurrentConfigSet.aps_ethmaclist.Add(objAP.ethmac, objAP.ID)
+                                    Catch exMac As Exception
+                                        MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10019 & Delimiter, "General: Error while parsing, Duplicated AP MAC address:" & objAP.ethmac))
+                                    End Try
+                                End If
                                 If objAP.name <> "" Then
                                     MDIMain.CurrentConfigSet.aps_namelist.Add(objAP.name, objAP.ID)
                                     MDIMain.CurrentConfigSet.aps_namelist_sorted.Add(objAP.name, objAP.ID)
@@ -224,9 +229,8 @@ Partial Module parsefile
                                 MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).Feature11n = True
                             ElseIf InStr(MDIMain.CurrentConfigSet.aps(index).model, "AP126") > 0 Then
                                 MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).Feature11n = True
-                                If InStr(MDIMain.CurrentConfigSet.aps(index).model, "AP155") > 0 Then
-                                    MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).Feature11n = True
-                                End If
+                            ElseIf InStr(MDIMain.CurrentConfigSet.aps(index).model, "AP155") > 0 Then
+                                MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).Feature11n = True
                             End If
                         Case "AP Mode ............."
                             MDIMain.CurrentConfigSet.aps(index).mode = Mid(text_line, 51)
@@ -293,7 +297,6 @@ Partial Module parsefile
                                 Case Else
                                     MDIMain.CurrentConfigSet.aps(index).messagesEnh.Add(New MessageItem(20004, String.Format("AP: Unknown radio type, slot:{0} ", tmp)))
                             End Select
-                            MDIMain.CurrentConfigSet.aps(index).slot(slot).MeshRadioRole = Mid(text_line, 51)
                         Case "    Radio Type......."  '802.11a/n This is what triggered the need for second pass
                             tmp = TrimComplete(Mid(text_line, 51))
                             MDIMain.CurrentConfigSet.aps(index).slot(slot).RadioType = tmp
