@@ -272,7 +272,7 @@ Partial Module parsefile
                         ' MinPercentage is declared as Object, so these comparisons are resolved
                         ' at run time.
                         If (MinPercentage > 0) And (.MemoryFreePercent < MinPercentage) Then
-                            .messagesEnh.Add(New MessageItem(30124, String.Format("General: Controller with low memory: {0} MB, less than {1} % available", .MemoryFree, .MemoryFreePercent)))
+                            .messagesEnh.Add(New MessageItem(30124, String.Format("General: Controller with low memory: {0} MB, less than {1} % available", .MemoryFree, MinPercentage)))
                         End If
                     End If
                     'Mobility Members
@@ -391,7 +391,7 @@ Partial Module parsefile
                         End If
                     End If
                     'ntp polling interval with out ntp server
-                    If .NTPPollingInterval > 0 And .NTP Is Nothing Then
+                    If .NTPPollingInterval > 0 And .NTP.Count = 0 Then
                         .messagesEnh.Add(New MessageItem(30119, "General: NTP Polling Interval is configured, but no NTP Server is configured."))
                     End If
                     '-----------------------------------------------------------
@@ -483,7 +483,7 @@ Partial Module parsefile
                     If .MonitorChannels11a <> "All channels" Then
                         ' Any text other than "All channels" raises 120003.
                         .messagesEnh.Add(New MessageItem(120003, "Security: It is recommended to monitor all channels for rogue detection. Band:5 GHz"))
-                    ElseIf .MonitorChannels11b = "" Then
+                    ElseIf .MonitorChannels11a = "" Then
                         .messagesEnh.Add(New MessageItem(10011, "Error parsing Monitor Channels on 11a, possible config file error"))
                     End If
                     'monitor-channels-80211b
