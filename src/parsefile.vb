@@ -199,6 +199,9 @@ Partial Module parsefile
 
                 'The section is completely parsed or a problem has been encoutered
                 If Left(text_line, 16) = "System Inventory" Then
+                    If Not readingHeader Then
+                        MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).InterfaceGroups.Add(currentGroup)
+                    End If
                     CurrentSection = "System Inventory"
                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10001, "Error: Incomplete config or section delimiter not found in AP List"))
                     MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).Incomplete = True
@@ -222,6 +225,9 @@ Partial Module parsefile
             Return -1
         End Try
 
+        If Not readingHeader Then
+            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).InterfaceGroups.Add(currentGroup)
+        End If
         MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10006, "Error: Section delimiter not found. Reached end of file in Interface Groups"))
 
         Return -1
