@@ -28,15 +28,16 @@ Partial Module report1
 
     Public Sub ExportCSVMessageDB(ByVal filename)
         Try
-            Dim sw As StreamWriter = File.CreateText(filename)
+            Using sw As StreamWriter = File.CreateText(filename)
             sw.WriteLine("message ID, text, category, level")
 
             For Each message1 As messages.MessageClass In messages.messagesClassDB
-                ' Only the text field is wrapped in quotes, so a delimiter inside the text stays
-                ' in one field.
-                sw.WriteLine(message1.ID & parsefile.Delimiter & """" & message1.text & """" & parsefile.Delimiter & messages.CategoryToString(message1.Category) & parsefile.Delimiter & messages.LeveltoString(message1.level))
+                ' Only the text field is wrapped in quotes, with inner quotes doubled, so a delimiter
+                ' or line break inside the text stays in one field.
+                sw.WriteLine(message1.ID & parsefile.Delimiter & """" & Replace(message1.text, """", """""") & """" & parsefile.Delimiter & messages.CategoryToString(message1.Category) & parsefile.Delimiter & messages.LeveltoString(message1.level))
             Next
             sw.Close()
+            End Using
         Catch ex As Exception
             Dim st As New StackTrace
             ' Frame 0 is this method, so methodname is always this export routine's name, not the
