@@ -382,10 +382,9 @@ Partial Module report1
             ws1.Cells(j, 1).Value = "RRM Configuration"
             j = j + 1
 
-            ' Comparing with Nothing compares with the type's default value. If the interval is
-            ' numeric, this is a test for non-zero, which -1 also passes. So the channel width row
-            ' can appear while the coverage interval row below is skipped.
-            If (controller1.IntervalCoverage11a <> Nothing) Then
+            ' Comparing with Nothing compares with the type's default value. The channel width row
+            ' is written only when the width itself holds a value.
+            If (controller1.ChannelWidth11a <> Nothing) Then
                 ws1.Cells(j, 2).Value = "802.11a DCA Channel width: "
                 ' Concatenating " MHz" stores text, so this cell cannot be summed or sorted as a
                 ' number.
