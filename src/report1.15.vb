@@ -162,9 +162,8 @@ Partial Module report1
                     oSheet.Cells(row, 23).Value = MDIMain.CurrentConfigSet.aps(x).slot(slot).InterferenceProfile
                 End If
             End If
-            ' This advances for every AP, including skipped "No Radio" ones, so each AP with no
-            ' radio in this slot leaves an empty row.
-            row += 1
+            ' This advances only for APs that were written, so "No Radio" APs leave no empty row.
+            If chan <> "No Radio" Then row += 1
         Next
     End Sub
 End Module
