@@ -72,6 +72,7 @@ Partial Module report1
                     ws.Cells(c, 6).Style.Border.BorderAround(ExcelBorderStyle.Thin, Color.LightGray)
                     ws.Cells(c, 6).Style.Fill.BackgroundColor.SetColor(Color.Yellow)
                 End If
+                c = c + 1
             End If
         Next
     End Sub
