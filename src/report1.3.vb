@@ -7,6 +7,7 @@ Partial Module report1
     ''' current row.
     ''' </summary>
     Sub ExportFeaturesController(ByVal filename As String)
+        Dim logfile As System.IO.StreamWriter = Nothing
         Try
             ' Counts ports whose LinkStatus is exactly "Up", one controller at a time. It starts
             ' at 0 and is reset after each row is written.
@@ -16,7 +17,6 @@ Partial Module report1
             ' show which stage was reached.
             progress.status = "Appending feature report file"
 
-            Dim logfile As System.IO.StreamWriter
             logfile = System.IO.File.AppendText(filename & "-feature.csv")
 
             For Each cntrl As controller In MDIMain.CurrentConfigSet.controllers
@@ -609,6 +609,7 @@ Partial Module report1
             ' This is reached only when every row has been written without an exception.
             logfile.Close()
         Catch ex As Exception
+            If logfile IsNot Nothing Then logfile.Close()
             ' Frame 0 of a new StackTrace is the current method, so methodName names this sub.
             Dim st As New StackTrace()
             Dim sf As StackFrame = st.GetFrame(0)
