@@ -6,9 +6,10 @@ Partial Module report1
     Public Sub ExportChannel153(ByVal filename As String)
 
 
+        Dim sw As StreamWriter = Nothing
         Try
 
-            Dim sw As StreamWriter = File.CreateText(filename & "-chan153.csv")
+            sw = File.CreateText(filename & "-chan153.csv")
 
             sw.WriteLine("model, serial, channel, noise floor, current channel")
 
@@ -105,6 +106,8 @@ Partial Module report1
 
             ErrorBox.notify("Export Error", "Error on " & currentMethodName & "", "Please send config file to app-support@example.com." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
             MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+        Finally
+            If sw IsNot Nothing Then sw.Close()
         End Try
 
     End Sub
