@@ -46,8 +46,8 @@ Partial Module report1
             Dim methodname As String = sf.GetMethod.Name
             ErrorBox.notify("Export Error", "Error on " & methodname, "Please send config file to config-support@vendor.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
             ' Besides the dialog, the failure is also logged as message 10011 on the controller at
-            ' index Count.
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & methodname))
+            ' index Count, if any.
+            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & methodname))
         End Try
     End Sub
 
@@ -79,7 +79,7 @@ Partial Module report1
             Dim sf As StackFrame = st.GetFrame(0)
             Dim methodname As String = sf.GetMethod.Name
             ErrorBox.notify("Export Error", "Error on " & methodname, "Please send config file to config-support@vendor.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString)
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & methodname))
+            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & methodname))
         End Try
     End Sub
 

@@ -104,6 +104,7 @@ Partial Module report1
             ' holds.
             If MDIMain.DisplaySiteSummary Then Process.Start(filename & "-Report.html")
         Catch ex As Exception
+            If OutPutReport IsNot Nothing Then OutPutReport.Close()
             ' Frame 0 of a fresh StackTrace is the running method, so the message names the method
             ' where the exception was caught.
             Dim sT As StackTrace = New StackTrace()
@@ -112,7 +113,7 @@ Partial Module report1
             ErrorBox.notify("Processing Error", "Error on " & currentMethodName, "Please send config file to analyzer-dev@support.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "")
             ' The failure note is added to the controller at index Count, the last one in the
             ' 1-based list.
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 
@@ -143,7 +144,7 @@ Partial Module report1
                 "	margin-left: 40px;" & _
                 "}"
                 )
-        AddText(OutPutReport, "body { font-size: 10pt;        Font(-family) 'Arial'; font-style: normal; font-weight: normal; color: #000000; text-decoration: none;}")
+        AddText(OutPutReport, "body { font-size: 10pt;        font-family: 'Arial'; font-style: normal; font-weight: normal; color: #000000; text-decoration: none;}")
         AddText(OutPutReport, "body {  margin: 20px 5px 5px 20px;  background-color: #ffffff;}")
         AddText(OutPutReport, ".style9 {" & _
                 "	font-weight: bold;" & _
@@ -363,7 +364,7 @@ Partial Module report1
             ' The details include parser.text_line, the last line the parser held, and the full
             ' exception text.
             ErrorBox.notify("Export Error", "Error on " & currentMethodName, "Please send config file to analyzer-dev@support.example." & vbCrLf & vbCrLf & "Exception message:" & vbCrLf & ex.Message, "Line causing the problem: " & vbCrLf & parser.text_line & vbCrLf & "---" & vbCrLf & ex.ToString())
-            MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
+            If MDIMain.CurrentConfigSet.controllers.Count > 0 Then MDIMain.CurrentConfigSet.controllers(MDIMain.CurrentConfigSet.controllers.Count).messagesEnh.Add(New MessageItem(10011, "Exception catch parsing file " & currentMethodName))
         End Try
     End Sub
 
