@@ -128,6 +128,8 @@ Partial Public Class rfproblemfinder
                                                 End With
                                             End If
 
+                                            apNearPower = Math.Max(trkAPonChannelMin.Value, Math.Min(trkAPonChannelMax.Value, CInt(.slot(slot).nearPower(primarySlot))))
+                                            averagePowerLevel = (apNearPower - trkAPonChannelMin.Value) * 100 / (Math.Abs(trkAPonChannelMax.Value - trkAPonChannelMin.Value))
                                             If .slot(slot).Band = 0 Then
                                                 ' The weight (5 - distance) × 20% gives 80% at one
                                                 ' channel apart, falling to 20% at four apart.
@@ -151,6 +153,9 @@ Partial Public Class rfproblemfinder
                                                         End If
                                                     Case 20
                                                         clientCount = 100 - (averagePowerLevel - 0.36)
+                                                        If .slot(slot).RFHealth.SideChannel > clientCount Then
+                                                            .slot(slot).RFHealth.SideChannel = clientCount
+                                                        End If
                                                 End Select
 
                                             End If
@@ -245,7 +250,7 @@ Partial Public Class rfproblemfinder
 
                                         End If
                                         'Noise side channel
-                                        If .slot(slot).RFHealth.NoiseSideChannel > averageNoise Then
+                                        If channelValueDiff <> 0 AndAlso .slot(slot).RFHealth.NoiseSideChannel > averageNoise Then
                                             .slot(slot).RFHealth.NoiseSideChannel = averageNoise
                                         End If
                                     End If
@@ -313,7 +318,7 @@ Partial Public Class rfproblemfinder
                                         Case 20
                                             If channelValueDiff = 4 Then
                                                 interferencePower = aChannelInterference.power - 36
-                                                Select Case aChannelInterference.power
+                                                Select Case interferencePower
                                                     Case Is >= trkInterferenceMax.Value
                                                         interferencePower = trkInterferenceMax.Value
                                                     Case Is <= trkInterferenceMin.Value
@@ -395,6 +400,9 @@ Partial Public Class rfproblemfinder
                                 ElseIf slot = 0 Then
                                     If channelValueDiff < 5 Then
                                         clientCountBelowThreshold = 100 - (currDevice.DC / 100 * rssi * ((5 - channelValueDiff) * 20 / 100))
+                                        If .slot(slot).RFHealth.PDA > clientCountBelowThreshold Then
+                                            .slot(slot).RFHealth.PDA = clientCountBelowThreshold
+                                        End If
                                     End If
                                 Else
                                     ' Persistent devices count within 12 channel numbers at width
@@ -414,7 +422,9 @@ Partial Public Class rfproblemfinder
                                             End If
                                         Case 20
                                             If channelValueDiff < 5 Then
-                                                rssi = currDevice.DC - 36
+                                                rssi = currDevice.RSSI - 36
+                                                rssi = Math.Max(trkInterferenceMin.Value, Math.Min(trkInterferenceMax.Value, rssi))
+                                                rssi = (Math.Abs(rssi - trkInterferenceMin.Value) * 100) / (Math.Abs(trkInterferenceMax.Value - trkInterferenceMin.Value))
                                                 clientCountBelowThreshold = 100 - ((currDevice.DC / 100) * rssi)
                                                 If .slot(slot).RFHealth.PDA > clientCountBelowThreshold Then
                                                     .slot(slot).RFHealth.PDA = clientCountBelowThreshold
@@ -453,7 +463,7 @@ Partial Public Class rfproblemfinder
                             End If
                         ElseIf MDIMain.CurrentConfigSet.ngcontrollers.Count > 0 Then
                             ' This path is used when the AP has no classic controller ID.
-                            If Not currAp.ApGroupID = 0 And MDIMain.CurrentConfigSet.ngcontrollers(currAp.NGcontrollerID).ApGroupsList.Count > 0 Then
+                            If currAp.NGcontrollerID > -1 AndAlso Not currAp.ApGroupID = 0 And MDIMain.CurrentConfigSet.ngcontrollers(currAp.NGcontrollerID).ApGroupsList.Count > 0 Then
                                 With CType(MDIMain.CurrentConfigSet.ngcontrollers(currAp.NGcontrollerID).ApGroupsList(currAp.ApGroupID), APGroup)
                                     If currAp.slot(slot).RFHealth.Health < 40 Then
                                         .band(slot).APLowCount += 1
