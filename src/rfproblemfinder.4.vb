@@ -34,7 +34,7 @@ Partial Public Class rfproblemfinder
         GroupRFHealth.RadioUtilization += APhealth.RadioUtilization
         GroupRFHealth.PDA += APhealth.PDA
         GroupRFHealth.Health += APhealth.Health
-        GroupRFHealth.Health += APhealth.SideChannel
+        GroupRFHealth.SideChannel += APhealth.SideChannel
 
     End Sub
 
