@@ -276,12 +276,12 @@ Partial Public Class rfproblemfinder
             For b = 0 To 1
                 For i = 0 To MDIMain.CurrentConfigSet.aps.Count - 1
                     ' Only use main radio
-                    If MDIMain.CurrentConfigSet.aps(i).slot(b).RadioUp And (MDIMain.CurrentConfigSet.aps(i).mode <> "Monitor") And (MDIMain.CurrentConfigSet.aps(i).slot(b).RadioType <> "") And MDIMain.CurrentConfigSet.aps(i).slot(0).RFInfo Then sumx2 = sumx2 + Math.Pow((MDIMain.CurrentConfigSet.aps(i).slot(0).RFIndex - MDIMain.CurrentConfigSet.stats.RFIndexAverage2), 2)
-                    If MDIMain.CurrentConfigSet.aps(i).slot(b).RadioUp And (MDIMain.CurrentConfigSet.aps(i).mode <> "Monitor") And (MDIMain.CurrentConfigSet.aps(i).slot(b).RadioType <> "") And MDIMain.CurrentConfigSet.aps(i).slot(0).RFInfo Then sumx5 = sumx5 + Math.Pow((MDIMain.CurrentConfigSet.aps(i).slot(1).RFIndex - MDIMain.CurrentConfigSet.stats.RFIndexAverage5), 2)
+                    If b = 0 And MDIMain.CurrentConfigSet.aps(i).slot(b).RadioUp And (MDIMain.CurrentConfigSet.aps(i).mode <> "Monitor") And (MDIMain.CurrentConfigSet.aps(i).slot(b).RadioType <> "") And MDIMain.CurrentConfigSet.aps(i).slot(b).RFInfo Then sumx2 = sumx2 + Math.Pow((MDIMain.CurrentConfigSet.aps(i).slot(0).RFIndex - MDIMain.CurrentConfigSet.stats.RFIndexAverage2), 2)
+                    If b = 1 And MDIMain.CurrentConfigSet.aps(i).slot(b).RadioUp And (MDIMain.CurrentConfigSet.aps(i).mode <> "Monitor") And (MDIMain.CurrentConfigSet.aps(i).slot(b).RadioType <> "") And MDIMain.CurrentConfigSet.aps(i).slot(b).RFInfo Then sumx5 = sumx5 + Math.Pow((MDIMain.CurrentConfigSet.aps(i).slot(1).RFIndex - MDIMain.CurrentConfigSet.stats.RFIndexAverage5), 2)
                 Next i
             Next b
-            MDIMain.CurrentConfigSet.stats.RFIndexStandardDeviation2 = Math.Sqrt(sumx2 / bandtotal(0))
-            MDIMain.CurrentConfigSet.stats.RFIndexStandardDeviation5 = Math.Sqrt(sumx5 / bandtotal(1))
+            MDIMain.CurrentConfigSet.stats.RFIndexStandardDeviation2 = Math.Sqrt(sumx2 / bandcount(0))
+            MDIMain.CurrentConfigSet.stats.RFIndexStandardDeviation5 = Math.Sqrt(sumx5 / bandcount(1))
 
         Catch ex As Exception
             ' Frame 0 is this method, so the message names CalculateAPIndex.
