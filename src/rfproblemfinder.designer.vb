@@ -403,7 +403,7 @@ Partial Class rfproblemfinder
         Me.grdRFGA.RowHeadersDefaultCellStyle = DataGridViewCellStyle5
         Me.grdRFGA.RowHeadersVisible = False
         Me.grdRFGA.ShowEditingIcon = False
-        Me.grdRFGA.Size = New System.Drawing.Size(1396, 817)
+        Me.grdRFGA.Size = New System.Drawing.Size(710, 686)
         Me.grdRFGA.TabIndex = 2
         '
         'DataGridViewTextBoxColumn1
@@ -1201,7 +1201,7 @@ Partial Class rfproblemfinder
         Me.trkNoiseMax.Location = New System.Drawing.Point(15, 213)
         Me.trkNoiseMax.Margin = New System.Windows.Forms.Padding(4)
         Me.trkNoiseMax.Maximum = -30
-        Me.trkNoiseMax.Minimum = -70
+        Me.trkNoiseMax.Minimum = -65
         Me.trkNoiseMax.Name = "trkNoiseMax"
         Me.trkNoiseMax.RightToLeft = System.Windows.Forms.RightToLeft.Yes
         Me.trkNoiseMax.Size = New System.Drawing.Size(549, 56)
