@@ -128,14 +128,14 @@ Public Class roaming_prediction
                             End If
                         Else
                             If TxPower > -70 Then
-                                If RXPower - TxPower < 10 Then
+                                If RXPower - TxPower < CDbl(numDiffHigh.Value) Then
                                     result = 2
-                                    bRoaming = "From AP > -70, Destination AP not 10 dBm better at intersection point"
+                                    bRoaming = "From AP > -70, Destination AP not " & numDiffHigh.Value & " dBm better at intersection point"
                                 End If
                             Else
-                                If RXPower - TxPower < 5 Then
+                                If RXPower - TxPower < CDbl(numDiffLow.Value) Then
                                     result = 2
-                                    bRoaming = "From AP < -70, Destination AP not 5 dBm better"
+                                    bRoaming = "From AP < -70, Destination AP not " & numDiffLow.Value & " dBm better"
                                 End If
                             End If
                         End If
