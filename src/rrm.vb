@@ -123,13 +123,13 @@ Module rrm
             Dim x, apindex, power, ptlevel As Integer
             For x = 1 To APdest.Count
                 apindex = APdest.Item(x).APindex
-                If MDIMain.CurrentConfigSet.aps(apindex).slot(0).AutoRFPower Then
+                If MDIMain.CurrentConfigSet.aps(apindex).slot(slot).AutoRFPower Then
                     ' Entries that already hold a negative status code, or whose target is below
                     ' -6 dBm, are left as they are.
                     If APdest.Item(x).TXlevel >= 0 And APdest.Item(x).power >= -6 Then
                         ' AdjustedPower must be a valid index into TXPowerLevels, otherwise the
                         ' entry is marked RFERROR.
-                        If (MDIMain.CurrentConfigSet.aps(apindex).slot(slot).Power > 0) And (MDIMain.CurrentConfigSet.aps(apindex).slot(slot).AdjustedPower <= MDIMain.CurrentConfigSet.aps(apindex).slot(slot).TXPowerLevels.Count) Then
+                        If (MDIMain.CurrentConfigSet.aps(apindex).slot(slot).Power > 0) And (MDIMain.CurrentConfigSet.aps(apindex).slot(slot).AdjustedPower >= 1) And (MDIMain.CurrentConfigSet.aps(apindex).slot(slot).AdjustedPower <= MDIMain.CurrentConfigSet.aps(apindex).slot(slot).TXPowerLevels.Count) Then
                             ' second value is min RSSI desired by user initial 17
                             ptlevel = CInt(MDIMain.CurrentConfigSet.aps(apindex).slot(slot).TXPowerLevels(MDIMain.CurrentConfigSet.aps(apindex).slot(slot).AdjustedPower))
 
