@@ -170,6 +170,22 @@ Public Class ControllerViewTests
         configSet.Close()
     End Sub
 
+    ''' <summary>
+    ''' One classic controller beside two next-generation ones: its RF Health views sit under its
+    ''' own name node in the Individual WLC View.
+    ''' </summary>
+    <Fact>
+    Public Sub ClassicControllerOfAMixedSetShowsItsRFHealthAPs()
+        Dim second As String = TestSet.Changed("ng-wlc.txt", "hostname WLC-9800", "hostname WLC-9801")
+        Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt", second)
+
+        SelectNode(configSet, "RF Health", "Band 2.4 GHz", "Individual WLC View", "WLC-1", "All APs")
+
+        Assert.Equal("RF Health All APs - 2.4 GHz Band", configSet.lblInfo.Text)
+        Assert.Equal({"AP-01", "AP-02", "AP-03", "AP-04"}, Column(configSet, 0))
+        configSet.Close()
+    End Sub
+
     <Fact>
     Public Sub DoubleClickOnAnRFStatsGroupJumpsToItsRFHealthNodeInAMixedSet()
         Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt")
