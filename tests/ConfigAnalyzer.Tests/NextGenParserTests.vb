@@ -68,6 +68,22 @@ Public Class NextGenParserTests
         configSet.Close()
     End Sub
 
+    ''' <summary>
+    ''' The multicast section as a 3504 writes it ("Label: value") and as the padded "Label : value"
+    ''' of the other sections: both give the mode and the status.
+    ''' </summary>
+    <Fact>
+    Public Sub MulticastSectionSetsModeAndStatus()
+        For Each lines As String In {"AP Capwap Multicast Mode: Multicast" & vbLf & "AP Capwap Multicast MLD Mode: Unicast" & vbLf & "Multicast Mode: Enabled",
+                                     "Multicast                     : Enabled" & vbLf & "AP Capwap Multicast           : Multicast"}
+            Dim header As String = "------------------ show wireless detail ------------------"
+            Dim configSet As main = TestSet.Load(TestSet.Changed("ng-wlc.txt", header, "------------------ show wireless multicast ------------------" & vbLf & lines & vbLf & header))
+            Dim wlc As ngwc_mem_struct.ngcontroller = configSet.ngcontrollers.Single()
+            Assert.Equal({"Multicast", "True"}, {wlc.MulticastMode, wlc.MulticastStatus.ToString()})
+            configSet.Close()
+        Next
+    End Sub
+
     Private Function GridValue(ByVal configSet As main, ByVal label As String) As String
         Return configSet.gridInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = label).Cells(2).Value.ToString()
     End Function
