@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The controller tree of a loaded classic set: a node is selected as a click selects it
-''' (main.22.vb / main.23.vb dispatch), then gridInfo is read.
+''' (main.ControllerSelection.vb / main.TreeSelection.vb dispatch), then gridInfo is read.
 ''' </summary>
 Public Class ControllerViewTests
 
