@@ -65,6 +65,10 @@ Public Class NextGenParserTests
             Assert.Equal({"UA-01", "C9120AXI-B", "0000.5e00.53a0", "00:00:5e:00:53:a0"}, {apConfig.Cells(2, 2).Text, apConfig.Cells(2, 3).Text, apConfig.Cells(2, 5).Text, apConfig.Cells(2, 6).Text})
         End Using
         File.Delete(outBase & "-ConfigSummary.xlsx")
+        ' With no classic controller, a failed HTML export still ends in the error box.
+        report1.ReportHtml(Path.Combine(Path.GetTempPath(), "no-such-folder", "WLC-9800"))
+        Assert.True(Config_Analyzer.My.MyProject.Forms.ErrorBox.Visible)
+        Config_Analyzer.My.MyProject.Forms.ErrorBox.Close()
         configSet.Close()
     End Sub
 
