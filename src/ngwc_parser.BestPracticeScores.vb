@@ -222,10 +222,12 @@ Partial Module ngwc_parser
         MDIMain.CurrentConfigSet.bestpracticessummary.compliance = 0
         ' The sums start from the fields zeroed just above. Without that reset, each refresh would
         ' add onto the previous summary.
+        Dim namedControllers As Integer = 0
         For Each b In MDIMain.CurrentConfigSet.ngcontrollers
-            ' Unnamed entries are left out of the sums. The divisor below is still the full
-            ' ngcontrollers.Count, so each one lowers the averages as a zero score would.
+            ' Unnamed entries are left out of the sums. The divisor below counts only the
+            ' named ones, so they do not lower the averages.
             If b.Name = "" Then Continue For
+            namedControllers += 1
             ' Every category is summed whether or not it was selected. The overall figure below
             ' decides which ones count.
             MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance += b.BestPractices.APCompliance
@@ -243,17 +245,18 @@ Partial Module ngwc_parser
         Next
         ' This is the mean per category across controllers. For example, AP scores of 100, 80 and
         ' 60 give 240 / 3 = 80.
-        MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.MobilityCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.MobilityCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.MeshCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.MeshCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.voiceCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.voiceCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.VoceraCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.VoceraCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.SpectralinkCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.SpectralinkCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.FlexCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.FlexCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.BYODCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.BYODCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
-        MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance / MDIMain.CurrentConfigSet.ngcontrollers.Count
+        If namedControllers = 0 Then namedControllers = MDIMain.CurrentConfigSet.ngcontrollers.Count
+        MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.APCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.GeneralCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.RFCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.MobilityCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.MobilityCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.MeshCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.MeshCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.voiceCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.voiceCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.VoceraCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.VoceraCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.SpectralinkCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.SpectralinkCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.FlexCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.FlexCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.BYODCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.BYODCompliance / namedControllers
+        MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance = MDIMain.CurrentConfigSet.bestpracticessummary.SecurityCompliance / namedControllers
 
         best = 0
 
