@@ -297,7 +297,7 @@ Partial Class generalsettings
         '
         Me.chkAPPrimaryEmpty.AutoSize = True
         Me.chkAPPrimaryEmpty.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.chkAPPrimaryEmpty.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "checkAPTXLevels", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.chkAPPrimaryEmpty.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "checkAPPrimaryEmpty", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.chkAPPrimaryEmpty.Location = New System.Drawing.Point(16, 222)
         Me.chkAPPrimaryEmpty.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
         Me.chkAPPrimaryEmpty.Name = "chkAPPrimaryEmpty"

@@ -359,6 +359,18 @@ Namespace My
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property checkAPPrimaryEmpty() As Boolean
+            Get
+                Return CType(Me("checkAPPrimaryEmpty"),Boolean)
+            End Get
+            Set
+                Me("checkAPPrimaryEmpty") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
         Public Property checkAPSlots() As Boolean
             Get
                 Return CType(Me("checkAPSlots"),Boolean)
@@ -1169,6 +1181,18 @@ Namespace My
             End Get
             Set
                 Me("checkVoiceExclusionTimer") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property checkVoiceDTPC11b() As Boolean
+            Get
+                Return CType(Me("checkVoiceDTPC11b"),Boolean)
+            End Get
+            Set
+                Me("checkVoiceDTPC11b") = value
             End Set
         End Property
 

@@ -20,6 +20,28 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The primary-empty box and the 11b DTPC box each write an option of their own, not the
+    ''' option of the box beside them.
+    ''' </summary>
+    <Fact>
+    Public Sub SettingsBoxesLeaveTheirNeighboursOptionAsItWas()
+        Dim general = MyProject.Forms.generalsettings
+        general.Show()
+        general.chkAPPrimaryEmpty.Checked = False
+        Dim audit = MyProject.Forms.AuditSettings
+        audit.Show()
+        audit.CheckBox5.Checked = False
+        Try
+            Assert.Equal({True, True}, {MySettings.Default.checkAPTXLevels, MySettings.Default.checkVoiceHighRates11b})
+        Finally
+            general.Close()
+            audit.Close()
+            MySettings.Default.Reset()
+            MySettings.Default.Save()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ApplicationSettingsDelimiterSeparatesTheWarningsExportOfALoad()
         Dim sample As String = Path.Combine(Path.GetTempPath(), "settings-wlc.txt")
