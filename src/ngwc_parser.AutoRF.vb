@@ -490,8 +490,8 @@ Partial Module ngwc_parser
                         scan_text = Trim(Left(parser.text_line, 14))
                         If scan_text = "Channel Chan" Then
                             searchapos = InStr(parser.text_line, ":", CompareMethod.Binary)
-                            ' The count is read from the first ":" onward, over ten characters.
-                            MDIMain.CurrentConfigSet.aps(ap_index).slot(slot).ChangeCount = Val(TrimComplete(Mid(parser.text_line, searchapos, 10)))
+                            ' The count is read from after the first ":", over ten characters.
+                            MDIMain.CurrentConfigSet.aps(ap_index).slot(slot).ChangeCount = Val(TrimComplete(Mid(parser.text_line, searchapos + 1, 10)))
                             rrmemetricstate = 0
 
                         End If

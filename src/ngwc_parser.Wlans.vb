@@ -235,9 +235,9 @@ Partial Module ngwc_parser
                                     textline = Trim(Mid(text_line, pos + 2))
                                     Select Case textline
                                         Case "Disabled"
-                                            NGwc_wlan.CHD = False
+                                            NGwc_wlan.WebauthDHCPExclusion = False
                                         Case "Enabled"
-                                            NGwc_wlan.CHD = True
+                                            NGwc_wlan.WebauthDHCPExclusion = True
                                         Case Else
                                             MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & text_line))
                                     End Select
@@ -537,7 +537,7 @@ Partial Module ngwc_parser
                                 End If
                             Case "802.1x authentication list name    "
                                 If pos > 0 Then
-                                    NGwc_wlan.AccountingList = Trim(Mid(text_line, pos + 2))
+                                    NGwc_wlan.Dot1xList = Trim(Mid(text_line, pos + 2))
                                 Else
                                     MDIMain.CurrentConfigSet.ngcontrollers(CurrentNWController).messagesenh.Add(New MessageItem(10013, "Line parsing error,  value not found (check config file). Text causing the problem: " & text_line))
                                 End If

@@ -139,7 +139,7 @@ Partial Module ngwc_parser
                         End If
                         vco = InStr(parser.text_line, "timeout", CompareMethod.Binary)
                         If vco > 0 Then
-                            CurrentNG.RadiusTimeout = Val(Mid(parser.text_line, 21))
+                            CurrentNG.RadiusTimeout = Val(Mid(parser.text_line, vco + 7))
                         End If
 
                     Case "aaa group"
@@ -172,11 +172,11 @@ Partial Module ngwc_parser
                         'Clean AIR
                         vco = InStr(parser.text_line, "24ghz cleanair", CompareMethod.Binary)
                         If vco > 0 Then
-                            CurrentNG.CleanAir11a = True
+                            CurrentNG.CleanAir11b = True
                         End If
                         vco = InStr(parser.text_line, "5ghz cleanair", CompareMethod.Binary)
                         If vco > 0 Then
-                            CurrentNG.CleanAir11b = True
+                            CurrentNG.CleanAir11a = True
                         End If
                     Case "ip dhcp s"
                         ' Only the bare global command turns snooping on; "ip dhcp snooping vlan

@@ -121,10 +121,10 @@ Partial Module report1
                 index.Cells(row, 1).Formula = "HYPERLINK(""#'RSSI Client Distribution AP Groups 5GHz'!A1"",""RSSI Client Distribution AP Groups 5GHz"")"
                 index.Cells(row, 1).Style.Font.Color.SetColor(Drawing.Color.Blue)
                 index.Cells(row, 1).Style.Font.UnderLine = True
-                ' This leaves row on the next free line, so the flex block writes its first link
-                ' before incrementing.
-                row += 1
             End If
+            ' This leaves row on the next free line, with or without AP groups, so the flex block
+            ' writes its first link before incrementing.
+            row += 1
             ' Flex Groups
             If MDIMain.CurrentConfigSet.Flexgroups.Count > 0 Then
                 index.Cells(row, 1).Formula = "HYPERLINK(""#'RF Stats Flex Groups 2.4GHz'!A1"",""RF Stats Flex Groups 2.4GHz"")"

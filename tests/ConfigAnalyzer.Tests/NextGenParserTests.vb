@@ -63,6 +63,9 @@ Public Class NextGenParserTests
             ' Model, radio MAC and Ethernet MAC of the first AP.
             Dim apConfig As ExcelWorksheet = pck.Workbook.Worksheets("AP Config")
             Assert.Equal({"UA-01", "C9120AXI-B", "0000.5e00.53a0", "00:00:5e:00:53:a0"}, {apConfig.Cells(2, 2).Text, apConfig.Cells(2, 3).Text, apConfig.Cells(2, 5).Text, apConfig.Cells(2, 6).Text})
+            ' With no AP groups, the links after the 5 GHz APs summary leave it in place.
+            Dim contents As ExcelWorksheet = pck.Workbook.Worksheets("Contents")
+            Assert.Contains(Enumerable.Range(1, contents.Dimension.End.Row), Function(r) contents.Cells(r, 1).Formula.Contains("APs RF Summary-5GHz"))
         End Using
         File.Delete(outBase & "-ConfigSummary.xlsx")
         ' With no classic controller, a failed HTML export still ends in the error box.
@@ -87,6 +90,32 @@ Public Class NextGenParserTests
             configSet.Close()
         Next
     End Sub
+
+    ''' <summary>
+    ''' Lines of the running config, the auto-rf and the WLAN sections each fill their own field:
+    ''' the 2.4 GHz CleanAir flag, the radius timeout, a radio's channel change count, and a
+    ''' profile's DHCP exclusion and 802.1x list beside its CHD flag and accounting list.
+    ''' </summary>
+    <Fact>
+    Public Sub ShowTechLinesFillTheirOwnFields()
+        Dim header As String = "------------------ show wireless detail ------------------"
+        Dim wlan As String = "------------------ show wlan all ------------------" & vbLf & "WLAN Profile Name     : corp" & vbLf & New String("="c, 40) & vbLf &
+            Field("CHD per WLAN", "Disabled") & Field("Webauth DHCP exclusion", "Enabled") & Field("Accounting list name", "acct") & Field("802.1x authentication list name", "dot1x") & header
+        Dim configSet As main = TestSet.Load(TestSet.Changed("ng-wlc.txt", "ip ssh version 2", "ap dot11 24ghz cleanair" & vbLf & "radius-server timeout 5",
+                                                             "  Channel Change Count                    : 0", "  Channel Change Count                    : 3", header, wlan))
+        Dim wlc As ngwc_mem_struct.ngcontroller = configSet.ngcontrollers.Single()
+
+        Assert.Equal({True, False}, {wlc.CleanAir11b, wlc.CleanAir11a})
+        Assert.Equal(5, wlc.RadiusTimeout)
+        Assert.Equal(3, configSet.aps.Single(Function(a) a.name = "UA-01").slot(0).ChangeCount)
+        Dim profile As ngwc_mem_struct.ngWlan = wlc.WLANs(1)
+        Assert.Equal({"False", "True", "acct", "dot1x"}, {profile.CHD.ToString(), profile.WebauthDHCPExclusion.ToString(), profile.AccountingList, profile.Dot1xList})
+        configSet.Close()
+    End Sub
+
+    Private Function Field(ByVal label As String, ByVal value As String) As String
+        Return label.PadRight(40) & ": " & value & vbLf
+    End Function
 
     Private Function GridValue(ByVal configSet As main, ByVal label As String) As String
         Return configSet.gridInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = label).Cells(2).Value.ToString()
