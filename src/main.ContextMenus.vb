@@ -138,8 +138,8 @@ Partial Public Class main
             For Each apnode As TreeNode In tvNearby.Nodes(1).Nodes
                 If apnode.Tag = tvController.SelectedNode.Tag Then
                     tvNearby.SelectedNode = apnode
-                    ShowNearbyNeighborgs(tvController.SelectedNode.Tag, -1)
-                    ShowApNearby(txtNearby.Text, aps(tvController.SelectedNode.Tag), "Nearby")
+                    ShowSeemeNeighborgs(tvController.SelectedNode.Tag, -1)
+                    ShowApNearby(txtNearby.Text, aps(tvController.SelectedNode.Tag), "Seeme")
                     tbControllers.SelectedTab = TabPage2
                     Exit For
                 End If

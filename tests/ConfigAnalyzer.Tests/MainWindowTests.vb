@@ -54,6 +54,24 @@ Public Class MainWindowTests
         configSet.Close()
     End Sub
 
+    ''' <summary>
+    ''' The heard-by item of an AP node in the controller tree shows the APs that hear it, as its
+    ''' node in the heard-by branch of the nearby tree does.
+    ''' </summary>
+    <Fact>
+    Public Sub HeardByMenuShowsTheAPsThatHearTheSelectedAP()
+        Dim configSet As main = TestSet.Load("classic-wlc.txt")
+        ' The nearby tab has been shown once, as its tree then keeps its selection.
+        configSet.tbControllers.SelectedTab = configSet.TabPage2
+        configSet.tvController.SelectedNode = configSet.tvController.Nodes.Find("Access Points", True).First(Function(n) n.Text = "AP-01")
+
+        configSet.ShowHeardByInfoToolStripMenuItem.PerformClick()
+
+        Assert.Equal("Information: Neighbors that  receive selected AP", configSet.lblInformation.Text)
+        Assert.Contains("Total APs that see me (unfiltered): ", configSet.txtNearby.Text)
+        configSet.Close()
+    End Sub
+
     <Fact>
     Public Sub WarningsMenuActsOnTheGridShownAndAControllerJumpsToItsWarnings()
         Dim configSet As main = TestSet.Load("classic-wlc.txt")
