@@ -190,7 +190,7 @@ Partial Public Class main
             ' Nodes under "Site Summary" have no counterpart to jump to, so the double-click does
             ' nothing there.
             If Not tvController.SelectedNode.Parent.Parent.Text = "Site Summary" Then
-                If e.ColumnIndex = 0 Then
+                If e.ColumnIndex = 0 And e.RowIndex >= 0 Then
                     parentNode = gridInfo.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                     ' Or evaluates both counts, so both collections must exist even when the first
                     ' count is already above 1.

@@ -191,6 +191,9 @@ Public Class ControllerViewTests
         Dim configSet As main = TestSet.Load("classic-wlc.txt", "ng-wlc.txt")
         SelectNode(configSet, "RF Stats", "Band 2.4 GHz", "AP Groups")
         Dim group As String = configSet.gridInfo(0, 0).Value
+        ' A double-click on the first column's header (row -1) moves nothing.
+        GetType(main).GetMethod("gridInfo_CellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(configSet, {configSet.gridInfo, New DataGridViewCellMouseEventArgs(0, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))})
+        Assert.Equal("RF Stats\Band 2.4 GHz\AP Groups", configSet.tvController.SelectedNode.FullPath)
         GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(configSet.gridInfo, {New DataGridViewCellMouseEventArgs(0, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))})
         Assert.Equal("RF Health\Band 2.4 GHz\AP Groups\" & group, configSet.tvController.SelectedNode.FullPath)
         configSet.Close()
