@@ -112,11 +112,11 @@ Partial Module report1
                 For Each ApGroupItem As APGroup In cnt.ApGroupsList
                     For Each wln As APGroupWlan In ApGroupItem.Wlans
                         ' The WLAN is looked up by ID only within the same controller, and Find
-                        ' returns the first match.
+                        ' returns the first match; an ID it lacks leaves the profile and SSID empty.
                         Dim wl As wlan = cnt.WLANs.Find(Function(c) c.id = wln.ID)
                         ' The RF profile columns repeat the group's values on every WLAN row of
                         ' that group.
-                        strfilename.WriteLine(cnt.Name & Delimiter & ApGroupItem.Name & Delimiter & CStr(wln.ID) & Delimiter & wl.profile & Delimiter & wl.ssid & Delimiter & wln.InterfaceName & Delimiter & ApGroupItem.RFProf24 & Delimiter & ApGroupItem.RFProf5)
+                        strfilename.WriteLine(cnt.Name & Delimiter & ApGroupItem.Name & Delimiter & CStr(wln.ID) & Delimiter & If(wl Is Nothing, "", wl.profile) & Delimiter & If(wl Is Nothing, "", wl.ssid) & Delimiter & wln.InterfaceName & Delimiter & ApGroupItem.RFProf24 & Delimiter & ApGroupItem.RFProf5)
 
                     Next
                 Next

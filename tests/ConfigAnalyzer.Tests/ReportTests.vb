@@ -77,6 +77,11 @@ Public Class ReportTests
         Assert.Equal({"WLC-1,Floor-1,1,corp,corp,corp-data,,", "WLC-1,Floor-1,2,guest,guest,guest,,"}, Lines("-APGRoups.csv").Skip(2))
         Assert.Equal({"AP-03,100,1,20,Group-specific,Store-1,Enabled", "AP-03,100,2,30,Group-specific,Store-1,Enabled",
                       "AP-04,100,1,20,Group-specific,Store-1,Enabled", "AP-04,100,2,30,Group-specific,Store-1,Enabled"}, Lines("-Flex.csv").Skip(2))
+        ' A group's WLAN ID that its controller lacks leaves the profile and SSID empty.
+        Dim other As main = TestSet.Load(TestSet.Changed("classic-wlc.txt", " 2               guest              Disabled                           None", " 7               guest              Disabled                           None"))
+        report1.ExportAPGroupListCSV(out)
+        Assert.Equal("WLC-1,Floor-1,7,,,guest,,", Lines("-APGRoups.csv")(3))
+        other.Close()
     End Sub
 
     <Fact>
