@@ -122,11 +122,11 @@ Partial Module parsefile
                             End If
                         End If
                     ' The user block headers set which lockout field a following "Password
-                    ' Lockout" line updates.
-                    Case "Mgmt User "
+                    ' Lockout" line updates. A header matches whatever follows it on its line.
+                    Case "Mgmt User" & Mid(subst, 10)
                         mgmtlock = True
                         snmplock = False
-                    Case "SNMPv3 User "
+                    Case "SNMPv3 User" & Mid(subst, 12)
                         mgmtlock = False
                         snmplock = True
                     Case "   Password Lockou"

@@ -44,6 +44,18 @@ Public Class ClassicParserTests
         Assert.Equal({"Store-1", 2}, {configSet.gridInfo(1, 0).Value, configSet.gridInfo(2, 0).Value})
     End Sub
 
+    ''' <summary>
+    ''' Each user header of the switch configuration routes the lockout line that follows it.
+    ''' </summary>
+    <Fact>
+    Public Sub UserHeadersRouteTheirPasswordLockoutLines()
+        Dim fips As String = "FIPS prerequisite features....................... Disabled"
+        Dim c = LoadController(TestSet.Changed("classic-wlc.txt", fips, fips & vbLf & "Mgmt User" & vbLf & "   Password Lockout.................. Enabled" & vbLf & "SNMPv3 User" & vbLf & "   Password Lockout.................. Enabled"))
+
+        Assert.Equal({True, True}, {c.StrongPasswordManagementLock, c.StrongPasswordSNMPLock})
+        Assert.DoesNotContain(c.messagesEnh.messages, Function(m) m.ID = 10011)
+    End Sub
+
     <Fact>
     Public Sub WlanCheckFiresOnWpaWithWpa2()
         Dim c = LoadController("classic-wlc.txt")
