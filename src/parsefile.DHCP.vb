@@ -24,6 +24,7 @@ Partial Module parsefile
         ' the adding of DHCPServer_i.
         Dim reading_dhcp_server As Boolean = False
         Dim startingpos As Integer
+        Dim keypos As Integer
 
         Try
             Do
@@ -100,16 +101,22 @@ Partial Module parsefile
                                         '                             TX              : 1
                                         DHCPServer_i.discoverytx = control_array(4)
                                     Case "ACK"
-                                        ' Only the key at index 1 is matched, so each line
-                                        ' sets at most one counter, the one for its first key.
-                                        ' Its value is read from index 3.
+                                        ' The key at index 1 picks the case and its value is
+                                        ' read from index 3. The keys after it on the line are
+                                        ' found by name, each value two tokens after its key.
                                         DHCPServer_i.ackcount = control_array(3)
                                     Case "REQUEST"
                                         'REQUEST       : 1  DECLINE     : 0
                                         DHCPServer_i.Rqcount = control_array(3)
+                                        keypos = Array.IndexOf(control_array, "DECLINE") + 2
+                                        If keypos > 3 And keypos < control_array.Length Then DHCPServer_i.declinecount = control_array(keypos)
                                     Case "INFORM"
                                         'INFORM        : 0  RELEASE     : 0  NAK         : 0
                                         DHCPServer_i.informcount = control_array(3)
+                                        keypos = Array.IndexOf(control_array, "RELEASE") + 2
+                                        If keypos > 3 And keypos < control_array.Length Then DHCPServer_i.releasecount = control_array(keypos)
+                                        keypos = Array.IndexOf(control_array, "NAK") + 2
+                                        If keypos > 3 And keypos < control_array.Length Then DHCPServer_i.nakcount = control_array(keypos)
                                     Case "DECLINE"
                                         'REQUEST       : 1  DECLINE     : 0
                                         DHCPServer_i.declinecount = control_array(3)
@@ -122,6 +129,8 @@ Partial Module parsefile
                                     Case "OFFER"
                                         'OFFER         : 0  REPLY       : 0
                                         DHCPServer_i.offercount = control_array(3)
+                                        keypos = Array.IndexOf(control_array, "REPLY") + 2
+                                        If keypos > 3 And keypos < control_array.Length Then DHCPServer_i.replycount = control_array(keypos)
                                     Case "NAK"
                                         'INFORM        : 0  RELEASE     : 0  NAK         : 0
                                         DHCPServer_i.nakcount = control_array(3)

@@ -56,6 +56,19 @@ Public Class ClassicParserTests
         Assert.DoesNotContain(c.messagesEnh.messages, Function(m) m.ID = 10011)
     End Sub
 
+    ''' <summary>
+    ''' A DHCP stats line that holds several counters sets each of them, and the DHCP Servers node
+    ''' shows them.
+    ''' </summary>
+    <Fact>
+    Public Sub DhcpStatsLinesSetEveryCounterOnTheLine()
+        configSet = TestSet.Load(TestSet.Changed("classic-wlc.txt", "DHCP Info", "DHCP Info" & vbLf & "Dhcp Server IP Address.................. 10.0.0.5" & vbLf &
+            "  DHCP REQUEST Rcvd: 4  DECLINE Rcvd: 2" & vbLf & "  DHCP INFORM Rcvd: 1  RELEASE Rcvd: 3  NAK Rcvd: 5" & vbLf & "  DHCP OFFER Rcvd: 6  REPLY Rcvd: 7"))
+
+        ShowNode("DHCP Servers")
+        Assert.Equal({"10.0.0.5", "4", "1", "2", "3", "7", "6", "5"}, Enumerable.Range(4, 7).Prepend(1).Select(Function(i) configSet.gridInfo(i, 0).Value.ToString()))
+    End Sub
+
     <Fact>
     Public Sub WlanCheckFiresOnWpaWithWpa2()
         Dim c = LoadController("classic-wlc.txt")
