@@ -92,6 +92,11 @@ Partial Module ngwc_parser
                             Else
                                 If InStr(text_line, "---") = 0 And text_line <> "" Then
                                     'the line wasn't the line of --, nor the first line
+                                    If Trim(Left(text_line, 4)) = "" And Not vlan Is Nothing Then
+                                        ' A row with no ID holds the wrapped ports of the VLAN above it.
+                                        vlan.ports &= ", " & Trim(Mid(text_line, 49))
+                                        Continue Do
+                                    End If
                                     vlan = New ngwc_mem_struct.ngVlan
                                     ' Fixed columns are used: ID in 1-4, name in 6-37, status in
                                     ' 39-47, and ports from 49 on.

@@ -99,7 +99,10 @@ Public Class NextGenParserTests
     <Fact>
     Public Sub ShowTechLinesFillTheirOwnFields()
         Dim header As String = "------------------ show wireless detail ------------------"
-        Dim wlan As String = "------------------ show wlan all ------------------" & vbLf & "WLAN Profile Name     : corp" & vbLf & New String("="c, 40) & vbLf &
+        ' VLAN 1's ports wrap onto a row with no ID.
+        Dim vlans As String = "------------------ show vlan ------------------" & vbLf & "VLAN Name".PadRight(38) & "Status    Ports" & vbLf &
+            "1    " & "default".PadRight(33) & "active    Gi1/0/1, Gi1/0/2" & vbLf & New String(" "c, 48) & "Gi1/0/3" & vbLf & "20   " & "voice".PadRight(33) & "active    Gi1/0/4" & vbLf & vbLf & "VLAN Type  SAID" & vbLf
+        Dim wlan As String = vlans & "------------------ show wlan all ------------------" & vbLf & "WLAN Profile Name     : corp" & vbLf & New String("="c, 40) & vbLf &
             Field("CHD per WLAN", "Disabled") & Field("Webauth DHCP exclusion", "Enabled") & Field("Accounting list name", "acct") & Field("802.1x authentication list name", "dot1x") & header
         Dim configSet As main = TestSet.Load(TestSet.Changed("ng-wlc.txt", "ip ssh version 2", "ap dot11 24ghz cleanair" & vbLf & "radius-server timeout 5",
                                                              "  Channel Change Count                    : 0", "  Channel Change Count                    : 3", header, wlan))
@@ -107,6 +110,7 @@ Public Class NextGenParserTests
 
         Assert.Equal({True, False}, {wlc.CleanAir11b, wlc.CleanAir11a})
         Assert.Equal(5, wlc.RadiusTimeout)
+        Assert.Equal({"1 Gi1/0/1, Gi1/0/2, Gi1/0/3", "20 Gi1/0/4"}, wlc.vlans.Cast(Of ngwc_mem_struct.ngVlan).Select(Function(v) v.ID & " " & v.ports))
         Assert.Equal(3, configSet.aps.Single(Function(a) a.name = "UA-01").slot(0).ChangeCount)
         Dim profile As ngwc_mem_struct.ngWlan = wlc.WLANs(1)
         Assert.Equal({"False", "True", "acct", "dot1x"}, {profile.CHD.ToString(), profile.WebauthDHCPExclusion.ToString(), profile.AccountingList, profile.Dot1xList})
