@@ -619,6 +619,7 @@ Partial Class AuditSettings
         '
         'numPowerThreshold
         '
+        Me.numPowerThreshold.DataBindings.Add(New System.Windows.Forms.Binding("Value", My.MySettings.Default, "PowerThreshold", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.numPowerThreshold.DataBindings.Add(New System.Windows.Forms.Binding("Enabled", My.MySettings.Default, "checkPowerThreshold", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.numPowerThreshold.Location = New System.Drawing.Point(174, 114)
         Me.numPowerThreshold.Maximum = New Decimal(New Integer() {50, 0, 0, -2147483648})

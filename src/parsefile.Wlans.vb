@@ -783,10 +783,10 @@ Partial Module parsefile
                         If .CoverageClients80211a < My.Settings.CoverageClients Then .messagesEnh.Add(New MessageItem(msg_voice_coverage_min_aID, msg_voice_coverage_min_a & .CoverageClients80211a & " is lower than " & My.Settings.CoverageClients))
                         If .CoverageClients80211b < My.Settings.CoverageClients Then .messagesEnh.Add(New MessageItem(msg_voice_coverage_min_bID, msg_voice_coverage_min_b & .CoverageClients80211b & " is lower than " & My.Settings.CoverageClients))
                     End If
-                    ' -70 dBm is the minimum the audit settings offer for the TPC threshold.
+                    ' The minimum TPC threshold is the one set in the audit settings.
                     If My.Settings.checkPowerThreshold Then
-                        If .PowerThreshold80211a < -70 Then .messagesEnh.Add(New MessageItem(msg_voice_powerthreshold_aID, msg_voice_powerthreshold_a & .PowerThreshold80211a & " is lower than -70"))
-                        If .PowerThreshold80211b < -70 Then .messagesEnh.Add(New MessageItem(msg_voice_powerthreshold_bID, msg_voice_powerthreshold_b & .PowerThreshold80211b & " is lower than -70"))
+                        If .PowerThreshold80211a < My.Settings.PowerThreshold Then .messagesEnh.Add(New MessageItem(msg_voice_powerthreshold_aID, msg_voice_powerthreshold_a & .PowerThreshold80211a & " is lower than " & My.Settings.PowerThreshold))
+                        If .PowerThreshold80211b < My.Settings.PowerThreshold Then .messagesEnh.Add(New MessageItem(msg_voice_powerthreshold_bID, msg_voice_powerthreshold_b & .PowerThreshold80211b & " is lower than " & My.Settings.PowerThreshold))
                     End If
                     ' The DCA interval is read in seconds; 12 hours is 43200.
                     If My.Settings.checkVoiceDCAPeriod Then

@@ -1606,6 +1606,18 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("-70")>  _
+        Public Property PowerThreshold() As Integer
+            Get
+                Return CType(Me("PowerThreshold"),Integer)
+            End Get
+            Set
+                Me("PowerThreshold") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("6")>  _
         Public Property ReservedRoaming80211a() As Integer
             Get

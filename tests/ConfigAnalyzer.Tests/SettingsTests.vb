@@ -42,6 +42,32 @@ Public Class SettingsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The audit settings' minimum power threshold is saved, and the voice checks of a load
+    ''' compare with it.
+    ''' </summary>
+    <Fact>
+    Public Sub AuditPowerThresholdIsSavedAndUsedByTheVoiceChecks()
+        Dim audit = MyProject.Forms.AuditSettings
+        audit.Show()
+        ' Its tab is shown first, as a user opens it.
+        audit.tabControl1.SelectedTab = audit.tabVoiceII
+        audit.numPowerThreshold.Value = -65
+        audit.btOK.PerformClick()
+        MyProject.Forms.MDIMain.CheckVoiceCalranex = True
+        Try
+            MySettings.Default.Reload()
+            Assert.Equal(-65, MySettings.Default.PowerThreshold)
+            Dim configSet As main = TestSet.Load("classic-wlc.txt")
+            Assert.Contains(CType(configSet.controllers(1), controller).messagesEnh.messages, Function(m) m.ID = msg_voice_powerthreshold_aID And m.content.EndsWith("-70 is lower than -65"))
+            configSet.Close()
+        Finally
+            MyProject.Forms.MDIMain.CheckVoiceCalranex = False
+            MySettings.Default.Reset()
+            MySettings.Default.Save()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ApplicationSettingsDelimiterSeparatesTheWarningsExportOfALoad()
         Dim sample As String = Path.Combine(Path.GetTempPath(), "settings-wlc.txt")
