@@ -92,7 +92,7 @@ Partial Module ngwc_parser
                             Else
                                 If InStr(text_line, "---") = 0 And text_line <> "" Then
                                     'the line wasn't the line of --, nor the first line
-                                    If Trim(Left(text_line, 4)) = "" And Not vlan Is Nothing Then
+                                    If Trim(Left(text_line, 4)) = "" And vlan IsNot Nothing Then
                                         ' A row with no ID holds the wrapped ports of the VLAN above it.
                                         vlan.ports &= ", " & Trim(Mid(text_line, 49))
                                         Continue Do
